@@ -41,9 +41,9 @@ Public Class Globals
 
         App_ConStrings.Clear()
         Try
-            If Not IO.File.Exists(Application.StartupPath & "\TalroTia_config.xml") Then Throw New Exception("Το αρχείο ρυθμίσεων για τις συνδέσεις των βάσεων δεν βρέθηκε.")
+            If Not IO.File.Exists(System.Windows.Forms.Application.StartupPath & "\TalroTia_config.xml") Then Throw New Exception("Το αρχείο ρυθμίσεων για τις συνδέσεις των βάσεων δεν βρέθηκε.")
 
-            xmlCS.Load(Application.StartupPath & "\TalroTia_config.xml")
+            xmlCS.Load(System.Windows.Forms.Application.StartupPath & "\TalroTia_config.xml")
 
             m = xmlCS.SelectNodes("/configuration")
 

@@ -336,12 +336,12 @@ End Class
    End Function
 
    Private f_Ota_IsDimos As Object
-   Public ReadOnly Property Ota_IsDImos_IsNull() As Boolean Implements IOTA_Params.IsDImos_IsNull
+   Public ReadOnly Property Ota_IsDImos_IsNull() As Boolean Implements IOTA_Params.Ota_IsDImos_IsNull
       Get
          Return f_Ota_IsDimos Is Nothing
       End Get
    End Property
-   Public Property Ota_IsDimos() As Object Implements IOTA_Params.IsDImos
+   Public Property Ota_IsDimos() As Object Implements IOTA_Params.Ota_IsDImos
       Get
          If Ota_IsDImos_IsNull Then
             Return Nothing
@@ -354,12 +354,12 @@ End Class
       End Set
    End Property
    Private f_Ota_Text As Object
-   Public ReadOnly Property Ota_Text_IsNull() As Boolean Implements IOTA_Params.Text_IsNull
+   Public ReadOnly Property Ota_Text_IsNull() As Boolean Implements IOTA_Params.Ota_Text_IsNull
       Get
          Return f_Ota_Text Is Nothing
       End Get
    End Property
-   Public Property Ota_Text() As Object Implements IOTA_Params.Text
+   Public Property Ota_Text() As Object Implements IOTA_Params.Ota_Text
       Get
          If Ota_Text_IsNull Then
             Return Nothing
@@ -372,12 +372,12 @@ End Class
       End Set
    End Property
    Private f_Ota_Name As Object
-   Public ReadOnly Property Ota_Name_IsNull() As Boolean Implements IOTA_Params.Name_IsNull
+   Public ReadOnly Property Ota_Name_IsNull() As Boolean Implements IOTA_Params.Ota_Name_IsNull
       Get
          Return f_Ota_Name Is Nothing
       End Get
    End Property
-   Public Property Ota_Name() As Object Implements IOTA_Params.Name
+   Public Property Ota_Name() As Object Implements IOTA_Params.Ota_Name
       Get
          If Ota_Name_IsNull Then
             Return Nothing
@@ -390,12 +390,12 @@ End Class
       End Set
    End Property
    Private f_Ota_Name_Gen As Object
-   Public ReadOnly Property Ota_Name_Gen_IsNull() As Boolean Implements IOTA_Params.Name_Gen_IsNull
+   Public ReadOnly Property Ota_Name_Gen_IsNull() As Boolean Implements IOTA_Params.Ota_Name_Gen_IsNull
       Get
          Return f_Ota_Name_Gen Is Nothing
       End Get
    End Property
-   Public Property Ota_Name_Gen() As Object Implements IOTA_Params.Name_Gen
+   Public Property Ota_Name_Gen() As Object Implements IOTA_Params.Ota_Name_Gen
       Get
          If Ota_Name_Gen_IsNull Then
             Return Nothing
@@ -408,12 +408,12 @@ End Class
       End Set
    End Property
    Private f_Ota_Nomarxia As Object
-   Public ReadOnly Property Ota_Nomarxia_IsNull() As Boolean Implements IOTA_Params.Nomarxia_IsNull
+   Public ReadOnly Property Ota_Nomarxia_IsNull() As Boolean Implements IOTA_Params.Ota_Nomarxia_IsNull
       Get
          Return f_Ota_Nomarxia Is Nothing
       End Get
    End Property
-   Public Property Ota_Nomarxia() As Object Implements IOTA_Params.Nomarxia
+   Public Property Ota_Nomarxia() As Object Implements IOTA_Params.Ota_Nomarxia
       Get
          If Ota_Nomarxia_IsNull Then
             Return Nothing
@@ -426,12 +426,12 @@ End Class
       End Set
    End Property
    Private f_Ota_Perifereia As Object
-   Public ReadOnly Property Ota_Perifereia_IsNull() As Boolean Implements IOTA_Params.Perifereia_IsNull
+   Public ReadOnly Property Ota_Perifereia_IsNull() As Boolean Implements IOTA_Params.Ota_Perifereia_IsNull
       Get
          Return f_Ota_Perifereia Is Nothing
       End Get
    End Property
-   Public Property Ota_Perifereia() As Object Implements IOTA_Params.Perifereia
+   Public Property Ota_Perifereia() As Object Implements IOTA_Params.Ota_Perifereia
       Get
          If Ota_Perifereia_IsNull Then
             Return Nothing
@@ -444,12 +444,12 @@ End Class
       End Set
    End Property
    Private f_Ota_DD_ID As Object
-   Public ReadOnly Property Ota_DD_ID_IsNull() As Boolean Implements IOTA_Params.DD_ID_IsNull
+   Public ReadOnly Property Ota_DD_ID_IsNull() As Boolean Implements IOTA_Params.Ota_DD_ID_IsNull
       Get
          Return f_Ota_DD_ID Is Nothing
       End Get
    End Property
-   Public Property Ota_DD_ID() As Object Implements IOTA_Params.DD_ID
+   Public Property Ota_DD_ID() As Object Implements IOTA_Params.Ota_DD_ID
       Get
          If Ota_DD_ID_IsNull Then
             Return Nothing
@@ -463,12 +463,12 @@ End Class
       End Set
    End Property
    Private f_Ota_ID As Object
-   Public ReadOnly Property Ota_ID_IsNull() As Boolean Implements IOTA_Params.ID_IsNull
+   Public ReadOnly Property Ota_ID_IsNull() As Boolean Implements IOTA_Params.Ota_ID_IsNull
       Get
          Return f_Ota_ID Is Nothing
       End Get
    End Property
-   Public Property Ota_ID() As Object Implements IOTA_Params.ID
+   Public Property Ota_ID() As Object Implements IOTA_Params.Ota_ID
       Get
          If Ota_ID_IsNull Then
             Return Nothing

@@ -38,4 +38,6 @@ Public Interface IOTA_Params
 	ReadOnly Property OtaDDDescr_IsNull() As Boolean
 	Property OtaDDDescr() As Object
 
+	Function Item(ByVal i As Integer) As String
+	Function Value(ByVal i As Integer) As String
 End Interface

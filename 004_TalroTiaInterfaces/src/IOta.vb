@@ -36,4 +36,6 @@ Public Interface IOta
 	ReadOnly Property NomarxDescr_IsNull() As Boolean
 	Property NomarxDescr() As Object
 
+	Function Item(ByVal i As Integer) As String
+	Function Value(ByVal i As Integer) As String
 End Interface

@@ -26,4 +26,6 @@ Public Interface IReport
 	ReadOnly Property ReportCategory_IsNull() As Boolean
 	Property ReportCategory() As Object
 
+	Function Item(ByVal i As Integer) As String
+	Function Value(ByVal i As Integer) As String
 End Interface

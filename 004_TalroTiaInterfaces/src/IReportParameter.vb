@@ -23,4 +23,6 @@ Public Interface IReportParameter
 	ReadOnly Property Sequence_IsNull() As Boolean
 	Property Sequence() As Object
 
+	Function Item(ByVal i As Integer) As String
+	Function Value(ByVal i As Integer) As String
 End Interface

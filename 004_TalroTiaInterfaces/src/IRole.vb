@@ -16,4 +16,6 @@ Public Interface IRole
 	''' </summary>
 	Property AppText() As Object
 
+	Function Item(ByVal i As Integer) As String
+	Function Value(ByVal i As Integer) As String
 End Interface

@@ -20,4 +20,6 @@ Public Interface IUserRight
 	ReadOnly Property RoleAppID_IsNull() As Boolean
 	Property RoleAppID() As Object
 
+	Function Item(ByVal i As Integer) As String
+	Function Value(ByVal i As Integer) As String
 End Interface

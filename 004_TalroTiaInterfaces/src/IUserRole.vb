@@ -22,4 +22,6 @@ Public Interface IUserRole
 	ReadOnly Property UserFullName_IsNull() As Boolean
 	Property UserFullName() As Object
 
+	Function Item(ByVal i As Integer) As String
+	Function Value(ByVal i As Integer) As String
 End Interface
