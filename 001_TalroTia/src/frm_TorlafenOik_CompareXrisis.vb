@@ -103,10 +103,9 @@ Public Class frm_TorlafenOik_CompareXrisis
                     txt_Num_Anamorf.Num_Text = 0
                 End If
             End If
-            ' The final budget adds the revisions only when both amounts are positive; otherwise
-            ' it is the initial budget alone. Example: 1,000.00 + 150.00 gives 1,150.00, but
-            ' 1,000.00 with -50.00 gives 1,000.00.
-            If Anamorf_Exoda > 0 AndAlso Proypol_Exoda > 0 Then
+            ' The final budget adds the revisions, negative ones too, as the overall view does.
+            ' Example: 1,000.00 with -50.00 gives 950.00.
+            If Proypol_Exoda <> 0 Then
                 txt_Num_Telikos.Num_Text = Math.Round(Proypol_Exoda + Anamorf_Exoda, 2)
             Else
                 'Τελικός προϋπολογισμός εξόδων
@@ -311,7 +310,7 @@ Public Class frm_TorlafenOik_CompareXrisis
                     txt_Num_Anamorf_02.Num_Text = 0
                 End If
             End If
-            If Anamorf_Exoda_02 > 0 AndAlso Proypol_Exoda_02 > 0 Then
+            If Proypol_Exoda_02 <> 0 Then
                 txt_Num_Telikos_02.Num_Text = Math.Round(Proypol_Exoda_02 + Anamorf_Exoda_02, 2)
             Else
                 'Τελικός προϋπολογισμός εξόδων
@@ -453,7 +452,7 @@ Public Class frm_TorlafenOik_CompareXrisis
     Private Sub frm_TorlafenOik_CompareXrisis_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim ds As DataSet
         Try
-            ds = DAL.Globals.GetDataSet("select * from MIS_Xriseis", "TorlafenOik")
+            ds = DAL.Globals.GetDataSet("select * from MIS_Xriseis order by Xrisi desc", "TorlafenOik")
             If ds.Tables.Count > 0 Then
                 If ds.Tables(0).Rows.Count > 0 Then
                     cmb_Xrisis.DataSource = ds.Tables(0)
@@ -474,6 +473,9 @@ Public Class frm_TorlafenOik_CompareXrisis
                         UiGroupBox1.Text = "ΧΡΗΣΗ " & ds.Tables(0).Rows(1).Item("Xrisi")
                         Compute_Pososta()
                     End If
+                    ' With two years or fewer both are already shown, so there is nothing older to
+                    ' move to.
+                    If ds.Tables(0).Rows.Count < 3 Then bt_Prev.Enabled = False
                 Else
                     ' No years exist, so both columns stay empty. If the dataset has no tables at
                     ' all, nothing is shown.

@@ -43,9 +43,9 @@ Public Class frm_TorlafenOik_Graphs_Vevaioseis_PerMonth_01
 
         ' Only "Stacked" changes the scale; the Else branch above draws it as 3D bars.
         If pType = "Stacked" Then
-            Chart1.YAxis.Scale = Scale.Stacked
+            Chart1.YAxis.Scale = dotnetCHARTING.WinForms.Scale.Stacked
         Else
-            Chart1.YAxis.Scale = Scale.Normal
+            Chart1.YAxis.Scale = dotnetCHARTING.WinForms.Scale.Normal
         End If
 
         Chart1.TempDirectory = "temp"

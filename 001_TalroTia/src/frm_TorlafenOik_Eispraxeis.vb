@@ -1,0 +1,88 @@
+''' <summary>
+''' The chosen fiscal year's amounts per month, as usp_MIS_Eispraxeis_PerMonth returns them. The years list is newest
+''' first, so the window opens on the latest year.
+''' </summary>
+Public Class frm_TorlafenOik_Eispraxeis
+
+    Private ds As New DataSet
+
+    Private Sub frm_TorlafenOik_Eispraxeis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            Dim ds_Xrisis As DataSet = DAL.Globals.GetDataSet("select * from MIS_Xriseis order by Xrisi desc", "TorlafenOik")
+            If ds_Xrisis.Tables(0).Rows.Count > 0 Then
+                cmb_Xrisis.DisplayMember = "Xrisi"
+                cmb_Xrisis.DataSource = ds_Xrisis.Tables(0)
+                Populate_Data()
+                AddHandler cmb_Xrisis.SelectedIndexChanged, AddressOf cmb_Xrisis_SelectedIndexChanged
+            Else
+                MessageBox.Show("Αδύνατη ανάκτηση δεδομένων. Δεν υπάρχει Χρήση.")
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & vbCrLf & "[" & ex.Message & "]")
+            Me.Close()
+        End Try
+    End Sub
+
+    Private Sub Populate_Data()
+        Dim conn As SqlClient.SqlConnection = DAL.Globals.GetNewConnection("TorlafenOik")
+        Dim cmd As New SqlClient.SqlCommand("usp_MIS_Eispraxeis_PerMonth", conn)
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            cmd.CommandType = CommandType.StoredProcedure
+            Dim p As New SqlClient.SqlParameter("@Xrisi", SqlDbType.Int) : p.Value = cmb_Xrisis.SelectedItem.Text : cmd.Parameters.Add(p)
+            ds = New DataSet
+            Dim da As New SqlClient.SqlDataAdapter(cmd)
+            da.Fill(ds)
+            GridEX1.DataSource = ds.Tables(0)
+            Me.Cursor = Cursors.Default
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & vbCrLf & "[" & ex.Message & "]")
+        Finally
+            cmd.Dispose()
+            conn.Close()
+            conn.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Joined in Load once the list is bound, so binding does not load a year twice.
+    ''' </summary>
+    Private Sub cmb_Xrisis_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Populate_Data()
+    End Sub
+
+    Private Sub cmb_Xrisis_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmb_Xrisis.KeyPress
+        ' A year can only come from the list.
+        e.Handled = True
+    End Sub
+
+    Private Sub bt_Graph_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_Graph.Click
+        If GridEX1.RowCount < 1 Then Exit Sub
+        Dim f As New frm_TorlafenOik_Graphs_Eispraxeis_PerMonth_01
+        f.Init_Data(ds, cmb_Xrisis.SelectedItem.Text)
+        f.StartPosition = FormStartPosition.CenterParent
+        f.ShowDialog(Me)
+    End Sub
+
+    ''' <summary>
+    ''' The chosen row's month across every fiscal year.
+    ''' </summary>
+    Private Sub bt_Graph_Month_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_Graph_Month.Click
+        If GridEX1.RowCount < 1 Then Exit Sub
+        Dim row As Janus.Windows.GridEX.GridEXRow = GridEX1.GetRow
+        Dim f As New frm_TorlafenOik_Graphs_Eispraxeis_PerMonth_02
+        f.Init_Data(row.Cells("M_Full_Name").Value, CStr(row.Cells("Minas").Value))
+        f.StartPosition = FormStartPosition.CenterParent
+        f.ShowDialog(Me)
+    End Sub
+
+    Private Sub bt_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_Close.Click
+        Me.Close()
+    End Sub
+
+    Private Sub frm_TorlafenOik_Eispraxeis_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+        If e.KeyCode = Keys.Escape Then Me.Close()
+    End Sub
+
+End Class
