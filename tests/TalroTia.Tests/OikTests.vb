@@ -1,0 +1,215 @@
+''' <summary>
+''' The finance module's windows on the SQL Server stand-in. Each test uses its own fiscal years.
+''' </summary>
+Public Class OikTests
+
+    Private Const Key As String = "TorlafenOik"
+
+    Private Shared Sub Year(ByVal xrisi As Integer)
+        TestDb.Ready()
+        TestDb.Exec(Key, "insert into MIS_Xriseis (Xrisi) values (@p0)", xrisi)
+    End Sub
+
+    ''' <summary>Presses a button that opens a modal window of type T, runs check on it, then closes it.</summary>
+    Private Shared Sub WhileModal(Of T As System.Windows.Forms.Form)(ByVal press As Action, ByVal check As Action(Of T))
+        Dim seen As Boolean = False
+        Dim failure As Exception = Nothing
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
+                                       If TypeOf f Is T AndAlso f.Visible Then
+                                           timer.Stop()
+                                           seen = True
+                                           Try
+                                               System.Windows.Forms.Application.DoEvents()
+                                               check(DirectCast(f, T))
+                                           Catch ex As Exception
+                                               failure = ex
+                                           End Try
+                                           f.Close()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        press()
+        timer.Stop()
+        timer.Dispose()
+        If failure IsNot Nothing Then Throw failure
+        Assert.True(seen, GetType(T).Name & " did not open")
+    End Sub
+
+    Private Shared Function FindRow(ByVal grid As Janus.Windows.GridEX.GridEX, ByVal key As String, ByVal value As Object) As Janus.Windows.GridEX.GridEXRow
+        For i As Integer = 0 To grid.RowCount - 1
+            If CStr(grid.GetRow(i).Cells(key).Value) = CStr(value) Then Return grid.GetRow(i)
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function Element(ByVal s As dotnetCHARTING.WinForms.Series, ByVal name As String) As Double
+        Return s.Elements.First(Function(el) el.Name = name).YValue
+    End Function
+
+    <Fact>
+    Public Sub Esoda_Shows_Each_Year_And_Its_Chart()
+        Year(2101)
+        TestDb.Exec(Key, "insert into OikVevaioseis (Xrisi, OikOfeilID, Imerominia, Poso) values (2101, 0, @p0, 1000)", New Date(2101, 2, 1))
+        TestDb.Exec(Key, "insert into OikEispraxeis (Xrisi, OikOfeilID, Imerominia, Poso) values (2101, 0, @p0, 600)", New Date(2101, 3, 1))
+        TestDb.Exec(Key, "insert into OikDiagrafes (Xrisi, OikOfeilID, Imerominia, Poso) values (2101, 0, @p0, 100)", New Date(2101, 4, 1))
+        Using f As New frm_TorlafenOik_Esoda
+            f.Show()
+            System.Windows.Forms.Application.DoEvents()
+            Dim row As Janus.Windows.GridEX.GridEXRow = FindRow(f.GridEX1, "Xrisi", 2101)
+            Assert.Equal(1000D, CDec(row.Cells("SynVevaiotheda").Value))
+            Assert.Equal(600D, CDec(row.Cells("Eispraxtheda").Value))
+            Assert.Equal(100D, CDec(row.Cells("Diagrafeda").Value))
+            Assert.Equal(300D, CDec(row.Cells("EisprakteoYpoloipo").Value))
+            WhileModal(Of frm_TorlafenOik_Graphs_Esoda)(AddressOf f.bt_Graph.PerformClick,
+                Sub(g)
+                    Assert.Equal("Εισπρακτ.Υπόλοιπο", g.Chart1.SeriesCollection(0).Name)
+                    Assert.Equal(300.0, Element(g.Chart1.SeriesCollection(0), "2101"))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Exoda_Shows_Documents_Paid_And_Unpaid_Per_Year()
+        Year(2102)
+        TestDb.Exec(Key, "insert into OikTimologia (Xrisi, OikPromID, Imerominia, Katharo, FPA) values (2102, 0, @p0, 800, 200)", New Date(2102, 1, 10))
+        TestDb.Exec(Key, "insert into OikXEP (Xrisi, OikPromID, ImerominiaEkdosis, Poso, ImerominiaPliromis) values (2102, 0, @p0, 700, @p1)", New Date(2102, 2, 1), New Date(2102, 2, 20))
+        TestDb.Exec(Key, "insert into OikXEP (Xrisi, OikPromID, ImerominiaEkdosis, Poso) values (2102, 0, @p0, 200)", New Date(2102, 3, 1))
+        Using f As New frm_TorlafenOik_Exoda
+            f.Show()
+            System.Windows.Forms.Application.DoEvents()
+            Dim row As Janus.Windows.GridEX.GridEXRow = FindRow(f.GridEX1, "Xrisi", 2102)
+            Assert.Equal(1000D, CDec(row.Cells("ParastatikaDapanon").Value))
+            Assert.Equal(700D, CDec(row.Cells("Plirotheda").Value))
+            Assert.Equal(300D, CDec(row.Cells("AplirotaTim").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Eispraxeis_Shows_A_Year_Per_Month_And_A_Month_Across_Years()
+        Year(2103)
+        Year(2104)
+        TestDb.Exec(Key, "insert into OikEispraxeis (Xrisi, OikOfeilID, Imerominia, Poso) values (2103, 0, @p0, 40)", New Date(2103, 5, 3))
+        TestDb.Exec(Key, "insert into OikEispraxeis (Xrisi, OikOfeilID, Imerominia, Poso) values (2103, 0, @p0, 2)", New Date(2103, 5, 30))
+        TestDb.Exec(Key, "insert into OikEispraxeis (Xrisi, OikOfeilID, Imerominia, Poso) values (2104, 0, @p0, 7)", New Date(2104, 5, 9))
+        Using f As New frm_TorlafenOik_Eispraxeis
+            f.Show()
+            System.Windows.Forms.Application.DoEvents()
+            f.cmb_Xrisis.Text = "2103"
+            System.Windows.Forms.Application.DoEvents()
+            Assert.Equal(12, f.GridEX1.RowCount)
+            Assert.Equal(42D, CDec(f.GridEX1.GetRow(4).Cells("Poso").Value))
+            Assert.Equal(0D, CDec(f.GridEX1.GetRow(5).Cells("Poso").Value))
+            f.GridEX1.Row = 4
+            WhileModal(Of frm_TorlafenOik_Graphs_Eispraxeis_PerMonth_02)(AddressOf f.bt_Graph_Month.PerformClick,
+                Sub(g)
+                    Assert.Equal(42.0, Element(g.Chart1.SeriesCollection(0), "2103"))
+                    Assert.Equal(7.0, Element(g.Chart1.SeriesCollection(0), "2104"))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Vevaioseis_Shows_A_Year_Per_Month_And_Its_Chart()
+        Year(2105)
+        TestDb.Exec(Key, "insert into OikVevaioseis (Xrisi, OikOfeilID, Imerominia, Poso) values (2105, 0, @p0, 55)", New Date(2105, 11, 2))
+        Using f As New frm_TorlafenOik_Vevaioseis
+            f.Show()
+            System.Windows.Forms.Application.DoEvents()
+            f.cmb_Xrisis.Text = "2105"
+            System.Windows.Forms.Application.DoEvents()
+            Assert.Equal(55D, CDec(f.GridEX1.GetRow(10).Cells("Poso").Value))
+            WhileModal(Of frm_TorlafenOik_Graphs_Vevaioseis_PerMonth_01)(AddressOf f.bt_Graph.PerformClick,
+                Sub(g) Assert.Equal(55.0, Element(g.Chart1.SeriesCollection(0), CStr(f.GridEX1.GetRow(10).Cells("M_Short_Name").Value))))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Plirotheda_Counts_Payments_By_Payment_Month()
+        Year(2106)
+        TestDb.Exec(Key, "insert into OikXEP (Xrisi, OikPromID, ImerominiaEkdosis, Poso, ImerominiaPliromis) values (2106, 0, @p0, 90, @p1)", New Date(2106, 1, 5), New Date(2106, 2, 5))
+        TestDb.Exec(Key, "insert into OikXEP (Xrisi, OikPromID, ImerominiaEkdosis, Poso) values (2106, 0, @p0, 30)", New Date(2106, 2, 6))
+        Using f As New frm_TorlafenOik_Plirotheda
+            f.Show()
+            System.Windows.Forms.Application.DoEvents()
+            f.cmb_Xrisis.Text = "2106"
+            System.Windows.Forms.Application.DoEvents()
+            Assert.Equal(0D, CDec(f.GridEX1.GetRow(0).Cells("Poso").Value))
+            Assert.Equal(90D, CDec(f.GridEX1.GetRow(1).Cells("Poso").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Endalmatop_Counts_Payment_Orders_By_Issue_Month()
+        Year(2107)
+        TestDb.Exec(Key, "insert into OikXEP (Xrisi, OikPromID, ImerominiaEkdosis, Poso, ImerominiaPliromis) values (2107, 0, @p0, 90, @p1)", New Date(2107, 1, 5), New Date(2107, 2, 5))
+        TestDb.Exec(Key, "insert into OikXEP (Xrisi, OikPromID, ImerominiaEkdosis, Poso) values (2107, 0, @p0, 30)", New Date(2107, 1, 6))
+        Using f As New frm_TorlafenOik_Endalmatop
+            f.Show()
+            System.Windows.Forms.Application.DoEvents()
+            f.cmb_Xrisis.Text = "2107"
+            System.Windows.Forms.Application.DoEvents()
+            Assert.Equal(120D, CDec(f.GridEX1.GetRow(0).Cells("Poso").Value))
+            Assert.Equal(0D, CDec(f.GridEX1.GetRow(1).Cells("Poso").Value))
+        End Using
+    End Sub
+
+    ''' <summary>A debtor found by name prefix; the same tax number brings in the supplier side.</summary>
+    <Fact>
+    Public Sub Debtor_Card_By_Name_Shows_Both_Sides()
+        Year(2108)
+        TestDb.Exec(Key, "insert into OikOfeil (OikOfeilEponymia, OikOfeilAFM) values (N'ΞΕΝΟΦΩΝΤΟΣ ΑΝΝΑ', '111111111')")
+        Dim ofeil As Integer = CInt(TestDb.Scalar(Key, "select OikOfeilID from OikOfeil where OikOfeilAFM = '111111111'"))
+        TestDb.Exec(Key, "insert into OikProm (OikPromEponymia, OikPromAFM) values (N'ΞΕΝΟΦΩΝΤΟΣ ΑΝΝΑ', '111111111')")
+        Dim prom As Integer = CInt(TestDb.Scalar(Key, "select OikPromID from OikProm where OikPromAFM = '111111111'"))
+        TestDb.Exec(Key, "insert into OikVevaioseis (Xrisi, OikOfeilID, Imerominia, Perigrafi, Poso) values (2108, @p0, @p1, N'Τέλη', 80)", ofeil, New Date(2108, 1, 2))
+        TestDb.Exec(Key, "insert into OikEispraxeis (Xrisi, OikOfeilID, Imerominia, Perigrafi, Poso) values (2108, @p0, @p1, N'Τέλη', 50)", ofeil, New Date(2108, 2, 2))
+        TestDb.Exec(Key, "insert into OikTimologia (Xrisi, OikPromID, Imerominia, Perigrafi, Katharo, FPA) values (2108, @p0, @p1, N'Υλικά', 100, 24)", prom, New Date(2108, 3, 2))
+        Using f As New frm_TorlafenOik_SearchCitizensTransactions
+            f.Show()
+            f.txt_Eponymia.Text = "ΞΕΝΟΦ"
+            f.ubt_Search.PerformClick()
+            System.Windows.Forms.Application.DoEvents()
+            Assert.Equal(1, f.GridEX1.RowCount)
+            f.GridEX1.Row = 0
+            WhileModal(Of frm_TorlafenOik_ViewCitizensTransactions)(AddressOf f.ubt_ViewTransactions.PerformClick,
+                Sub(v)
+                    Assert.Equal("111111111", v.txt_AFM.Text)
+                    Assert.Equal(2, v.GridEX_Ofeil.RowCount)
+                    Assert.Equal("Βεβαίωση", v.GridEX_Ofeil.GetRow(0).Cells("Eidos").Value)
+                    Assert.Equal(50D, CDec(v.GridEX_Ofeil.GetRow(1).Cells("Poso").Value))
+                    Assert.Equal(1, v.GridEX_Prom.RowCount)
+                    Assert.Equal(124D, CDec(v.GridEX_Prom.GetRow(0).Cells("Poso").Value))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Supplier_Card_By_Tax_Number_Shows_Its_Payments()
+        Year(2109)
+        TestDb.Exec(Key, "insert into OikProm (OikPromEponymia, OikPromAFM) values (N'ΟΜΗΡΟΣ ΑΕ', '222222222')")
+        Dim prom As Integer = CInt(TestDb.Scalar(Key, "select OikPromID from OikProm where OikPromAFM = '222222222'"))
+        TestDb.Exec(Key, "insert into OikXEP (Xrisi, OikPromID, ImerominiaEkdosis, Perigrafi, Poso, ImerominiaPliromis) values (2109, @p0, @p1, N'Έργο', 500, @p2)", prom, New Date(2109, 4, 1), New Date(2109, 4, 20))
+        Using f As New frm_TorlafenOik_SearchCitizensTransactions
+            f.Show()
+            f.rdb_Prom.Checked = True
+            f.txt_AFM.Text = "222222222"
+            f.ubt_Search.PerformClick()
+            System.Windows.Forms.Application.DoEvents()
+            Assert.Equal(1, f.GridEX1.RowCount)
+            Assert.Equal("ΟΜΗΡΟΣ ΑΕ", f.GridEX1.GetRow(0).Cells("Eponymia").Value)
+            f.GridEX1.Row = 0
+            WhileModal(Of frm_TorlafenOik_ViewCitizensTransactions)(AddressOf f.ubt_ViewTransactions.PerformClick,
+                Sub(v)
+                    Assert.Equal(0, v.GridEX_Ofeil.RowCount)
+                    Assert.Equal(2, v.GridEX_Prom.RowCount)
+                    Assert.Equal("Ένταλμα", v.GridEX_Prom.GetRow(0).Cells("Eidos").Value)
+                    Assert.Equal("Πληρωμή", v.GridEX_Prom.GetRow(1).Cells("Eidos").Value)
+                End Sub)
+        End Using
+    End Sub
+
+End Class
