@@ -1,4 +1,5 @@
 Imports dotNetCHARTING.WinForms
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frm_TorlafenOik_Graphs_Vevaioseis_PerMonth_01
 	Inherits System.Windows.Forms.Form
 

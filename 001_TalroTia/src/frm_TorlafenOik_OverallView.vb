@@ -39,7 +39,7 @@ Public Class frm_TorlafenOik_OverallView
                 If ds_Xrisis.Tables(0).Rows.Count > 0 Then
                     cmb_Xrisis.DataSource = ds_Xrisis.Tables(0)
                     cmb_Xrisis.DisplayMember = "Xrisi"
-                    Application.DoEvents()
+                    System.Windows.Forms.Application.DoEvents()
                     cmb_Xrisis.Text = ds_Xrisis.Tables(0).Rows(0)("Xrisi")
                     ' Index 0 is the end that bt_Next moves toward, so Next starts disabled on the
                     ' first row.

@@ -10,26 +10,34 @@ Public Class OikTests
         TestDb.Exec(Key, "insert into MIS_Xriseis (Xrisi) values (@p0)", xrisi)
     End Sub
 
-    ''' <summary>Presses a button that opens a modal window of type T, runs check on it, then closes it.</summary>
+    ''' <summary>
+    ''' Presses a button that opens a modal window of type T, runs check on it, then closes it. Any
+    ''' other window (a message box) that opens instead is closed and reported with its texts.
+    ''' </summary>
     Private Shared Sub WhileModal(Of T As System.Windows.Forms.Form)(ByVal press As Action, ByVal check As Action(Of T))
+        Dim before As New List(Of System.Windows.Forms.Form)(System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form))
         Dim seen As Boolean = False
         Dim failure As Exception = Nothing
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
-                                       If TypeOf f Is T AndAlso f.Visible Then
-                                           timer.Stop()
-                                           seen = True
-                                           Try
-                                               System.Windows.Forms.Application.DoEvents()
-                                               check(DirectCast(f, T))
-                                           Catch ex As Exception
-                                               failure = ex
-                                           End Try
-                                           f.Close()
-                                           Exit For
-                                       End If
-                                   Next
+                                   Dim opened As List(Of System.Windows.Forms.Form) = System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).Where(Function(x) Not before.Contains(x)).ToList()
+                                   Dim other As System.Windows.Forms.Form = opened.FirstOrDefault(Function(x) Not TypeOf x Is T)
+                                   Dim wanted As System.Windows.Forms.Form = opened.FirstOrDefault(Function(x) TypeOf x Is T AndAlso x.Visible)
+                                   If other IsNot Nothing Then
+                                       timer.Stop()
+                                       failure = New Exception("unexpected window: " & Texts(other))
+                                       other.Close()
+                                       If wanted IsNot Nothing Then wanted.Close()
+                                   ElseIf wanted IsNot Nothing Then
+                                       timer.Stop()
+                                       seen = True
+                                       Try
+                                           check(DirectCast(wanted, T))
+                                       Catch ex As Exception
+                                           failure = ex
+                                       End Try
+                                       wanted.Close()
+                                   End If
                                End Sub
         timer.Start()
         press()
@@ -38,6 +46,14 @@ Public Class OikTests
         If failure IsNot Nothing Then Throw failure
         Assert.True(seen, GetType(T).Name & " did not open")
     End Sub
+
+    Private Shared Function Texts(ByVal c As System.Windows.Forms.Control) As String
+        Dim s As String = c.Text
+        For Each child As System.Windows.Forms.Control In c.Controls
+            s &= " | " & Texts(child)
+        Next
+        Return s
+    End Function
 
     Private Shared Function FindRow(ByVal grid As Janus.Windows.GridEX.GridEX, ByVal key As String, ByVal value As Object) As Janus.Windows.GridEX.GridEXRow
         For i As Integer = 0 To grid.RowCount - 1
@@ -209,6 +225,82 @@ Public Class OikTests
                     Assert.Equal("Ένταλμα", v.GridEX_Prom.GetRow(0).Cells("Eidos").Value)
                     Assert.Equal("Πληρωμή", v.GridEX_Prom.GetRow(1).Cells("Eidos").Value)
                 End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OverallView_Shows_A_Years_Figures_And_Percents()
+        Year(2110)
+        TestDb.Exec(Key, "insert into OikProypExoda (Xrisi, ArxikiPistosi) values (2110, 600), (2110, 400)")
+        TestDb.Exec(Key, "insert into OikAnamorfoseis (Xrisi, Poso) values (2110, -50)")
+        TestDb.Exec(Key, "insert into OikVevaioseis (Xrisi, OikOfeilID, Imerominia, Poso) values (2110, 0, @p0, 200)", New Date(2110, 1, 1))
+        TestDb.Exec(Key, "insert into OikDiagrafes (Xrisi, OikOfeilID, Imerominia, Poso) values (2110, 0, @p0, 10)", New Date(2110, 1, 1))
+        TestDb.Exec(Key, "insert into OikEispraxeis (Xrisi, OikOfeilID, Imerominia, Poso) values (2110, 0, @p0, 150)", New Date(2110, 1, 1))
+        TestDb.Exec(Key, "insert into OikTimologia (Xrisi, OikPromID, Imerominia, Katharo, FPA) values (2110, 0, @p0, 80, 20)", New Date(2110, 1, 1))
+        TestDb.Exec(Key, "insert into OikXEP (Xrisi, OikPromID, ImerominiaEkdosis, Poso, ImerominiaPliromis) values (2110, 0, @p0, 60, @p0)", New Date(2110, 1, 1))
+        TestDb.Exec(Key, "insert into OikXEP (Xrisi, OikPromID, ImerominiaEkdosis, Poso) values (2110, 0, @p0, 20)", New Date(2110, 1, 1))
+        Using f As New frm_TorlafenOik_OverallView
+            f.Show()
+            System.Windows.Forms.Application.DoEvents()
+            f.cmb_Xrisis.Text = "2110"
+            System.Windows.Forms.Application.DoEvents()
+            Assert.Equal(1000D, CDec(f.txt_Num_Arxikos.Num_Text))
+            Assert.Equal(950D, CDec(f.txt_Num_Telikos.Num_Text))
+            Assert.Equal("-5%", f.lbl_Pososto_Anamorf.Text)
+            Assert.Equal(System.Drawing.Color.Red, f.lbl_Pososto_Anamorf.ForeColor)
+            Assert.Equal("5%", f.lbl_Pososto_Diagrafeda.Text)
+            Assert.Equal(40D, CDec(f.txt_Num_EisprakYpoloipo.Num_Text))
+            Assert.Equal("20%", f.lbl_Pososto_EisprakteoYpol.Text)
+            Assert.Equal(100D, CDec(f.txt_Num_ParastatDapanon.Num_Text))
+            Assert.Equal("80%", f.lbl_Pososto_Endalmatopii.Text)
+            Assert.Equal("75%", f.lbl_Pososto_Plirotheda.Text)
+            Assert.Equal(40D, CDec(f.txt_Num_AplirotaTimolog.Num_Text))
+            Assert.Equal("40%", f.lbl_Pososto_AplirotaTim.Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Only two years exist: the newer goes right, the older left, a negative revision lowers the
+    ''' final budget, and there is no older pair for Prev to move to.
+    ''' </summary>
+    <Fact>
+    Public Sub CompareXrisis_Sets_Two_Years_Side_By_Side()
+        TestDb.Ready()
+        TestDb.Exec(Key, "delete from MIS_Xriseis")
+        Year(2198)
+        Year(2199)
+        TestDb.Exec(Key, "insert into OikProypExoda (Xrisi, ArxikiPistosi) values (2198, 1000), (2199, 1000)")
+        TestDb.Exec(Key, "insert into OikAnamorfoseis (Xrisi, Poso) values (2198, -50), (2199, 90)")
+        Using f As New frm_TorlafenOik_CompareXrisis
+            f.Show()
+            System.Windows.Forms.Application.DoEvents()
+            Assert.Equal("ΧΡΗΣΗ 2198", f.UiGroupBox1.Text)
+            Assert.Equal("ΧΡΗΣΗ 2199", f.UiGroupBox5.Text)
+            Assert.Equal(950D, CDec(f.txt_Num_Telikos.Num_Text))
+            Assert.Equal(1090D, CDec(f.txt_Num_Telikos_02.Num_Text))
+            Assert.Equal("15%", f.lbl_Telikos.Text)
+            Assert.False(f.bt_Prev.Enabled)
+            Assert.False(f.bt_Next.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Hub_Button_Shows_Only_A_Notice_In_Demo_Mode()
+        Year(2111)
+        Using main As New System.Windows.Forms.Form With {.IsMdiContainer = True}
+            main.Show()
+            Dim hub As New frm_TorlafenOik With {.MdiParent = main}
+            hub.Show()
+            Try
+                Globals.Mode_Demo = True
+                WhileModal(Of System.Windows.Forms.Form)(AddressOf hub.bt_Vevaioseis.PerformClick, Sub(m) Return)
+                Assert.Empty(main.MdiChildren.OfType(Of frm_TorlafenOik_Vevaioseis))
+            Finally
+                Globals.Mode_Demo = False
+            End Try
+            hub.bt_Vevaioseis.PerformClick()
+            System.Windows.Forms.Application.DoEvents()
+            Assert.Single(main.MdiChildren.OfType(Of frm_TorlafenOik_Vevaioseis))
         End Using
     End Sub
 
