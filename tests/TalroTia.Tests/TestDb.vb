@@ -32,11 +32,25 @@ Public Module TestDb
                     Next
                 Next
                 server.Start()
+                ' Under the test host the program's "exe folder" (Application.StartupPath) is the
+                ' host's: give it the files the build puts beside TalroTia.exe.
+                For Each folder As String In New String() {"Help", "Scripts", "news"}
+                    CopyFolder(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, folder), Path.Combine(Application.StartupPath, folder))
+                Next
+                Directory.CreateDirectory(Path.Combine(Application.StartupPath, "1032"))
             End If
             For Each key As String In New String() {"TalroTia", "Torlafen_Gardetro", "Protocol", "TorlafenOik", "TorlafenOTA", "Fleet_Manage", "Kliseis"}
                 Globals.App_ConStrings(key) = ConString(key)
             Next
         End SyncLock
+    End Sub
+
+    Private Sub CopyFolder(src As String, dest As String)
+        For Each f As String In Directory.GetFiles(src, "*", SearchOption.AllDirectories)
+            Dim target As String = Path.Combine(dest, f.Substring(src.Length + 1))
+            Directory.CreateDirectory(Path.GetDirectoryName(target))
+            File.Copy(f, target, True)
+        Next
     End Sub
 
     Public Function ConString(key As String) As String
