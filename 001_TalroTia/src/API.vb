@@ -16,6 +16,16 @@ Public Class API
         tagPrint = 9
         tagSearch = 10
         tagHelp = 11
+        ' Names the edit windows test, joined to what TorlafenEditToolbar raises: Close closes,
+        ' Search closes and sends F8, which brings the search window back to its criteria tab.
+        tagExit = tagClose
+        tagCancel = tagClose
+        tagCopy = tagSearch
+        tagInsertBetween = tagSearch
+        tagNextRecord = tagSearch
+        tagCloseWindow = tagSearch
+        ' No toolbar button raises this one.
+        tagRefresh = 12
     End Enum
     Public Shared ConnectionMode As String = "DATABASE"
     Public Shared Sub FillFields()

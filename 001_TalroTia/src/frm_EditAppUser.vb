@@ -188,7 +188,7 @@ Public Class frm_EditAppUser
         If a <> Windows.Forms.DialogResult.Yes Then Exit Sub
 
         Try
-            TalroTia.DAL.Provide_Data.DeleteSqlAppUser(txt_UserID.Text, Nothing, Nothing)
+            TalroTia.DAL.Provide_Data.DeleteSqlAppUserTrans(txt_UserID.Text)
             ChangesMade = True
             Close()
         Catch ex As Exception

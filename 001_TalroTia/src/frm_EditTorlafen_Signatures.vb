@@ -323,6 +323,16 @@ Public Class frm_EditTorlafen_Signatures
 
 #Region " Display Record... "
 
+    Private Sub Read_Actions()
+        Toolbar1.NewEnabled = API.HasAction(SELECTED_APPLICATION.NEW_ROW)
+        Toolbar1.EditEnabled = API.HasAction(SELECTED_APPLICATION.EDIT_ROW)
+        Toolbar1.DeleteEnabled = API.HasAction(SELECTED_APPLICATION.DELETE)
+    End Sub
+
+    Private Sub txt_Title_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_Title.TextChanged, txt_S_Text.TextChanged, chk_Def.CheckedChanged
+        Changed = True
+    End Sub
+
     Private Sub ShowRec()
         If IDs Is Nothing Then
             Toolbar1.TotalRec = 0

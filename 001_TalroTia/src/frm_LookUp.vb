@@ -58,6 +58,7 @@ Public Class frm_LookUp
     Public Sub Search()
         Select Case ObjectName
             Case "Signatures"
+                GridEX1.DataSource = Load_Data.LoadAllTorlafen_SignaturesFromDb("", txt_Filter.Text, -1).ToArray
         End Select
         If GridEX1.RowCount > 0 Then
             Try
@@ -114,6 +115,7 @@ Public Class frm_LookUp
         Select Case Obj
             Case "Signatures"
                 Actv = New frm_EditTorlafen_Signatures()
+                Actv.InitData(-1)
                 ' The current filter text becomes the new record's title.
                 Actv.txt_Title.Text = txt_Filter.Text
                 Actv.ShowDialog()

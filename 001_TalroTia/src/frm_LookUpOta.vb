@@ -49,16 +49,16 @@ Public Class frm_LookUpOta
 
     ''' <summary>
     ''' Prepares the dialog before it is shown. The prefecture list is filled first so the combo is
-    ''' bound and cleared. The initial search runs only when a name was passed, and it runs before
-    ''' the prefecture text is set, so it passes an empty prefecture id.
+    ''' bound, then the prefecture passed in is chosen. The initial search runs only when a name was
+    ''' passed, filtered by that prefecture.
     ''' </summary>
     Public Sub Init(ByVal sOtaID As String, ByVal sOtaDescr As String, ByVal sNomosDescr As String)
         Me.txt_OtaName.Text = sOtaDescr
         Me.FillNomos()
+        Me.cmb_Nomos.Text = sNomosDescr
         If txt_OtaName.Text <> "" Then
             Me.Search()
         End If
-        Me.cmb_Nomos.Text = sNomosDescr
     End Sub
 
     Private Sub Search()
@@ -156,7 +156,7 @@ Public Class frm_LookUpOta
     ''' <summary>
     ''' Activated fires each time the form regains focus, and the flag limits this reload to the
     ''' first activation. It runs only when Init already filled the grid, and it reloads by name
-    ''' alone with an empty prefecture id.
+    ''' and prefecture.
     ''' </summary>
     Private Sub frm_LookUpOta_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         If HasBeenActivated Then
@@ -164,11 +164,9 @@ Public Class frm_LookUpOta
         End If
         HasBeenActivated = True
 
-        Dim arOtas() As Objects.Ota
         If GridEX1.RowCount > 0 Then
             Me.GridEX1.Focus()
-            arOtas = Load_Data.LoadAllOtaFromDb("", "", txt_OtaName.Text, "", "", "", "", "", -1).ToArray
-            GridEX1.DataSource = arOtas
+            Me.Search()
             GridEX1.Row = GridEX1.GetRow.Position
         End If
     End Sub

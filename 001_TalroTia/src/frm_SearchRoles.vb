@@ -89,8 +89,8 @@ Public Class frm_SearchRoles
     End Sub
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
-        tbt_Card.Enabled = (TabControl1.SelectedIndex = 1)
-        tbt_Edit.Enabled = (TabControl1.SelectedIndex = 1)
+        ToolBarButton3.Enabled = (TabControl1.SelectedIndex = 1)
+        ToolBarButton2.Enabled = (TabControl1.SelectedIndex = 1)
     End Sub
 
     Private Sub bt_Clear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_Clear.Click

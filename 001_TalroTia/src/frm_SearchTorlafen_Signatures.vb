@@ -115,8 +115,8 @@ Public Class frm_SearchTorlafen_Signatures
         Me.TabControl1.SelectedIndex = 1
     End Sub
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
-        Me.tbt_Card.Enabled = (TabControl1.SelectedIndex = 1)
-        Me.tbt_Edit.Enabled = (TabControl1.SelectedIndex = 1)
+        Me.ToolBarButton3.Enabled = (TabControl1.SelectedIndex = 1)
+        Me.ToolBarButton2.Enabled = (TabControl1.SelectedIndex = 1)
     End Sub
 
     Private Sub bt_Clear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_Clear.Click
@@ -223,3 +223,12 @@ Public Class frm_SearchTorlafen_Signatures
 #End Region
 
 End Class
+
+''' <summary>
+''' The Torlafen_Action IDs the signature windows check with API.HasAction.
+''' </summary>
+Public Enum SELECTED_APPLICATION
+    NEW_ROW = 1
+    EDIT_ROW = 2
+    DELETE = 3
+End Enum

@@ -740,6 +740,10 @@ Public Class Provide_Data
         Dim prmUserNameNT As New SqlParameter("@UserNameNT", SqlDbType.NVarChar, 50)
         prmUserNameNT.Value = "" & e.UserNameNT
         cmdToExecute.Parameters.Add(prmUserNameNT)
+        ' AppUser holds no directorate, view or employee values, so those columns are written empty.
+        For Each prmName As String In New String() {"@User_DieythID", "@ViewRecs_Dieyth", "@User_A_ID", "@User_Empl_ID"}
+            cmdToExecute.Parameters.Add(prmName, SqlDbType.Decimal).Value = DBNull.Value
+        Next
 
         Try
             cmdToExecute.ExecuteNonQuery()
@@ -789,6 +793,10 @@ Public Class Provide_Data
         Dim prmUserNameNT As New SqlParameter("@UserNameNT", SqlDbType.NVarChar, 50)
         prmUserNameNT.Value = "" & e.UserNameNT
         cmdToExecute.Parameters.Add(prmUserNameNT)
+        ' AppUser holds no directorate, view or employee values, so those columns are written empty.
+        For Each prmName As String In New String() {"@User_DieythID", "@ViewRecs_Dieyth", "@User_A_ID", "@User_Empl_ID"}
+            cmdToExecute.Parameters.Add(prmName, SqlDbType.Decimal).Value = DBNull.Value
+        Next
 
         ' UserID selects the row and is not itself updated.
         Dim prmUserID As New SqlParameter("@UserID", SqlDbType.Decimal)
