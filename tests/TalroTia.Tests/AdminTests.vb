@@ -170,6 +170,14 @@ Public Class AdminTests
         Dim copyID As Integer = CInt(ed.txt_RoleID.Text)
         Assert.NotEqual(id, copyID)
         Assert.Equal(2, Count("SELECT COUNT(*) FROM Torlafen_UserRight WHERE RoleID = @p0", copyID))
+        Dim s As New frm_SearchRoles
+        s.Show()
+        Application.DoEvents()
+        s.TabControl1.SelectedIndex = 0
+        s.txt_Name.Text = "Αντίγραφο : Γραμ"
+        Click(s.bt_Search)
+        Assert.Equal(1, s.GridEX1.RowCount)
+        s.Close()
 
         Answer(DialogResult.Yes)
         Click(ed.Toolbar1.bt_Delete)
