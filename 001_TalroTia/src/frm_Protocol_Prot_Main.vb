@@ -189,7 +189,6 @@ Public Class frm_Protocol_Prot_Main
                 If b_changed = True Then
                     System.IO.File.Delete(Application.StartupPath & "\1032\" & Globals.UserName & "_Protocol_Prot_Main.gxl")
                 Else
-                    System.IO.Directory.CreateDirectory(Application.StartupPath & "\1032")
                     myStream = System.IO.File.Create(Application.StartupPath & "\1032\" & Globals.UserName & "_Protocol_Prot_Main.gxl")
                     GridEX1.SaveLayoutFile(myStream)
                     myStream.Flush()
