@@ -37,8 +37,10 @@ Public Class frm_TorlafenOik_OverallView
 
             If ds_Xrisis.Tables.Count > 0 Then
                 If ds_Xrisis.Tables(0).Rows.Count > 0 Then
-                    cmb_Xrisis.DataSource = ds_Xrisis.Tables(0)
+                    ' The display member goes first: binding already selects row 0, and the year
+                    ' handler reads the selected item's text.
                     cmb_Xrisis.DisplayMember = "Xrisi"
+                    cmb_Xrisis.DataSource = ds_Xrisis.Tables(0)
                     System.Windows.Forms.Application.DoEvents()
                     cmb_Xrisis.Text = ds_Xrisis.Tables(0).Rows(0)("Xrisi")
                     ' Index 0 is the end that bt_Next moves toward, so Next starts disabled on the
