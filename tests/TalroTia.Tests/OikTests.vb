@@ -24,15 +24,13 @@ Public Class OikTests
                                    Dim other As System.Windows.Forms.Form = opened.FirstOrDefault(Function(x) Not TypeOf x Is T)
                                    Dim wanted As System.Windows.Forms.Form = opened.FirstOrDefault(Function(x) TypeOf x Is T AndAlso x.Visible)
                                    If other IsNot Nothing Then
-                                       timer.Stop()
-                                       failure = New Exception("unexpected window: " & Texts(other))
+                                       If failure Is Nothing Then failure = New Exception("unexpected window: " & Texts(other))
                                        other.Close()
-                                       If wanted IsNot Nothing Then wanted.Close()
                                    ElseIf wanted IsNot Nothing Then
                                        timer.Stop()
                                        seen = True
                                        Try
-                                           check(DirectCast(wanted, T))
+                                           If failure Is Nothing Then check(DirectCast(wanted, T))
                                        Catch ex As Exception
                                            failure = ex
                                        End Try
@@ -176,6 +174,10 @@ Public Class OikTests
     ''' <summary>A debtor found by name prefix; the same tax number brings in the supplier side.</summary>
     <Fact>
     Public Sub Debtor_Card_By_Name_Shows_Both_Sides()
+        TestDb.Ready()
+        ' Only this test's year: the stand-in gives a computed column of an empty result the int
+        ' type, so a year without rows filled first would break the rows appended after it.
+        TestDb.Exec(Key, "delete from MIS_Xriseis")
         Year(2108)
         TestDb.Exec(Key, "insert into OikOfeil (OikOfeilEponymia, OikOfeilAFM) values (N'ΞΕΝΟΦΩΝΤΟΣ ΑΝΝΑ', '111111111')")
         Dim ofeil As Integer = CInt(TestDb.Scalar(Key, "select OikOfeilID from OikOfeil where OikOfeilAFM = '111111111'"))
@@ -205,6 +207,10 @@ Public Class OikTests
 
     <Fact>
     Public Sub Supplier_Card_By_Tax_Number_Shows_Its_Payments()
+        TestDb.Ready()
+        ' Only this test's year: the stand-in gives a computed column of an empty result the int
+        ' type, so a year without rows filled first would break the rows appended after it.
+        TestDb.Exec(Key, "delete from MIS_Xriseis")
         Year(2109)
         TestDb.Exec(Key, "insert into OikProm (OikPromEponymia, OikPromAFM) values (N'ΟΜΗΡΟΣ ΑΕ', '222222222')")
         Dim prom As Integer = CInt(TestDb.Scalar(Key, "select OikPromID from OikProm where OikPromAFM = '222222222'"))
