@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class frm_Torlafen_Gardetro_FIRST
+Partial Class frm_Torlafen_Gardetro
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.

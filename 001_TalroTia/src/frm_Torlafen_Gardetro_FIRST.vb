@@ -1,4 +1,4 @@
-Public Class frm_Torlafen_Gardetro_FIRST
+Public Class frm_Torlafen_Gardetro
 
     Private Sub bt_CleanFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_CleanFilter.Click
         Me.Day_C.Text = CStr(Nothing)
@@ -28,6 +28,27 @@ Public Class frm_Torlafen_Gardetro_FIRST
             MessageBox.Show("Πρόβλημα ανάκτησης δεδομένων" & vbCrLf & "[" & myEX.Message & "]", "Γεννήσεις...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Me.Cursor = Cursors.Default
+    End Sub
+
+
+    Private Sub bt_Open_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UiButton1.Click, bt_Death.Click, bt_Wed.Click
+        Dim frm As Form
+        If sender Is bt_Death Then
+            frm = New frm_Torlafen_Gardetro_Death
+        ElseIf sender Is bt_Wed Then
+            frm = New frm_Torlafen_Gardetro_Wed
+        Else
+            frm = New frm_Torlafen_Gardetro_Gen
+        End If
+
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            frm.MdiParent = Me.MdiParent
+            frm.Show()
+            Me.Cursor = Cursors.Default
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
 
