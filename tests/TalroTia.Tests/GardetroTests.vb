@@ -4,25 +4,17 @@
 ''' </summary>
 Public Class GardetroTests
 
-    Private Shared Function Ctl(Of T As System.Windows.Forms.Control)(ByVal f As System.Windows.Forms.Control, ByVal name As String) As T
-        Return CType(f.Controls.Find(name, True)(0), T)
-    End Function
-
-    Private Shared Function Grid(ByVal f As System.Windows.Forms.Form) As Janus.Windows.GridEX.GridEX
-        Return Ctl(Of Janus.Windows.GridEX.GridEX)(f, "GridEX1")
-    End Function
-
-    Private Shared Sub Press(ByVal f As System.Windows.Forms.Form, ByVal button As String)
-        Ctl(Of Janus.Windows.EditControls.UIButton)(f, button).PerformClick()
-        System.Windows.Forms.Application.DoEvents()
+    Private Shared Sub Press(ByVal button As Janus.Windows.EditControls.UIButton)
+        button.PerformClick()
+        Application.DoEvents()
     End Sub
 
     ''' <summary>Presses a button that opens a window with ShowDialog; returns that window after its Load (closed again).</summary>
-    Private Shared Function Dialog(Of T As System.Windows.Forms.Form)(ByVal f As System.Windows.Forms.Form, ByVal button As String) As T
+    Private Shared Function Dialog(Of T As Form)(ByVal button As Janus.Windows.EditControls.UIButton) As T
         Dim found As T = Nothing
-        Dim tm As New System.Windows.Forms.Timer With {.Interval = 50}
+        Dim tm As New Timer With {.Interval = 50}
         AddHandler tm.Tick, Sub()
-                                For Each o As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
+                                For Each o As Form In Application.OpenForms
                                     If TypeOf o Is T Then
                                         tm.Stop()
                                         found = CType(o, T)
@@ -32,19 +24,19 @@ Public Class GardetroTests
                                 Next
                             End Sub
         tm.Start()
-        Press(f, button)
+        Press(button)
         tm.Stop()
         Return found
     End Function
 
     ''' <summary>Opens the hub, presses one of its buttons and returns the yearly window it opened.</summary>
-    Private Shared Function Yearly(Of T As System.Windows.Forms.Form)(ByVal button As String) As T
+    Private Shared Function Yearly(Of T As Form)(ByVal button As Func(Of frm_Torlafen_Gardetro, Janus.Windows.EditControls.UIButton)) As T
         TestDb.Ready()
         Dim hub As New frm_Torlafen_Gardetro
         hub.Show()
-        System.Windows.Forms.Application.DoEvents()
-        Press(hub, button)
-        Dim f As T = System.Windows.Forms.Application.OpenForms.OfType(Of T)().First()
+        Application.DoEvents()
+        Press(button(hub))
+        Dim f As T = Application.OpenForms.OfType(Of T)().First()
         hub.Close()
         Return f
     End Function
@@ -74,15 +66,15 @@ Public Class GardetroTests
 
         Dim hub As New frm_Torlafen_Gardetro
         hub.Show()
-        System.Windows.Forms.Application.DoEvents()
-        Ctl(Of Janus.Windows.GridEX.EditControls.IntegerUpDown)(hub, "Year_C").Text = "1901"
-        Press(hub, "bt_Gen")
-        Dim g As Janus.Windows.GridEX.GridEX = Grid(hub)
-        hub.Close()
+        Application.DoEvents()
+        hub.Year_C.Text = "1901"
+        Press(hub.bt_Gen)
+        Dim g As Janus.Windows.GridEX.GridEX = hub.GridEX1
 
         Assert.Equal(2, g.RowCount)
         Assert.Equal(2, CInt(RowOf(g, "Child_Sex", "Α").Cells("cnt").Value))
         Assert.Equal(1, CInt(RowOf(g, "Child_Sex", "Θ").Cells("cnt").Value))
+        hub.Close()
     End Sub
 
     <Fact>
@@ -93,8 +85,8 @@ Public Class GardetroTests
         Gen(1951, #5/1/1951#, "Α", 4)
         Gen(1951, #6/1/1951#, "Θ", 2)
 
-        Dim f As frm_Torlafen_Gardetro_Gen = Yearly(Of frm_Torlafen_Gardetro_Gen)("UiButton1")
-        Dim r As Janus.Windows.GridEX.GridEXRow = RowOf(Grid(f), "Etos", 1951)
+        Dim f As frm_Torlafen_Gardetro_Gen = Yearly(Of frm_Torlafen_Gardetro_Gen)(Function(h) h.UiButton1)
+        Dim r As Janus.Windows.GridEX.GridEXRow = RowOf(f.GridEX1, "Etos", 1951)
         f.Close()
 
         Assert.Equal(4, CInt(r.Cells("Male").Value))
@@ -112,8 +104,8 @@ Public Class GardetroTests
             Next
         Next
 
-        Dim f As frm_Torlafen_Gardetro_Death = Yearly(Of frm_Torlafen_Gardetro_Death)("bt_Death")
-        Dim r As Janus.Windows.GridEX.GridEXRow = RowOf(Grid(f), "Etos", 1961)
+        Dim f As frm_Torlafen_Gardetro_Death = Yearly(Of frm_Torlafen_Gardetro_Death)(Function(h) h.bt_Death)
+        Dim r As Janus.Windows.GridEX.GridEXRow = RowOf(f.GridEX1, "Etos", 1961)
         f.Close()
 
         Assert.Equal(1, CInt(r.Cells("Male").Value))
@@ -129,8 +121,8 @@ Public Class GardetroTests
             TestDb.Exec("Torlafen_Gardetro", "INSERT INTO Gardetro_Wed (ID_Etos, Wed_Date, Wed_Type) VALUES (@p0, @p1, @p2)", w(0), New Date(w(0), 9, 1), w(1))
         Next
 
-        Dim f As frm_Torlafen_Gardetro_Wed = Yearly(Of frm_Torlafen_Gardetro_Wed)("bt_Wed")
-        Dim r As Janus.Windows.GridEX.GridEXRow = RowOf(Grid(f), "Etos", 1971)
+        Dim f As frm_Torlafen_Gardetro_Wed = Yearly(Of frm_Torlafen_Gardetro_Wed)(Function(h) h.bt_Wed)
+        Dim r As Janus.Windows.GridEX.GridEXRow = RowOf(f.GridEX1, "Etos", 1971)
         f.Close()
 
         Assert.Equal(2, CInt(r.Cells("Thr").Value))
@@ -146,11 +138,11 @@ Public Class GardetroTests
         Gen(2090, #1/20/2090#, "Θ", 1)
         Gen(2090, #3/2/2090#, "Α", 1)
 
-        Dim f As frm_Torlafen_Gardetro_Gen = Yearly(Of frm_Torlafen_Gardetro_Gen)("UiButton1")
-        RowOf(Grid(f), "Etos", 2090)
-        Dim m As frm_Torlafen_Gardetro_Gen_PerMonth = Dialog(Of frm_Torlafen_Gardetro_Gen_PerMonth)(f, "bt_Etos_Detailed")
+        Dim f As frm_Torlafen_Gardetro_Gen = Yearly(Of frm_Torlafen_Gardetro_Gen)(Function(h) h.UiButton1)
+        RowOf(f.GridEX1, "Etos", 2090)
+        Dim m As frm_Torlafen_Gardetro_Gen_PerMonth = Dialog(Of frm_Torlafen_Gardetro_Gen_PerMonth)(f.bt_Etos_Detailed)
         f.Close()
-        Dim g As Janus.Windows.GridEX.GridEX = Grid(m)
+        Dim g As Janus.Windows.GridEX.GridEX = m.GridEX1
 
         Assert.Equal(2, g.RowCount)
         Assert.Equal("Ιαν", CStr(g.GetRow(0).Cells("M_Short_Name").Value))
@@ -159,7 +151,7 @@ Public Class GardetroTests
         Assert.Equal(1, CInt(g.GetRow(1).Cells("male").Value))
         Assert.Equal(0, CInt(g.GetRow(1).Cells("female").Value))
         Assert.Contains("2090", m.Text)
-        Assert.EndsWith(" 3", Ctl(Of System.Windows.Forms.Label)(m, "Label1").Text)
+        Assert.EndsWith(" 3", m.Label1.Text)
     End Sub
 
     <Fact>
@@ -169,11 +161,11 @@ Public Class GardetroTests
             TestDb.Exec("Torlafen_Gardetro", "INSERT INTO Gardetro_Death (ID_Etos, Death_Date, Sex) VALUES (2090, @p0, @p1)", d, If(d.Day = 9, "Θ", "Α"))
         Next
 
-        Dim f As frm_Torlafen_Gardetro_Death = Yearly(Of frm_Torlafen_Gardetro_Death)("bt_Death")
-        RowOf(Grid(f), "Etos", 2090)
-        Dim m As frm_Torlafen_Gardetro_Death_PerMonth = Dialog(Of frm_Torlafen_Gardetro_Death_PerMonth)(f, "bt_Etos_Detailed")
+        Dim f As frm_Torlafen_Gardetro_Death = Yearly(Of frm_Torlafen_Gardetro_Death)(Function(h) h.bt_Death)
+        RowOf(f.GridEX1, "Etos", 2090)
+        Dim m As frm_Torlafen_Gardetro_Death_PerMonth = Dialog(Of frm_Torlafen_Gardetro_Death_PerMonth)(f.bt_Etos_Detailed)
         f.Close()
-        Dim g As Janus.Windows.GridEX.GridEX = Grid(m)
+        Dim g As Janus.Windows.GridEX.GridEX = m.GridEX1
 
         Assert.Equal(2, g.RowCount)
         Assert.Equal("Φεβ", CStr(g.GetRow(0).Cells("M_Short_Name").Value))
@@ -189,11 +181,11 @@ Public Class GardetroTests
             TestDb.Exec("Torlafen_Gardetro", "INSERT INTO Gardetro_Wed (ID_Etos, Wed_Date, Wed_Type) VALUES (2090, @p0, @p1)", w(0), w(1))
         Next
 
-        Dim f As frm_Torlafen_Gardetro_Wed = Yearly(Of frm_Torlafen_Gardetro_Wed)("bt_Wed")
-        RowOf(Grid(f), "Etos", 2090)
-        Dim m As frm_Torlafen_Gardetro_Wed_PerMonth = Dialog(Of frm_Torlafen_Gardetro_Wed_PerMonth)(f, "bt_Etos_Detailed")
+        Dim f As frm_Torlafen_Gardetro_Wed = Yearly(Of frm_Torlafen_Gardetro_Wed)(Function(h) h.bt_Wed)
+        RowOf(f.GridEX1, "Etos", 2090)
+        Dim m As frm_Torlafen_Gardetro_Wed_PerMonth = Dialog(Of frm_Torlafen_Gardetro_Wed_PerMonth)(f.bt_Etos_Detailed)
         f.Close()
-        Dim g As Janus.Windows.GridEX.GridEX = Grid(m)
+        Dim g As Janus.Windows.GridEX.GridEX = m.GridEX1
 
         Assert.Equal(2, g.RowCount)
         Assert.Equal("Ιουν", CStr(g.GetRow(0).Cells("M_Short_Name").Value))
@@ -209,11 +201,11 @@ Public Class GardetroTests
         Gen(2079, #1/1/2079#, "Α", 1)
         Gen(2080, #1/1/2080#, "Θ", 3)
 
-        Dim f As frm_Torlafen_Gardetro_Gen = Yearly(Of frm_Torlafen_Gardetro_Gen)("UiButton1")
-        Dim c As frm_Torlafen_Gardetro_Graphs_Gen = Dialog(Of frm_Torlafen_Gardetro_Graphs_Gen)(f, "bt_Stacked")
+        Dim f As frm_Torlafen_Gardetro_Gen = Yearly(Of frm_Torlafen_Gardetro_Gen)(Function(h) h.UiButton1)
+        Dim c As frm_Torlafen_Gardetro_Graphs_Gen = Dialog(Of frm_Torlafen_Gardetro_Graphs_Gen)(f.bt_Stacked)
         f.Close()
-        Dim names As List(Of String) = Ctl(Of dotnetCHARTING.WinForms.Chart)(c, "Chart1").SeriesCollection(0).Elements.Select(Function(el) el.Name).ToList()
-        Dim e2080 = Ctl(Of dotnetCHARTING.WinForms.Chart)(c, "Chart1").SeriesCollection(0).Elements(names.IndexOf("2080"))
+        Dim names As List(Of String) = c.Chart1.SeriesCollection(0).Elements.Select(Function(el) el.Name).ToList()
+        Dim e2080 = c.Chart1.SeriesCollection(0).Elements(names.IndexOf("2080"))
 
         Assert.Equal(3, e2080.YValue)
         Assert.True(names.IndexOf("2079") < names.IndexOf("2080"))
