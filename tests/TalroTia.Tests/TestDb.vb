@@ -37,6 +37,8 @@ Public Module TestDb
                 For Each folder As String In New String() {"Help", "Scripts", "news"}
                     CopyFolder(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, folder), Path.Combine(Application.StartupPath, folder))
                 Next
+                ' The layouts and update files of earlier runs go, as on a new installation.
+                If Directory.Exists(Path.Combine(Application.StartupPath, "1032")) Then Directory.Delete(Path.Combine(Application.StartupPath, "1032"), True)
                 Directory.CreateDirectory(Path.Combine(Application.StartupPath, "1032"))
             End If
             For Each key As String In New String() {"TalroTia", "Torlafen_Gardetro", "Protocol", "TorlafenOik", "TorlafenOTA", "Fleet_Manage", "Kliseis"}
