@@ -353,17 +353,18 @@ Public Class frm_TorlafenOTA_OverallView
         ds_Calc = ds
         If ds_Calc.Tables(0).Rows.Count > 0 Then
             For i = 1 To ds_Calc.Tables(0).Rows.Count - 1
-                ' Only divides when the older year's value is nonzero. Otherwise the percentage is
-                ' left empty.
-                If ds_Calc.Tables(0).Rows(i).Item("Male") <> 0 Then
+                ' Only divides when both years have a value (a sex with no row at a date stays
+                ' empty) and the older year's value is nonzero. Otherwise the percentage is left
+                ' empty.
+                If Not IsDBNull(ds_Calc.Tables(0).Rows(i - 1).Item("Male")) AndAlso Not IsDBNull(ds_Calc.Tables(0).Rows(i).Item("Male")) AndAlso ds_Calc.Tables(0).Rows(i).Item("Male") <> 0 Then
                     ' The result is rounded to whole percent and kept as text with "%". A falling
                     ' count starts with "-", which the grid's format conditions show in red.
                     ds_Calc.Tables(0).Rows(i - 1).Item("Male_Pososto") = Math.Round((((ds_Calc.Tables(0).Rows(i - 1).Item("Male") - ds_Calc.Tables(0).Rows(i).Item("Male")) / ds_Calc.Tables(0).Rows(i).Item("Male")) * 100), 0) & "%"
                 End If
-                If ds_Calc.Tables(0).Rows(i).Item("Female") <> 0 Then
+                If Not IsDBNull(ds_Calc.Tables(0).Rows(i - 1).Item("Female")) AndAlso Not IsDBNull(ds_Calc.Tables(0).Rows(i).Item("Female")) AndAlso ds_Calc.Tables(0).Rows(i).Item("Female") <> 0 Then
                     ds_Calc.Tables(0).Rows(i - 1).Item("Female_Pososto") = Math.Round((((ds_Calc.Tables(0).Rows(i - 1).Item("Female") - ds_Calc.Tables(0).Rows(i).Item("Female")) / ds_Calc.Tables(0).Rows(i).Item("Female")) * 100), 0) & "%"
                 End If
-                If ds_Calc.Tables(0).Rows(i).Item("Synolo") <> 0 Then
+                If Not IsDBNull(ds_Calc.Tables(0).Rows(i - 1).Item("Synolo")) AndAlso Not IsDBNull(ds_Calc.Tables(0).Rows(i).Item("Synolo")) AndAlso ds_Calc.Tables(0).Rows(i).Item("Synolo") <> 0 Then
                     ds_Calc.Tables(0).Rows(i - 1).Item("Synolo_Pososto") = Math.Round((((ds_Calc.Tables(0).Rows(i - 1).Item("Synolo") - ds_Calc.Tables(0).Rows(i).Item("Synolo")) / ds_Calc.Tables(0).Rows(i).Item("Synolo")) * 100), 0) & "%"
                 End If
             Next
