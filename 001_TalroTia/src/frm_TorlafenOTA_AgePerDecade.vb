@@ -69,6 +69,8 @@ Public Class frm_TorlafenOTA_AgePerDecade
                 If Diafora = True Then
                     System.IO.File.Delete(Application.StartupPath & "\1032\" & TalroTia.DAL.Globals.UserName & "_TorlafenOTA_AgePerDecade.gxl")
                 Else
+                    ' The folder beside the exe may not exist yet on a new installation.
+                    System.IO.Directory.CreateDirectory(Application.StartupPath & "\1032")
                     Dim stream As System.IO.Stream = System.IO.File.Create(Application.StartupPath & "\1032\" & TalroTia.DAL.Globals.UserName & "_TorlafenOTA_AgePerDecade.gxl")
                     GridEX1.SaveLayoutFile(stream)
                     stream.Flush()

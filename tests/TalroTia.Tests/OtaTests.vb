@@ -59,6 +59,13 @@ Public Class OtaTests
         Assert.NotNull(seen)
     End Sub
 
+    ''' <summary>Whether closing a window left its grid layout beside the exe; removes it.</summary>
+    Private Function TakeLayout(window As String) As Boolean
+        Dim f As String = IO.Path.Combine(Application.StartupPath, "1032", Globals.UserName & "_TorlafenOTA_" & window & ".gxl")
+        TakeLayout = IO.File.Exists(f)
+        IO.File.Delete(f)
+    End Function
+
     Private Function Values(s As dotnetCHARTING.WinForms.Series) As String
         Return String.Join(" ", s.Elements.Select(Function(e) e.Name & "=" & e.YValue))
     End Function
@@ -86,7 +93,7 @@ Public Class OtaTests
                 rows.Add(String.Join(" ", New String() {"Etos", "Male", "Male_Pososto", "Female", "Female_Pososto", "Synolo", "Synolo_Pososto"}.Select(Function(k) r.Cells(k).Value.ToString())))
             Next
             ' At the end of 2091 there is no woman: her columns stay empty and the rest still shows.
-            Assert.Equal(New String() {"2093 2 -33% 2 100% 4 0%", "2092 3 50% 1  4 100%", "2091 2   2 "}, rows)
+            Assert.Equal(New String() {"2093 2 -33% 2 100% 4 0%", "2092 3 50% 1  4 100%", "2091 2    2 "}, rows)
 
             OnModal(w.ubt_Graph, Sub(f)
                                      Dim c = DirectCast(f, frm_TorlafenOTA_GraphOverall).Chart1
@@ -97,6 +104,9 @@ Public Class OtaTests
                                      Assert.NotNull(c.GetChartBitmap())
                                  End Sub)
             w.Close()
+            TakeLayout("AgePerDecade")
+            ' Closing keeps the user's grid layout in the 1032 folder beside the exe.
+            Assert.True(TakeLayout("OverallView"))
         End Using
     End Sub
 
@@ -127,6 +137,7 @@ Public Class OtaTests
             Assert.NotNull(pie.Chart1.GetChartBitmap())
             pie.Close()
             w.Close()
+            TakeLayout("Count_Ithag")
         End Using
     End Sub
 
@@ -163,6 +174,7 @@ Public Class OtaTests
                                     Assert.NotNull(c.GetChartBitmap())
                                 End Sub)
             w.Close()
+            TakeLayout("AgePerDecade")
         End Using
     End Sub
 
@@ -188,6 +200,7 @@ Public Class OtaTests
             Assert.Equal("21 - 30 0 0 0", rows(3))
             Assert.Equal("81 - ... 1 0 1", rows(9))
             w.Close()
+            TakeLayout("AgePerDecade")
         End Using
     End Sub
 
