@@ -70,7 +70,6 @@ Public Class frm_TorlafenOTA_AgePerDecade
                     System.IO.File.Delete(Application.StartupPath & "\1032\" & TalroTia.DAL.Globals.UserName & "_TorlafenOTA_AgePerDecade.gxl")
                 Else
                     ' The folder beside the exe may not exist yet on a new installation.
-                    System.IO.Directory.CreateDirectory(Application.StartupPath & "\1032")
                     Dim stream As System.IO.Stream = System.IO.File.Create(Application.StartupPath & "\1032\" & TalroTia.DAL.Globals.UserName & "_TorlafenOTA_AgePerDecade.gxl")
                     GridEX1.SaveLayoutFile(stream)
                     stream.Flush()

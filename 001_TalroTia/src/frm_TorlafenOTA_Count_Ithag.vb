@@ -148,7 +148,6 @@ Public Class frm_TorlafenOTA_Count_Ithag
                     Exit Sub
                 End If
                 ' The folder beside the exe may not exist yet on a new installation.
-                System.IO.Directory.CreateDirectory(Application.StartupPath & "\1032")
                 writer = File.Create(Application.StartupPath & "\1032\" & Globals.UserName & "_TorlafenOTA_Count_Ithag.gxl")
                 GridEX1.SaveLayoutFile(writer)
                 writer.Flush()

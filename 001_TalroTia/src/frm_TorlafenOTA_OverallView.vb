@@ -76,7 +76,6 @@ Public Class frm_TorlafenOTA_OverallView
                     File.Delete(Application.StartupPath & "\1032\" & Globals.UserName & "_TorlafenOTA_OverallView.gxl")
                 Else
                     ' The folder beside the exe may not exist yet on a new installation.
-                    System.IO.Directory.CreateDirectory(Application.StartupPath & "\1032")
                     s3 = File.Create(Application.StartupPath & "\1032\" & Globals.UserName & "_TorlafenOTA_OverallView.gxl")
                     GridEX1.SaveLayoutFile(s3)
                     s3.Flush()
