@@ -684,8 +684,11 @@ Friend Class TSqlBatch
             c.Kind = ColKind.DateTime
         ElseIf hasBool AndAlso Not hasLong Then
             c.Kind = ColKind.Bit
-        Else
+        ElseIf hasLong Then
             c.Kind = If(big, ColKind.BigInt, ColKind.Int)
+        Else
+            ' No value and no declared type (an expression over no rows): text takes any later value.
+            c.Kind = ColKind.NVarChar
         End If
     End Sub
 

@@ -175,9 +175,6 @@ Public Class OikTests
     <Fact>
     Public Sub Debtor_Card_By_Name_Shows_Both_Sides()
         TestDb.Ready()
-        ' Only this test's year: the stand-in gives a computed column of an empty result the int
-        ' type, so a year without rows filled first would break the rows appended after it.
-        TestDb.Exec(Key, "delete from MIS_Xriseis")
         Year(2108)
         TestDb.Exec(Key, "insert into OikOfeil (OikOfeilEponymia, OikOfeilAFM) values (N'ΞΕΝΟΦΩΝΤΟΣ ΑΝΝΑ', '111111111')")
         Dim ofeil As Integer = CInt(TestDb.Scalar(Key, "select OikOfeilID from OikOfeil where OikOfeilAFM = '111111111'"))
@@ -208,9 +205,6 @@ Public Class OikTests
     <Fact>
     Public Sub Supplier_Card_By_Tax_Number_Shows_Its_Payments()
         TestDb.Ready()
-        ' Only this test's year: the stand-in gives a computed column of an empty result the int
-        ' type, so a year without rows filled first would break the rows appended after it.
-        TestDb.Exec(Key, "delete from MIS_Xriseis")
         Year(2109)
         TestDb.Exec(Key, "insert into OikProm (OikPromEponymia, OikPromAFM) values (N'ΟΜΗΡΟΣ ΑΕ', '222222222')")
         Dim prom As Integer = CInt(TestDb.Scalar(Key, "select OikPromID from OikProm where OikPromAFM = '222222222'"))
