@@ -13,7 +13,7 @@ Partial Public Class frm_ManageDB
     ''' </summary>
     Dim Appli As String
     ''' <summary>
-    ''' Set only through the file dialog.
+    ''' Set through the file dialog and from txt_Bak_Path when the restore starts.
     ''' </summary>
     Dim Bak_Path As String
 
@@ -169,7 +169,7 @@ Partial Public Class frm_ManageDB
         End Try
 
         End Sub
-    Private Sub cmb_Applications_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmb_Applications_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmb_Applications.SelectedIndexChanged
         If cmb_Applications.SelectedItem Is Nothing Then
             lbl_Status_SQL.ForeColor = Color.Red
             lbl_Status_SQL.Font = New System.Drawing.Font("Tahoma", 8, FontStyle.Italic)
@@ -219,7 +219,7 @@ Partial Public Class frm_ManageDB
         ' This checks the stored string, not the values now in the text boxes.
         Check_SQL_Conn(Globals.App_ConStrings(App))
     End Sub
-    Private Sub Chk_V_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Chk_V_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Chk_V.CheckedChanged
         If Chk_V.Checked Then
             chk_BackUp_ReCon.Checked = True
             chk_BackUp_ReCon.Enabled = True
@@ -228,7 +228,7 @@ Partial Public Class frm_ManageDB
             Chk_RV.Checked = False
         End If
     End Sub
-    Private Sub chk_FK_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk_FK_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_FK.CheckedChanged
         ' The backup box is forced on and enabled whenever FK, Ind, Rep or V is checked. Only the
         ' Cons and RV handlers turn it off and disable it.
         If chk_FK.Checked Then
@@ -236,7 +236,7 @@ Partial Public Class frm_ManageDB
             chk_BackUp_ReCon.Enabled = True
         End If
     End Sub
-    Private Sub chk_Cons_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk_Cons_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_Cons.CheckedChanged
         ' Only FK, Ind and Rep decide here. V turns the backup box on in its own handler but does
         ' not keep it on here.
         If chk_FK.Checked Or chk_Ind.Checked Or Chk_Rep.Checked Then
@@ -247,19 +247,19 @@ Partial Public Class frm_ManageDB
             chk_BackUp_ReCon.Enabled = False
         End If
     End Sub
-    Private Sub chk_Ind_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chk_Ind_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_Ind.CheckedChanged
         If chk_Ind.Checked Then
             chk_BackUp_ReCon.Checked = True
             chk_BackUp_ReCon.Enabled = True
         End If
     End Sub
-    Private Sub Chk_Rep_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Chk_Rep_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Chk_Rep.CheckedChanged
         If Chk_Rep.Checked Then
             chk_BackUp_ReCon.Checked = True
             chk_BackUp_ReCon.Enabled = True
         End If
     End Sub
-    Private Sub Chk_RV_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Chk_RV_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Chk_RV.CheckedChanged
         If Chk_V.Checked Then
             ' Setting Checked inside its own CheckedChanged raises the event once more. That call
             ' takes this branch again, and setting a box that is already False raises nothing, so
@@ -275,7 +275,7 @@ Partial Public Class frm_ManageDB
             End If
         End If
     End Sub
-    Private Sub ubt_ActivateControl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ubt_ActivateControl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubt_ActivateControl.Click
         Dim FileLine As String = ""
         ' A missing script file ends the click without any message.
         If Dir(Application.StartupPath & "\Scripts\" + Appli + ".sql") = "" Then
@@ -346,7 +346,7 @@ Partial Public Class frm_ManageDB
         End Try
     End Function
 #Region "BackUp - Restore DB"
-    Private Sub ubt_Exec_BackUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ubt_Exec_BackUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubt_Exec_BackUp.Click
         If Me.txt_SaveTo_Path.Text = "" Then
             ' An empty target path needs confirmation, because the copy then goes to the database
             ' folder.
@@ -378,10 +378,10 @@ Partial Public Class frm_ManageDB
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την δημιουργία αντίγραφου" & vbCrLf & "ασφαλείας της βάσης. Αδύνατη ολοκλήρωση διαδικασίας." & vbCrLf & "[" + ex.Message + "]", "Δημιουργία Αντίγραφου...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
-    Private Sub ubt_Exec_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ubt_Exec_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubt_Exec_Close.Click
         Me.Close()
     End Sub
-    Private Sub ubt_Bak_Path_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ubt_Bak_Path_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubt_Bak_Path.Click
         Dim fBrowser As New OpenFileDialog
         If Me.txt_Bak_Path.Text <> "" Then
             fBrowser.InitialDirectory = Me.txt_Bak_Path.Text
@@ -394,13 +394,15 @@ Partial Public Class frm_ManageDB
             Me.ubt_Exec_Restore.Enabled = True
         End If
     End Sub
-    Private Sub ubt_Exec_Restore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ubt_Exec_Restore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubt_Exec_Restore.Click
         If Me.txt_Bak_Path.Text = "" Then
             Exit Sub
         End If
         If MessageBox.Show("Όλοι οι χρήστες της βάσης θα αποσυνδεθούν." & vbCrLf & "Αποθηκεύστε τις εργασίες σας και κλείστε όλες τις εφαρμογές που έχουν πρόσβαση στην Βάση Δεδομένων." & vbCrLf & "Θέλετε να συνεχίσετε;", "Επαναφορά Βάσης...", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.Yes Then
             Exit Sub
         End If
+        ' The restore reads the file named in the box, picked or typed.
+        Bak_Path = Me.txt_Bak_Path.Text
         ' Work_State is already "R" while the step 1 backup runs, not "B".
         Work_State = "R"
         Me.Cursor = Cursors.WaitCursor
@@ -411,9 +413,13 @@ Partial Public Class frm_ManageDB
             'Δημιουργία ενός αντίγραφου ασφαλείας πριν την επαναφορά.
             BackUp_DB_Thread = New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf BackUp_DB))
             BackUp_DB_Thread.Start()
-            ' Join blocks the UI thread until the safety backup ends, however it ends. The restore
-            ' below starts either way, because exceptions inside BackUp_DB never reach this Catch.
-            BackUp_DB_Thread.Join()
+            ' The UI thread keeps serving the backup's Invoke calls until the safety backup ends,
+            ' however it ends. The restore below starts either way, because exceptions inside
+            ' BackUp_DB never reach this Catch.
+            Do While BackUp_DB_Thread.IsAlive
+                Application.DoEvents()
+                System.Threading.Thread.Sleep(20)
+            Loop
             Application.DoEvents()
         Catch ex As Exception
             MessageBox.Show(ex.Message)

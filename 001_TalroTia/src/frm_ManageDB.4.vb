@@ -50,7 +50,7 @@ Partial Public Class frm_ManageDB
 			comd1.Connection = con1
 			'Kill All Sessiones of Other Users 
 			Str_State = "Βήμα 2 από 3: Κλείσιμο συνδέσεων σε Βάση Δεδομένων..."
-			Call Set_State()
+			Me.Invoke(New System.Windows.Forms.MethodInvoker(AddressOf Set_State))
 			Application.DoEvents()
 			' RESTORE needs exclusive use of the database. This batch kills each session in it in
 			' ascending spid order. Our own connection is on master, so it is not among them.
@@ -68,7 +68,7 @@ Partial Public Class frm_ManageDB
 			comd1.ExecuteNonQuery()
 
 			Str_State = "Βήμα 3 από 3: Επαναφορά Βάσης από Αντίγραφο Ασφαλείας..."
-			Call Set_State() : Application.DoEvents()
+			Me.Invoke(New System.Windows.Forms.MethodInvoker(AddressOf Set_State)) : Application.DoEvents()
 			If Not SystemInformation.ComputerName = ServerName Then
 				'Check Folder of Server 
 				searcher = New System.Management.ManagementObjectSearcher("\\" & ServerName & "\root\CIMV2", "SELECT * FROM Win32_Share")
@@ -81,8 +81,8 @@ Partial Public Class frm_ManageDB
 					End If
 				Next
 				If Is_Shared = False Then
-					MessageBox.Show("Δεν υπάρχει κοινόχρηστος φάκελος 'Share' στον" & vbNewLine & _
-						"υπολογιστή του SQL Server, υπολογιστής " & ServerName, "Αδύνατη Επαναφορά Βάσης...", MessageBoxButtons.OK, MessageBoxIcon.Error)
+					Throw New Exception("Δεν υπάρχει κοινόχρηστος φάκελος 'Share' στον" & vbNewLine & _
+						"υπολογιστή του SQL Server, υπολογιστής " & ServerName)
 				Else
 					'Copy BackUp to our Server 
 					If Not UCase(Bak_Path).StartsWith("\\" & UCase(ServerName)) Then
@@ -198,20 +198,20 @@ Partial Public Class frm_ManageDB
 		ubt_Bak_Path.Enabled = Button_Enabled : ubt_Exec_SaveTo.Enabled = Button_Enabled
 	End Sub
 
-	Private Sub ubt_Exec_SaveTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ubt_Exec_SaveTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubt_Exec_SaveTo.Click
 		Dim dlg As New FolderBrowserDialog : dlg.ShowNewFolderButton = True
 		' The dialog opens at the folder already chosen, if any.
 		If Not txt_SaveTo_Path.Text = "" Then dlg.SelectedPath = txt_SaveTo_Path.Text
 		If dlg.ShowDialog = DialogResult.OK Then txt_SaveTo_Path.Text = dlg.SelectedPath
 	End Sub
 
-	Private Sub frm_ManageDB_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+	Private Sub frm_ManageDB_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
 		' Marking the event handled stops it reaching the parent form.
 		hlpevent.Handled = True
 		API.ShowHelp("manage")
 	End Sub
 
-	Private Sub TabControl1_Selected(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlEventArgs)
+	Private Sub TabControl1_Selected(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlEventArgs) Handles TabControl1.Selected
 		' SelectedTab is Nothing when the control has no tab pages.
 		If Not TabControl1.SelectedTab Is Nothing Then TabPage_Name = TabControl1.SelectedTab.Name
 	End Sub

@@ -1,6 +1,58 @@
 Partial Class frm_ManageDB
     Inherits System.Windows.Forms.Form
 
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents UiButton1 As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiButton2 As Janus.Windows.EditControls.UIButton
+    Friend WithEvents UiButton3 As Janus.Windows.EditControls.UIButton
+    Friend WithEvents ubt_Check_SQLConn As Janus.Windows.EditControls.UIButton
+    Friend WithEvents ubt_SQL_Save As Janus.Windows.EditControls.UIButton
+    Friend WithEvents ubt_Reconstr As Janus.Windows.EditControls.UIButton
+    Friend WithEvents ubt_Update_Report As Janus.Windows.EditControls.UIButton
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_Comp As System.Windows.Forms.Label
+    Friend WithEvents lbl_Curr_Ver As System.Windows.Forms.Label
+    Friend WithEvents lbl_Updates_No As System.Windows.Forms.Label
+    Friend WithEvents lbl_App_Base As System.Windows.Forms.Label
+    Friend WithEvents lbl_MDB_Base As System.Windows.Forms.Label
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents UiGroupBox1 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents UiGroupBox2 As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents grpbox_chk As Janus.Windows.EditControls.UIGroupBox
+    Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.

@@ -41,9 +41,123 @@ Partial Public Class frm_ManageDB
 
 #End Region
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub frm_ManageDB_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' The backup folder saved on closing comes back; without the TalroTia database there is none.
+        Try
+            Dim col As TalroTia.Objects.DefaultValueCollection = Load_Data.LoadAllDefaultValueFromDb("", App_ID, "Def_BackRestore_Folder", "", -1)
+            If col.Count > 0 Then txt_SaveTo_Path.Text = CType(col.Item(0), TalroTia.Objects.DefaultValue).DefValue
+        Catch ex As Exception
+        End Try
+        ' Upgrade and reconstruction read the update database, so they work only when one is set.
+        If "" & Update_ConString <> "" Then
+            Try
+                Update_MaxVer = MaxUpdateVersion(Update_ConString)
+                chk_FK.Enabled = True : chk_Ind.Enabled = True : chk_Cons.Enabled = True
+                Chk_V.Enabled = True : Chk_RV.Enabled = True : Chk_Rep.Enabled = True
+            Catch ex As Exception
+            End Try
+        End If
+    End Sub
+
+#Region "Update_Scripts"
+
+    ''' <summary>
+    ''' Runs scripts of the update database (Update_ConString) on the TalroTia database in S_ID
+    ''' order: for the upgrade (Kind "") those after Database_Ver, otherwise those SQL selects.
+    ''' Backs the database up first when asked. On failure Curr_S_ID and j name the script.
+    ''' </summary>
+    Private Function Update_Scripts(ByVal Kind As String, ByVal SQL As String, ByVal BackUp As Boolean) As Boolean
+        Dim dt As New DataTable
+        Dim Bar As ProgressBar = IIf(Kind = "", ProgressBar1, ProgressBar2)
+        ' No OleDb object is made without an update database: under Mono it cannot run.
+        If "" & Update_ConString = "" Then Return False
+        Try
+            Using cn As New System.Data.OleDb.OleDbConnection(Update_ConString)
+                Dim cmd As New System.Data.OleDb.OleDbCommand(SQL & " order by S_ID", cn)
+                If Kind = "" Then
+                    cmd.CommandText = "select * from scripts where S_Data = -1 and S_App_ID = ? and S_ID > ? and S_Statement <> '' and S_Statement is not Null order by S_ID"
+                    cmd.Parameters.AddWithValue("@S_App_ID", App_ID)
+                    cmd.Parameters.AddWithValue("@S_ID", Database_Ver)
+                End If
+                Dim da As New System.Data.OleDb.OleDbDataAdapter(cmd)
+                da.Fill(dt)
+            End Using
+            If BackUp Then
+                ' BackUp_DB sets Str_State only when it fails (Work_State is empty here).
+                Str_State = ""
+                BackUp_DB()
+                If Str_State <> "" Then Return False
+            End If
+            Bar.Maximum = dt.Rows.Count
+            Bar.Value = 0
+            For j = 0 To dt.Rows.Count - 1
+                Curr_S_ID = dt.Rows(j)("S_ID")
+                SetDataSet(dt.Rows(j)("S_Statement"), "TalroTia")
+                Bar.Value = j + 1
+                Lbl_Comp.Text = "Ολοκληρώθηκαν : " & j + 1 & " / " & dt.Rows.Count
+                Application.DoEvents()
+            Next
+            If Kind = "" Then Database_Ver = Update_MaxVer
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+#End Region
+
+    Private Sub Check_SQL_Conn(ByVal ConString As String)
+        Dim cn As New SqlConnection
+        Try
+            cn.ConnectionString = ConString
+            cn.Open()
+            Me.lbl_Status_SQL.ForeColor = Color.Black
+            Me.lbl_Status_SQL.Font = New Font("Tahoma", 8, FontStyle.Regular)
+            Me.lbl_Status_SQL.Text = "Επιτυχής σύνδεση."
+            ' A module's database shows whether its usp_MIS procedures are installed.
+            If Appli <> "TalroTia" Then
+                Me.lbl_Info_Control_Active.ImageList = Me.ImageList1
+                Me.lbl_Info_Control_Active.ImageIndex = 0
+                Me.lbl_Info_Control_Active.Visible = Check_Control_Activated(cn)
+            End If
+        Catch ex As Exception
+            Me.lbl_Status_SQL.ForeColor = Color.Red
+            Me.lbl_Status_SQL.Font = New Font("Tahoma", 8, FontStyle.Italic)
+            Me.lbl_Status_SQL.Text = "Αδύνατη δημιουργία σύνδεσης."
+            Me.lbl_Info_Control_Active.Visible = False
+        Finally
+            cn.Dispose()
+        End Try
+    End Sub
+
+    Private Sub ubt_SQL_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubt_SQL_Save.Click
+        Dim str As String = ""
+        If txt_Database.Text = "" And txt_SQLServer.Text = "" Then
+            Me.lbl_Status_SQL.ForeColor = Color.Red
+            Me.lbl_Status_SQL.Font = New Font("Tahoma", 8, FontStyle.Italic)
+            Me.lbl_Status_SQL.Text = "Αδύνατη δημιουργία σύνδεσης."
+            Exit Sub
+        End If
+        ' The same connection string as ubt_Check_SQLConn_Click builds, stored encrypted.
+        str = "Persist Security Info=False;"
+        If txt_UserName.Text = "" And txt_Passwd.Text = "" Then
+            str += "Integrated Security=SSPI;"
+            str += "Server=" & txt_SQLServer.Text & ";Database=" & txt_Database.Text & ""
+        Else
+            str += "Server=" & txt_SQLServer.Text & ";Database=" & txt_Database.Text & ";"
+            str += "User ID=" & txt_UserName.Text & ";Password=" & txt_Passwd.Text
+        End If
+        Write_ConStrings(Encrypt_Constring(str))
+    End Sub
+
 #Region "Reconstruction"
 
-    Private Sub ubt_Reconstr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ubt_Reconstr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubt_Reconstr.Click
 
         lbl_Reconst_Info.Text = ""
         Me.ProgressBar2.Value = 0
@@ -184,7 +298,7 @@ Partial Public Class frm_ManageDB
 
 #Region "Update"
 
-    Private Sub ubt_Update_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ubt_Update_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubt_Update.Click
         Dim ds As New DataSet
         Dim _Passwd As String = ""
         Dim _User As String = ""
@@ -256,7 +370,7 @@ Partial Public Class frm_ManageDB
 
 #End Region
 
-    Private Sub ubt_Check_SQLConn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ubt_Check_SQLConn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubt_Check_SQLConn.Click
         Dim str As String = ""
         ' The check stops only when both server and database are empty. If just one is empty, a
         ' connection is still attempted.
@@ -284,7 +398,7 @@ Partial Public Class frm_ManageDB
 
 #Region "TabControl"
 
-    Private Sub TabControl1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TabControl1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TabControl1.KeyDown
         If e.KeyCode = Keys.F1 Then
             ' The help topic is chosen by the tab's caption text, so renaming a tab silently stops
             ' F1 help for it.
@@ -299,26 +413,26 @@ Partial Public Class frm_ManageDB
 
 #End Region
 
-    Private Sub UiButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UiButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UiButton2.Click
         Me.Close()
     End Sub
 
-    Private Sub UiButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UiButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UiButton1.Click
         Me.Close()
     End Sub
 
-    Private Sub UiButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UiButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UiButton3.Click
         Me.Close()
     End Sub
 
 
-    Private Sub ubt_Update_Report_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim frm As New frm_Update_Report
+    Private Sub ubt_Update_Report_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubt_Update_Report.Click
+        Dim frm As New frm_View_App_Updates
         frm.ShowDialog()
         Me.Refresh()
     End Sub
 
-    Private Sub frm_ManageDB_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frm_ManageDB_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If Not BackUp_DB_Thread Is Nothing Then
             ' Closing is refused only while a backup thread reports exactly Running. Any other
             ' state, or no thread at all, lets the close go on.
