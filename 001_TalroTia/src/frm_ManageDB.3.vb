@@ -52,13 +52,9 @@ Partial Public Class frm_ManageDB
                 ConfigBuilder.Append(" </" & cmb_Applications.SelectedValue & ">" & vbCrLf)
                 ConfigBuilder.Append("</configuration>" & vbCrLf)
 
-                'Get the path to the ProjectFile 
-                Dim path As String = System.Reflection.Assembly.GetExecutingAssembly().Location 'get the configDir;
-                path = System.IO.Path.GetDirectoryName(path)
-                ' The file is written next to the executing assembly but read from
-                ' Application.StartupPath. Both must be the same folder, or the next load misses
-                ' this write. File.CreateText overwrites the whole file in UTF-8, matching the
-                ' declaration.
+                ' The file is written where Read_ConnStrings reads it. File.CreateText overwrites
+                ' the whole file in UTF-8, matching the declaration.
+                Dim path As String = Application.StartupPath
                 Dim objWriter As StreamWriter = File.CreateText(path & "\TalroTia_config.xml")
                 'write to file 
                 objWriter.Write(ConfigBuilder.ToString())
@@ -96,9 +92,7 @@ Partial Public Class frm_ManageDB
                             Next
                             ConfigBuilder.Append("</configuration>" & vbCrLf)
 
-                            'Get the path to the ProjectFile 
-                            Dim path As String = System.Reflection.Assembly.GetExecutingAssembly().Location 'get the configDir;
-                            path = System.IO.Path.GetDirectoryName(path)
+                            Dim path As String = Application.StartupPath
                             Dim objWriter As StreamWriter = File.CreateText(path & "\TalroTia_config.xml")
                             'write to file 
                             objWriter.Write(ConfigBuilder.ToString())
@@ -131,9 +125,7 @@ Partial Public Class frm_ManageDB
                         Next
                         ConfigBuilder.Append("</configuration>" & vbCrLf)
 
-                        'Get the path to the ProjectFile 
-                        Dim path As String = System.Reflection.Assembly.GetExecutingAssembly().Location 'get the configDir;
-                        path = System.IO.Path.GetDirectoryName(path)
+                        Dim path As String = Application.StartupPath
                         Dim objWriter As StreamWriter = File.CreateText(path & "\TalroTia_config.xml")
                         'write to file 
                         objWriter.Write(ConfigBuilder.ToString())
@@ -150,9 +142,7 @@ Partial Public Class frm_ManageDB
                     ConfigBuilder.Append(" </" & cmb_Applications.SelectedValue & ">" & vbCrLf)
                     ConfigBuilder.Append("</configuration>" & vbCrLf)
 
-                    'Get the path to the ProjectFile 
-                    Dim path As String = System.Reflection.Assembly.GetExecutingAssembly().Location 'get the configDir;
-                    path = System.IO.Path.GetDirectoryName(path)
+                    Dim path As String = Application.StartupPath
                     Dim objWriter As StreamWriter = File.CreateText(path & "\TalroTia_config.xml")
                     'write to file 
                     objWriter.Write(ConfigBuilder.ToString())

@@ -1,0 +1,195 @@
+Imports System.IO
+Imports System.Data.SqlClient
+Imports System.Windows.Forms
+Imports TalroTia
+
+''' <summary>
+''' The database management window (frm_ManageDB) through its own buttons: checking and saving a
+''' connection, activating a module, backing up and restoring the TalroTia database.
+''' </summary>
+Public Class ManageDBTests
+
+    Private Shared ReadOnly ConfigFile As String = Path.Combine(Application.StartupPath, "TalroTia_config.xml")
+
+    ''' <summary>Runs action, pressing the button with this text on each message box that opens; returns their captions.</summary>
+    Private Shared Function Answering(ByVal answer As String, ByVal action As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If f.GetType().Name <> "MessageBoxForm" Then Continue For
+                                       Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = answer)
+                                       If b Is Nothing Then Continue For
+                                       seen.Add(f.Text)
+                                       b.PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            action()
+        End Using
+        Return seen
+    End Function
+
+    Private Shared Sub WaitFor(ByVal done As Func(Of Boolean))
+        Dim until As Date = Now.AddSeconds(30)
+        Do Until done() OrElse Now > until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Runs a test with what the program keeps beside the exe (StartupPath; under the test host, the
+    ''' host's folder): a config file holding the stand-in's connections and the repository's Scripts.
+    ''' Then puts things back.
+    ''' </summary>
+    Private Shared Sub BesideExe(ByVal test As Action)
+        TestDb.Ready()
+        Dim saved As String = If(File.Exists(ConfigFile), File.ReadAllText(ConfigFile), Nothing)
+        Dim xml As String = "<configuration>"
+        For Each key As String In Globals.App_ConStrings.Keys
+            xml &= "<" & key & ">" & Globals.App_ConStrings(key) & "</" & key & ">"
+        Next
+        File.WriteAllText(ConfigFile, xml & "</configuration>")
+        Dim scripts As String = Path.Combine(Application.StartupPath, "Scripts")
+        Dim made As Boolean = Not Directory.Exists(scripts)
+        Directory.CreateDirectory(scripts)
+        Dim copied As New List(Of String)
+        For Each f As String In Directory.GetFiles(Path.Combine(TestDb.Root, "Scripts"), "*.sql")
+            copied.Add(Path.Combine(scripts, Path.GetFileName(f)))
+            File.Copy(f, copied.Last(), True)
+        Next
+        Try
+            test()
+        Finally
+            If saved Is Nothing Then File.Delete(ConfigFile) Else File.WriteAllText(ConfigFile, saved)
+            If made Then Directory.Delete(scripts, True) Else copied.ForEach(AddressOf File.Delete)
+            TestDb.Ready()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Check_Connection_Good_And_Bad()
+        TestDb.Ready()
+        Using f As New frm_ManageDB
+            f.Show()
+            f.cmb_Applications.SelectedValue = "TalroTia"
+            Application.DoEvents()
+            Assert.Equal("TalroTia", f.txt_Database.Text)
+            Assert.Equal("sa", f.txt_UserName.Text)
+            Assert.Equal("", f.txt_Passwd.Text)
+
+            f.txt_Passwd.Text = "sa"
+            f.ubt_Check_SQLConn.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("Επιτυχής σύνδεση.", f.lbl_Status_SQL.Text)
+
+            ' A database name the server cannot open.
+            f.txt_Database.Text = "No/Such"
+            f.ubt_Check_SQLConn.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("Αδύνατη δημιουργία σύνδεσης.", f.lbl_Status_SQL.Text)
+            Assert.Equal(Drawing.Color.Red, f.lbl_Status_SQL.ForeColor)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Save_Rewrites_Config_And_Reloads_Connections()
+        BesideExe(Sub()
+                      Using f As New frm_ManageDB
+                          f.Show()
+                          f.cmb_Applications.SelectedValue = "Kliseis"
+                          f.txt_Database.Text = "Kliseis_Saved"
+                          f.txt_Passwd.Text = "sa"
+                          f.ubt_SQL_Save.PerformClick()
+                          Application.DoEvents()
+                      End Using
+                      ' Stored encrypted, read back plain; the other connections are still there.
+                      Dim text As String = File.ReadAllText(ConfigFile)
+                      Assert.Contains("<Kliseis>", text)
+                      Assert.Contains(Globals.EncryptText("Kliseis_Saved"), text)
+                      Assert.Contains("Database=Kliseis_Saved;User ID=sa;Password=sa", CStr(Globals.App_ConStrings("Kliseis")))
+                      Assert.Equal(TestDb.ConString("TalroTia"), Globals.App_ConStrings("TalroTia"))
+                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Activation_Installs_The_Module_Procedures()
+        BesideExe(Sub()
+                      ' A new, empty database for the module; activation runs Scripts\Kliseis.sql on it.
+                      Globals.App_ConStrings("Kliseis") = TestDb.ConString("Kliseis").Replace("Database=Kliseis", "Database=Kliseis_Act")
+                      Using f As New frm_ManageDB
+                          f.Show()
+                          f.cmb_Applications.SelectedValue = "Kliseis"
+                          Application.DoEvents()
+                          Assert.Equal("Επιτυχής σύνδεση.", f.lbl_Status_SQL.Text)
+                          Assert.False(f.lbl_Info_Control_Active.Visible)
+
+                          f.txt_Passwd.Text = "sa"
+                          Dim seen As List(Of String) = Answering("OK", Sub() f.ubt_ActivateControl.PerformClick())
+                          Assert.Equal({"Εκτέλεση αρχείου Scripts..."}, seen)
+
+                          ' Check_Control_Activated now finds the usp_MIS procedures.
+                          f.ubt_Check_SQLConn.PerformClick()
+                          Application.DoEvents()
+                          Assert.True(f.lbl_Info_Control_Active.Visible)
+                      End Using
+                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Backup_Then_Restore_Brings_The_Row_Back()
+        TestDb.Ready()
+        TestDb.Exec("TalroTia", "CREATE TABLE ManageDB_Probe (ID int, Txt nvarchar(50))")
+        TestDb.Exec("TalroTia", "INSERT INTO ManageDB_Probe (ID, Txt) VALUES (1, @p0)", "before")
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "managedb-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim f As New frm_ManageDB
+        f.Show()
+        f.TabControl1.SelectedTab = f.TabPage4
+        f.txt_SaveTo_Path.Text = folder
+        f.ubt_Exec_BackUp.PerformClick()
+        WaitFor(Function() f.lbl_Exec_BackUp.Text.StartsWith("Η δημιουργία") OrElse f.ubt_Exec_Restore.Enabled)
+        Assert.Equal("Το αντίγραφο δημιουργήθηκε επιτυχώς.", f.lbl_Exec_BackUp.Text)
+        Dim bak As String = Directory.GetFiles(folder, "TalroTia_BackUp_*.bak").Single()
+
+        TestDb.Exec("TalroTia", "UPDATE ManageDB_Probe SET Txt = @p0 WHERE ID = 1", "after")
+        ' The safety backup the restore makes first must not take the same (per-second) file name.
+        Threading.Thread.Sleep(1100)
+        f.txt_Bak_Path.Text = bak
+        ' The restore asks before it starts; the answer is Yes.
+        Answering("Yes", Sub()
+                             f.ubt_Exec_Restore.PerformClick()
+                             WaitFor(Function() f.lbl_Exec_Restore.Text.StartsWith("Η Επαναφορά"))
+                         End Sub)
+        Assert.Equal("Η Επαναφορά ολοκληρώθηκε επιτυχώς.", f.lbl_Exec_Restore.Text)
+        Assert.Equal(2, Directory.GetFiles(folder, "*.bak").Length)
+        ' The restore ended the pooled connections to the database.
+        SqlConnection.ClearAllPools()
+        Assert.Equal("before", TestDb.Scalar("TalroTia", "SELECT Txt FROM ManageDB_Probe WHERE ID = 1"))
+
+        ' Closing keeps the folder as the default for next time.
+        f.Close()
+        Assert.Equal(folder, TestDb.Scalar("TalroTia", "SELECT DefValue FROM Torlafen_DefaultValues WHERE DefValueName = 'Def_BackRestore_Folder'"))
+        Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub Reconstruction_Without_Update_Database_Makes_No_OleDb()
+        ' Under Mono an OleDb object ends the process (from its finalizer), so none may be made.
+        TestDb.Ready()
+        Globals.Update_ConString = Nothing
+        Using f As New frm_ManageDB
+            f.Show()
+            Assert.False(f.chk_FK.Enabled)
+            f.chk_FK.Enabled = True
+            f.chk_FK.Checked = True
+            f.TabControl1.SelectedTab = f.TabPage3
+            f.ubt_Reconstr.PerformClick()
+            Assert.Equal(Drawing.Color.Red, f.chk_FK.ForeColor)
+        End Using
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+    End Sub
+
+End Class
