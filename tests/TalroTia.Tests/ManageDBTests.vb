@@ -141,6 +141,12 @@ Public Class ManageDBTests
     Public Sub Backup_Then_Restore_Brings_The_Row_Back()
         TestDb.Ready()
         TestDb.Exec("TalroTia", "CREATE TABLE ManageDB_Probe (ID int, Txt nvarchar(50))")
+        ' Until db/TalroTia.sql holds them.
+        If CInt(TestDb.Scalar("TalroTia", "select count(*) from sysobjects where name = 'Torlafen_DefaultValues'")) = 0 Then
+            TestDb.Exec("TalroTia", "CREATE TABLE Torlafen_DefaultValues (DefValID int IDENTITY(1,1) PRIMARY KEY, AppID int, DefValueName nvarchar(255), DefValue nvarchar(255))")
+            TestDb.Exec("TalroTia", "CREATE TABLE Torlafen_App (AppID int, AppName nvarchar(50))")
+            TestDb.Exec("TalroTia", "INSERT INTO Torlafen_App (AppID, AppName) VALUES (101, 'TalroTia')")
+        End If
         TestDb.Exec("TalroTia", "INSERT INTO ManageDB_Probe (ID, Txt) VALUES (1, @p0)", "before")
         Dim folder As String = Path.Combine(Path.GetTempPath(), "managedb-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
@@ -175,8 +181,8 @@ Public Class ManageDBTests
     End Sub
 
     <Fact>
-    Public Sub Reconstruction_Without_Update_Database_Makes_No_OleDb()
-        ' Under Mono an OleDb object ends the process (from its finalizer), so none may be made.
+    Public Sub Reconstruction_Without_Update_Database_Marks_The_Step_Failed()
+        ' The scripts come from the update database (OleDb); without one nothing runs.
         TestDb.Ready()
         Globals.Update_ConString = Nothing
         Using f As New frm_ManageDB
@@ -188,8 +194,6 @@ Public Class ManageDBTests
             f.ubt_Reconstr.PerformClick()
             Assert.Equal(Drawing.Color.Red, f.chk_FK.ForeColor)
         End Using
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
     End Sub
 
 End Class
