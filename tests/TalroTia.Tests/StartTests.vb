@@ -22,6 +22,40 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub Without_A_Licence_File_The_Program_Runs_In_Demo_Mode()
+        TestDb.Ready()
+        Globals.Mode_Demo = False
+        Start.Check_Licence()
+        Assert.True(Globals.Mode_Demo)
+        Globals.Mode_Demo = False
+    End Sub
+
+    <Fact>
+    Public Sub Main_Window_Shows_The_Launcher_With_The_Configured_Modules_Enabled_And_The_News()
+        TestDb.Ready()
+        Globals.App_ConStrings.Remove("Kliseis")
+        Dim f As New frm_Main
+        Try
+            f.Show()
+            Application.DoEvents()
+            Dim groups As frm_App_Groups = f.MdiChildren.OfType(Of frm_App_Groups)().Single()
+            Assert.True(groups.bt_Protocol.Enabled)
+            Assert.True(groups.bt_TorlafenOik.Enabled)
+            Assert.False(groups.ubt_Kliseis.Enabled)
+            Assert.False(groups.bt_Misth.Enabled)
+            Dim t As DateTime = Now.AddSeconds(10)
+            Do Until f.Banner.lbl_News_Str.Text.Contains("Καλώς") OrElse Now > t
+                Application.DoEvents()
+                Thread.Sleep(50)
+            Loop
+            Assert.Contains("Καλώς", f.Banner.lbl_News_Str.Text)
+        Finally
+            f.Close()
+            TestDb.Ready()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ShowHelp_Launches_Only_A_Page_That_Exists_Beside_The_Exe()
         TestDb.Ready()
         Dim launched As Boolean = False
