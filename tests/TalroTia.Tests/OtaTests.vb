@@ -30,35 +30,6 @@ Public Class OtaTests
         Return hub
     End Function
 
-    Private Function Child(Of T As Form)(main As Form) As T
-        For Each f As Form In main.MdiChildren
-            If TypeOf f Is T Then Return DirectCast(f, T)
-        Next
-        Return Nothing
-    End Function
-
-    ''' <summary>Presses a button that opens a modal window, hands that window to look at, then closes it.</summary>
-    Private Sub OnModal(button As Janus.Windows.EditControls.UIButton, look As Action(Of Form))
-        Dim seen As Form = Nothing
-        Dim tm As New Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If f.Modal AndAlso seen Is Nothing Then
-                                        tm.Stop()
-                                        seen = f
-                                        Application.DoEvents()
-                                        look(f)
-                                        f.Close()
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-        button.PerformClick()
-        tm.Dispose()
-        Assert.NotNull(seen)
-    End Sub
-
     ''' <summary>Whether closing a window left its grid layout beside the exe; removes it.</summary>
     Private Function TakeLayout(window As String) As Boolean
         Dim f As String = IO.Path.Combine(Application.StartupPath, "1032", Globals.UserName & "_TorlafenOTA_" & window & ".gxl")
@@ -81,7 +52,7 @@ Public Class OtaTests
         Using main As New Form
             OpenHub(main).bt_Prot_Main.PerformClick()
             Application.DoEvents()
-            Dim w As frm_TorlafenOTA_OverallView = Child(Of frm_TorlafenOTA_OverallView)(main)
+            Dim w As frm_TorlafenOTA_OverallView = TestUi.Child(Of frm_TorlafenOTA_OverallView)(main)
             w.dt_Date.BindableValue = #6/30/2093#
             w.txt_Num_Etos.Num_Text = "2"
             w.ubt_Search.PerformClick()
@@ -95,7 +66,7 @@ Public Class OtaTests
             ' At the end of 2091 there is no woman: her columns stay empty and the rest still shows.
             Assert.Equal(New String() {"2093 2 -33% 2 100% 4 0%", "2092 3 50% 1  4 100%", "2091 2    2 "}, rows)
 
-            OnModal(w.ubt_Graph, Sub(f)
+            TestUi.OnModal(w.ubt_Graph, Sub(f)
                                      Dim c = DirectCast(f, frm_TorlafenOTA_GraphOverall).Chart1
                                      Assert.Equal(3, c.SeriesCollection.Count)
                                      Assert.Equal("2091=2 2092=3 2093=2", Values(c.SeriesCollection(0)))
@@ -122,7 +93,7 @@ Public Class OtaTests
         Using main As New Form
             OpenHub(main).bt_Frequently.PerformClick()
             Application.DoEvents()
-            Dim w As frm_TorlafenOTA_Count_Ithag = Child(Of frm_TorlafenOTA_Count_Ithag)(main)
+            Dim w As frm_TorlafenOTA_Count_Ithag = TestUi.Child(Of frm_TorlafenOTA_Count_Ithag)(main)
             Dim g = w.GridEX1
             Assert.Equal(2, g.RowCount)
             Assert.Equal("ΕΛΛΗΝΙΚΗ", g.GetRow(0).Cells("IthagDescr").Value)
@@ -159,7 +130,7 @@ Public Class OtaTests
         Using main As New Form
             OpenHub(main).ubt_AgePerDecade.PerformClick()
             Application.DoEvents()
-            Dim w As frm_TorlafenOTA_AgePerDecade = Child(Of frm_TorlafenOTA_AgePerDecade)(main)
+            Dim w As frm_TorlafenOTA_AgePerDecade = TestUi.Child(Of frm_TorlafenOTA_AgePerDecade)(main)
             Dim g = w.GridEX1
             Dim rows As New List(Of String)
             For i As Integer = 0 To g.RowCount - 1
@@ -168,7 +139,7 @@ Public Class OtaTests
             Assert.Equal(New String() {"Άγνωστη Ηλικία 1 17%", "0 - 10 2 33%", "11 - 20 2 33%", "21 - 30 0 ", "31 - 40 0 ", "41 - 50 0 ", "51 - 60 0 ", "61 - 70 0 ", "71 - 80 0 ", "81 - ... 1 17%"}, rows)
             Assert.Equal("Σύνολο :      6", w.Label1.Text)
 
-            OnModal(w.bt_Graph, Sub(f)
+            TestUi.OnModal(w.bt_Graph, Sub(f)
                                     Dim c = DirectCast(f, frm_TorlafenOTA_GraphAgePerDecade).Chart1
                                     Assert.Equal("Άγνωστη Ηλικία=1 0 - 10=2 11 - 20=2 21 - 30=0 31 - 40=0 41 - 50=0 51 - 60=0 61 - 70=0 71 - 80=0 81 - ...=1", Values(c.SeriesCollection(0)))
                                     Assert.NotNull(c.GetChartBitmap())
@@ -185,9 +156,9 @@ Public Class OtaTests
         Using main As New Form
             OpenHub(main).ubt_AgePerDecade.PerformClick()
             Application.DoEvents()
-            Dim w As frm_TorlafenOTA_AgePerDecade = Child(Of frm_TorlafenOTA_AgePerDecade)(main)
+            Dim w As frm_TorlafenOTA_AgePerDecade = TestUi.Child(Of frm_TorlafenOTA_AgePerDecade)(main)
             Dim rows As New List(Of String)
-            OnModal(w.ubt_Search, Sub(f)
+            TestUi.OnModal(w.ubt_Search, Sub(f)
                                       Dim g = DirectCast(f, frm_TorlafenOTA_ShowCountM_F).GridEX1
                                       For i As Integer = 0 To g.RowCount - 1
                                           rows.Add(String.Join(" ", New String() {"Years", "Male", "Female", "Synolo"}.Select(Function(k) g.GetRow(i).Cells(k).Value.ToString())))
@@ -212,12 +183,12 @@ Public Class OtaTests
             Dim text As String = Nothing
             Globals.Mode_Demo = True
             Try
-                OnModal(hub.bt_Frequently, Sub(f) text = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                TestUi.OnModal(hub.bt_Frequently, Sub(f) text = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
             Finally
                 Globals.Mode_Demo = False
             End Try
             Assert.Equal("Demo Version", text)
-            Assert.Null(Child(Of frm_TorlafenOTA_Count_Ithag)(main))
+            Assert.Null(TestUi.Child(Of frm_TorlafenOTA_Count_Ithag)(main))
         End Using
     End Sub
 

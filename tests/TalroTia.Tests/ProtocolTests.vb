@@ -24,41 +24,12 @@ Public Class ProtocolTests
         Return hub
     End Function
 
-    Private Function Child(Of T As Form)(main As Form) As T
-        For Each f As Form In main.MdiChildren
-            If TypeOf f Is T Then Return DirectCast(f, T)
-        Next
-        Return Nothing
-    End Function
-
     Private Function RowOf(grid As Janus.Windows.GridEX.GridEX, key As String, value As Object) As Integer
         For i As Integer = 0 To grid.RowCount - 1
             If grid.GetRow(i).Cells(key).Value.ToString() = value.ToString() Then Return i
         Next
         Return -1
     End Function
-
-    ''' <summary>Presses a button that opens a modal window, hands that window to look at, then closes it.</summary>
-    Private Sub OnModal(button As Janus.Windows.EditControls.UIButton, look As Action(Of Form))
-        Dim seen As Form = Nothing
-        Dim tm As New Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If f.Modal AndAlso seen Is Nothing Then
-                                        tm.Stop()
-                                        seen = f
-                                        Application.DoEvents()
-                                        look(f)
-                                        f.Close()
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-        button.PerformClick()
-        tm.Dispose()
-        Assert.NotNull(seen)
-    End Sub
 
     <Fact>
     Public Sub Yearly_Grid_From_The_Hub_Shows_Directions_Totals_And_Change()
@@ -69,7 +40,7 @@ Public Class ProtocolTests
             Dim hub As frm_Protocol = OpenHub(main)
             hub.bt_Prot_Main.PerformClick()
             Application.DoEvents()
-            Dim w As frm_Protocol_Prot_Main = Child(Of frm_Protocol_Prot_Main)(main)
+            Dim w As frm_Protocol_Prot_Main = TestUi.Child(Of frm_Protocol_Prot_Main)(main)
             Dim g = w.GridEX1
             Dim r As Integer = RowOf(g, "Etos", 2092)
             Assert.Equal(RowOf(g, "Etos", 2091), r + 1)
@@ -94,7 +65,7 @@ Public Class ProtocolTests
             w.GridEX1.Row = RowOf(w.GridEX1, "Etos", 2081)
             Dim months As New List(Of String)
             Dim label As String = ""
-            OnModal(w.bt_Etos_Detailed,
+            TestUi.OnModal(w.bt_Etos_Detailed,
                     Sub(f)
                         Dim m = DirectCast(f, frm_Protocol_Prot_Main_PerMonth)
                         For i As Integer = 0 To m.GridEX1.RowCount - 1
@@ -119,7 +90,7 @@ Public Class ProtocolTests
             Dim text As String = Nothing
             Globals.Mode_Demo = True
             Try
-                OnModal(w.bt_Etos_Detailed,
+                TestUi.OnModal(w.bt_Etos_Detailed,
                         Sub(f)
                             Assert.IsNotType(Of frm_Protocol_Prot_Main_PerMonth)(f)
                             text = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
@@ -141,7 +112,7 @@ Public Class ProtocolTests
             Application.DoEvents()
             Dim cols As New List(Of String)
             Dim drawn As Drawing.Bitmap = Nothing
-            OnModal(w.bt_Stacked,
+            TestUi.OnModal(w.bt_Stacked,
                     Sub(f)
                         Dim c = DirectCast(f, frm_Protocol_Graphs_Prot_Main).Chart1
                         For Each el In c.SeriesCollection(0).Elements
@@ -167,7 +138,7 @@ Public Class ProtocolTests
             Dim hub As frm_Protocol = OpenHub(main)
             hub.bt_Frequently.PerformClick()
             Application.DoEvents()
-            Dim g = Child(Of frm_Protocol_Frequently_ApostApod)(main).GridEX1
+            Dim g = TestUi.Child(Of frm_Protocol_Frequently_ApostApod)(main).GridEX1
             Dim rows As New List(Of String)
             For i As Integer = 0 To g.RowCount - 1
                 Dim c = g.GetRow(i).Cells
