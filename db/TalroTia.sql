@@ -152,6 +152,13 @@ CREATE TABLE Torlafen_eltaaddress (
     perif nvarchar(100) NULL
 )
 GO
+CREATE TABLE Prot_Main (
+    M_AAProtok int NULL,
+    M_AADieyth int NULL,
+    M_Etos int NULL,
+    M_D_ID int NULL
+)
+GO
 INSERT INTO Torlafen_App (AppID, AppName, AppText, AppVer, AppDate, IsActive) VALUES (101, 'TalroTia', N'M.I.S. ΔΗΜΑΡΧΟΥ', '1.0', NULL, 1)
 GO
 INSERT INTO Torlafen_Ota_Params (OTA_IsDimos, OTA_Text, OTA_Name, OTA_Name_Gen, OTA_Nomarxia, OTA_Perifereia, OTA_DD_ID, OTA_ID, Icon_Dimou, Do_T) VALUES (1, '', '', '', '', '', NULL, NULL, '', 0)

@@ -259,7 +259,7 @@ Public Class Globals
         Else
             dtmp1 = dt1
             dtmp2 = dt2
-            Do While dtmp1 <= dtmp2
+            Do While dtmp1 < dtmp2
                 dtmp1 = dtmp1.AddDays(1)
                 If dtmp1.DayOfWeek = DayOfWeek.Sunday OrElse dtmp1.DayOfWeek = DayOfWeek.Saturday OrElse _
                 Check_Argies(dtmp1) Then Else z += 1
@@ -638,7 +638,7 @@ Public Class Globals
 
     Public Shared Function AFM_IsValid(ByVal VatId As String) As Boolean
         Dim i As Byte, Mod11 As Integer, Ypoloipo As Single, tmp As Integer = 0
-        If VatId.Length <> 9 Then Return False
+        If Not VatId Like "#########" Then Return False
         For i = 0 To 7
             tmp += 2 ^ (8 - i) * CType(VatId.Substring(i, 1), Integer)
         Next

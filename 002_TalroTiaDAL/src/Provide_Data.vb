@@ -29,7 +29,7 @@ Public Class Provide_Data
 
         cmdToExecute.Connection = strConn
 
-        cmdToExecute.CommandText = "INSERT INTO Ota( IsDimos , OtaDescr , NomosID , NomarxID , OtaPopul , IsSpecialGardetro , Kod_Eklog ) VALUES (@IsDimos ,@OtaDescr ,@NomosID ,@NomarxID ,@OtaPopul ,@IsSpecialGardetro ,@Kod_Eklog )"
+        cmdToExecute.CommandText = "INSERT INTO Torlafen_Ota( IsDimos , OtaDescr , NomosID , NomarxID , OtaPopul , IsSpecialGardetro , Kod_Eklog ) VALUES (@IsDimos ,@OtaDescr ,@NomosID ,@NomarxID ,@OtaPopul ,@IsSpecialGardetro ,@Kod_Eklog )"
 
         Dim prmIsDimos As New SqlParameter("@IsDimos", SqlDbType.Bit)
         ' The Boolean is mapped to 1 or 0 for the bit column. Both IIf branches are constants,
@@ -110,7 +110,7 @@ Public Class Provide_Data
 
         cmdToExecute.Connection = strConn
 
-        cmdToExecute.CommandText = "UPDATE Ota SET IsDimos=@IsDimos, OtaDescr=@OtaDescr, " + _
+        cmdToExecute.CommandText = "UPDATE Torlafen_Ota SET IsDimos=@IsDimos, OtaDescr=@OtaDescr, " + _
                                     "NomosID=@NomosID, NomarxID=@NomarxID, OtaPopul=@OtaPopul, " + _
                                     "IsSpecialGardetro=@IsSpecialGardetro, Kod_Eklog=@Kod_Eklog WHERE  OtaID=@OtaID"
 
@@ -185,7 +185,7 @@ Public Class Provide_Data
 
         cmdToExecute.Connection = strConn
 
-        cmdToExecute.CommandText = " DELETE FROM Ota WHERE OtaID=@OtaID"
+        cmdToExecute.CommandText = " DELETE FROM Torlafen_Ota WHERE OtaID=@OtaID"
 
         Dim prmOtaID As New SqlParameter("@OtaID", SqlDbType.Decimal)
         prmOtaID.Value = OtaID
@@ -221,7 +221,7 @@ Public Class Provide_Data
 
         cmdToExecute.Connection = strConn
 
-        cmdToExecute.CommandText = "INSERT INTO DD( OtaID , DDDescr , DDXaraktir , DDPopul , DDIsEdra , DDIsDimos ) VALUES (@OtaID ,@DDDescr ,@DDXaraktir ,@DDPopul ,@DDIsEdra ,@DDIsDimos )"
+        cmdToExecute.CommandText = "INSERT INTO Torlafen_DD( OtaID , DDDescr , DDXaraktir , DDPopul , DDIsEdra , DDIsDimos ) VALUES (@OtaID ,@DDDescr ,@DDXaraktir ,@DDPopul ,@DDIsEdra ,@DDIsDimos )"
 
         Dim prmOtaID As New SqlParameter("@OtaID", SqlDbType.Decimal)
         If (e.OtaID Is Nothing) Then
@@ -283,7 +283,7 @@ Public Class Provide_Data
 
         cmdToExecute.Connection = strConn
 
-        cmdToExecute.CommandText = "UPDATE DD SET  OtaID=@OtaID, DDDescr=@DDDescr, DDXaraktir=@DDXaraktir, DDPopul=@DDPopul, DDIsEdra=@DDIsEdra, DDIsDimos=@DDIsDimos WHERE  DDID=@DDID"
+        cmdToExecute.CommandText = "UPDATE Torlafen_DD SET  OtaID=@OtaID, DDDescr=@DDDescr, DDXaraktir=@DDXaraktir, DDPopul=@DDPopul, DDIsEdra=@DDIsEdra, DDIsDimos=@DDIsDimos WHERE  DDID=@DDID"
 
         Dim prmDDID As New SqlParameter("@DDID", SqlDbType.Decimal)
         prmDDID.Value = e.DDID
@@ -344,7 +344,7 @@ Public Class Provide_Data
 
         cmdToExecute.Connection = strConn
 
-        cmdToExecute.CommandText = " DELETE FROM DD WHERE DDID=@DDID"
+        cmdToExecute.CommandText = " DELETE FROM Torlafen_DD WHERE DDID=@DDID"
 
         Dim prmDDID As New SqlParameter("@DDID", SqlDbType.Decimal)
         prmDDID.Value = DDID
@@ -595,7 +595,7 @@ Public Class Provide_Data
         Try
             cmdToExecute.ExecuteNonQuery()
 
-            newID = LastIdentity(strConn)
+            newID = CLng(e.AppID)
 
         Catch ex As Exception
             Throw ex
@@ -1110,7 +1110,7 @@ Public Class Provide_Data
 
         cmdToExecute.Connection = strConn
 
-        cmdToExecute.CommandText = "UPDATE Torlafen_UserRole SET WHERE UserID=@UserID AND RoleID=@RoleID"
+        cmdToExecute.CommandText = "UPDATE Torlafen_UserRole SET RoleID=@RoleID WHERE UserID=@UserID AND RoleID=@RoleID"
 
         Dim prmUserID As New SqlParameter("@UserID", SqlDbType.Decimal)
         prmUserID.Value = e.UserID
@@ -1286,7 +1286,7 @@ Public Class Provide_Data
 
         cmdToExecute.Connection = strConn
 
-        cmdToExecute.CommandText = "UPDATE Torlafen_UserRight SET WHERE RoleID=@RoleID AND ActionID=@ActionID"
+        cmdToExecute.CommandText = "UPDATE Torlafen_UserRight SET ActionID=@ActionID WHERE RoleID=@RoleID AND ActionID=@ActionID"
 
         Dim prmRoleID As New SqlParameter("@RoleID", SqlDbType.Decimal)
         prmRoleID.Value = e.RoleID
@@ -1400,7 +1400,7 @@ Public Class Provide_Data
 
         cmdToExecute.Connection = strConn
 
-        cmdToExecute.CommandText = "INSERT INTO Nomarxia (NomarxDescr, NomosID) VALUES (@NomarxDescr, @NomosID)"
+        cmdToExecute.CommandText = "INSERT INTO Torlafen_Nomarxia (NomarxDescr, NomosID) VALUES (@NomarxDescr, @NomosID)"
 
         Dim prmNomarxDescr As New SqlParameter("@NomarxDescr", SqlDbType.NVarChar, 50)
         prmNomarxDescr.Value = "" & e.NomarxDescr
@@ -1437,7 +1437,7 @@ Public Class Provide_Data
 
         cmdToExecute.Connection = strConn
 
-        cmdToExecute.CommandText = "UPDATE Nomarxia SET NomarxDescr=@NomarxDescr, NomosID=@NomosID WHERE NomarxID=@NomarxID"
+        cmdToExecute.CommandText = "UPDATE Torlafen_Nomarxia SET NomarxDescr=@NomarxDescr, NomosID=@NomosID WHERE NomarxID=@NomarxID"
 
         Dim prmNomarxID As New SqlParameter("@NomarxID", SqlDbType.Decimal)
         prmNomarxID.Value = e.NomarxID
@@ -1474,7 +1474,7 @@ Public Class Provide_Data
 
         cmdToExecute.Connection = strConn
 
-        cmdToExecute.CommandText = "DELETE FROM Nomarxia WHERE NomarxID=@NomarxID"
+        cmdToExecute.CommandText = "DELETE FROM Torlafen_Nomarxia WHERE NomarxID=@NomarxID"
 
         Dim prmNomarxID As New SqlParameter("@NomarxID", SqlDbType.Decimal)
         prmNomarxID.Value = NomarxID
@@ -1508,7 +1508,7 @@ Public Class Provide_Data
 
         cmdToExecute.Connection = strConn
 
-        cmdToExecute.CommandText = "INSERT INTO Nomos (NomosDescr) VALUES (@NomosDescr)"
+        cmdToExecute.CommandText = "INSERT INTO Torlafen_Nomos (NomosDescr) VALUES (@NomosDescr)"
 
         Dim prmNomosDescr As New SqlParameter("@NomosDescr", SqlDbType.NVarChar, 50)
         prmNomosDescr.Value = "" & e.NomosDescr
@@ -1541,7 +1541,7 @@ Public Class Provide_Data
 
         cmdToExecute.Connection = strConn
 
-        cmdToExecute.CommandText = "UPDATE Nomos SET NomosDescr=@NomosDescr WHERE NomosID=@NomosID"
+        cmdToExecute.CommandText = "UPDATE Torlafen_Nomos SET NomosDescr=@NomosDescr WHERE NomosID=@NomosID"
 
         Dim prmNomosID As New SqlParameter("@NomosID", SqlDbType.Decimal)
         prmNomosID.Value = e.NomosID
@@ -1574,7 +1574,7 @@ Public Class Provide_Data
 
         cmdToExecute.Connection = strConn
 
-        cmdToExecute.CommandText = "DELETE FROM Nomos WHERE NomosID=@NomosID"
+        cmdToExecute.CommandText = "DELETE FROM Torlafen_Nomos WHERE NomosID=@NomosID"
 
         Dim prmNomosID As New SqlParameter("@NomosID", SqlDbType.Decimal)
         prmNomosID.Value = NomosID

@@ -823,7 +823,7 @@ Public Class Load_Data
 
     Public Shared Function LoadUserRoleFromDb(ByVal UserID As Long, ByVal RoleID As Long) As UserRole
         Dim oConnection As SqlConnection = GetNewConnection("TalroTia")
-        Dim oComm As SqlCommand = New SqlCommand("SELECT " + UserRole.SelectStatement + " WHERE  T1.UserID=@UserID AND  RoleID=@RoleID", oConnection)
+        Dim oComm As SqlCommand = New SqlCommand("SELECT " + UserRole.SelectStatement + " WHERE  T1.UserID=@UserID AND  T1.RoleID=@RoleID", oConnection)
 
         Dim oParam As SqlParameter
         Dim oUserRole As UserRole = New UserRole()
@@ -1102,7 +1102,7 @@ Public Class Load_Data
 
         If pNomarxID <> "" Then WhereStatement = WhereStatement & " AND NomarxID=@NomarxID"
         If pNomarxDescr <> "" Then WhereStatement = WhereStatement & " AND NomarxDescr LIKE @NomarxDescr"
-        If pNomosID <> "" Then WhereStatement = WhereStatement & " AND NomosID=@NomosID"
+        If pNomosID <> "" Then WhereStatement = WhereStatement & " AND T1.NomosID=@NomosID"
 
         Dim oComm As SqlCommand = New SqlCommand("SELECT " & StrTop & " " & Nomarxia.SelectStatement & " " & WhereStatement & " ORDER BY NomarxDescr", oConnection)
         If pNomarxID <> "" Then oComm.Parameters.AddWithValue("@NomarxID", pNomarxID)
