@@ -1,10 +1,11 @@
 ''' <summary>
-''' The chosen fiscal year's amounts per month, as usp_MIS_Plirotheda_PerMonth returns them. The years list is newest
+''' The chosen fiscal year's amounts per month, as the procedure in Procedure returns them. The years list is newest
 ''' first, so the window opens on the latest year.
 ''' </summary>
 Public Class frm_TorlafenOik_Plirotheda
 
     Private ds As New DataSet
+    Protected Procedure As String = "usp_MIS_Plirotheda_PerMonth"
 
     Private Sub frm_TorlafenOik_Plirotheda_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
@@ -25,7 +26,7 @@ Public Class frm_TorlafenOik_Plirotheda
 
     Private Sub Populate_Data()
         Dim conn As SqlClient.SqlConnection = DAL.Globals.GetNewConnection("TorlafenOik")
-        Dim cmd As New SqlClient.SqlCommand("usp_MIS_Plirotheda_PerMonth", conn)
+        Dim cmd As New SqlClient.SqlCommand(Procedure, conn)
         Try
             Me.Cursor = Cursors.WaitCursor
             cmd.CommandType = CommandType.StoredProcedure
