@@ -140,6 +140,7 @@ Partial Public Class frm_ManageDB
 					comd1.ExecuteNonQuery()
 				End If
 			End If 'Local Computer 
+			System.Data.SqlClient.SqlConnection.ClearAllPools()
 			Application.DoEvents()
 			Str_State = "Η Επαναφορά ολοκληρώθηκε επιτυχώς."
 			' Invoke runs the UI update on the form's thread.

@@ -140,14 +140,8 @@ Public Class ManageDBTests
     <Fact>
     Public Sub Backup_Then_Restore_Brings_The_Row_Back()
         TestDb.Ready()
-        TestDb.Exec("TalroTia", "CREATE TABLE ManageDB_Probe (ID int, Txt nvarchar(50))")
-        ' Until db/TalroTia.sql holds them.
-        If CInt(TestDb.Scalar("TalroTia", "select count(*) from sysobjects where name = 'Torlafen_DefaultValues'")) = 0 Then
-            TestDb.Exec("TalroTia", "CREATE TABLE Torlafen_DefaultValues (DefValID int IDENTITY(1,1) PRIMARY KEY, AppID int, DefValueName nvarchar(255), DefValue nvarchar(255))")
-            TestDb.Exec("TalroTia", "CREATE TABLE Torlafen_App (AppID int, AppName nvarchar(50))")
-            TestDb.Exec("TalroTia", "INSERT INTO Torlafen_App (AppID, AppName) VALUES (101, 'TalroTia')")
-        End If
-        TestDb.Exec("TalroTia", "INSERT INTO ManageDB_Probe (ID, Txt) VALUES (1, @p0)", "before")
+        TestDb.Exec("TalroTia", "INSERT INTO Torlafen_Signatures (S_Title, S_Text, S_Def) VALUES ('Επαναφορά', @p0, 0)", "before")
+        Dim id As String = CStr(TestDb.Scalar("TalroTia", "SELECT S_ID FROM Torlafen_Signatures WHERE S_Title = 'Επαναφορά'"))
         Dim folder As String = Path.Combine(Path.GetTempPath(), "managedb-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim f As New frm_ManageDB
@@ -159,7 +153,7 @@ Public Class ManageDBTests
         Assert.Equal("Το αντίγραφο δημιουργήθηκε επιτυχώς.", f.lbl_Exec_BackUp.Text)
         Dim bak As String = Directory.GetFiles(folder, "TalroTia_BackUp_*.bak").Single()
 
-        TestDb.Exec("TalroTia", "UPDATE ManageDB_Probe SET Txt = @p0 WHERE ID = 1", "after")
+        TestDb.Exec("TalroTia", "UPDATE Torlafen_Signatures SET S_Text = @p0 WHERE S_ID = @p1", "after", id)
         ' The safety backup the restore makes first must not take the same (per-second) file name.
         Threading.Thread.Sleep(1100)
         f.txt_Bak_Path.Text = bak
@@ -170,9 +164,8 @@ Public Class ManageDBTests
                          End Sub)
         Assert.Equal("Η Επαναφορά ολοκληρώθηκε επιτυχώς.", f.lbl_Exec_Restore.Text)
         Assert.Equal(2, Directory.GetFiles(folder, "*.bak").Length)
-        ' The restore ended the pooled connections to the database.
-        SqlConnection.ClearAllPools()
-        Assert.Equal("before", TestDb.Scalar("TalroTia", "SELECT Txt FROM ManageDB_Probe WHERE ID = 1"))
+        ' The program reads the restored database again through its pooled connections.
+        Assert.Equal("before", Load_Data.LoadAllTorlafen_SignaturesFromDb(id, "", -1)(0).S_Text)
 
         ' Closing keeps the folder as the default for next time.
         f.Close()
