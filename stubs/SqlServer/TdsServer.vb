@@ -12,6 +12,9 @@ Public Class TdsServer
     Private nextSpid As Integer = 51
     Private nextTranId As Long = 1
     Friend SchemaVersion As Integer
+    ' The one login the stand-in accepts, as TalroTia_config.xml holds it.
+    Friend Const LoginName As String = "sa"
+    Friend Const LoginPassword As String = "sa"
 
     Public Sub New(dataFolder As String, Optional port As Integer = 14330)
         Me.dataFolder = Path.GetFullPath(dataFolder)
@@ -284,10 +287,21 @@ Partial Friend Class Session
         Dim wanted As Integer = BitConverter.ToInt32(msg, 8)
         Dim db As String = LoginString(msg, 68)
         If db = "" Then db = "master"
+        Dim user As String = LoginString(msg, 40)
+        ' LOGIN7 sends the password with each byte's halves swapped and XORed with A5.
+        Dim pass() As Byte = Encoding.Unicode.GetBytes(LoginString(msg, 44))
+        For i As Integer = 0 To pass.Length - 1
+            pass(i) = CByte((((pass(i) Xor &HA5) << 4) Or ((pass(i) Xor &HA5) >> 4)) And 255)
+        Next
+        If Not String.Equals(user, TdsServer.LoginName, StringComparison.OrdinalIgnoreCase) OrElse Encoding.Unicode.GetString(pass) <> TdsServer.LoginPassword Then
+            w.ErrorToken(18456, "Login failed for user '" & user & "'.")
+            w.Done(&HFD, 2, 0, 0)
+            Return
+        End If
         Try
-            UseDatabase(db, True)
+            UseDatabase(db, False)
         Catch ex As Exception
-            w.ErrorToken(4060, "Cannot open database """ & db & """ requested by the login. " & ex.Message)
+            w.ErrorToken(4060, "Cannot open database """ & db & """ requested by the login. The login failed.")
             w.Done(&HFD, 2, 0, 0)
             Return
         End Try

@@ -84,18 +84,25 @@ Public Class ManageDBTests
             Application.DoEvents()
             Assert.Equal("Επιτυχής σύνδεση.", f.lbl_Status_SQL.Text)
 
-            ' A database name the server cannot open.
-            f.txt_Database.Text = "No/Such"
+            ' A database that does not exist, then a wrong password: the login fails and no database appears.
+            f.txt_Database.Text = "NoSuchDb"
             f.ubt_Check_SQLConn.PerformClick()
             Application.DoEvents()
             Assert.Equal("Αδύνατη δημιουργία σύνδεσης.", f.lbl_Status_SQL.Text)
             Assert.Equal(Drawing.Color.Red, f.lbl_Status_SQL.ForeColor)
+            Assert.False(File.Exists(Path.Combine(TestDb.DataFolder, "NoSuchDb.db")))
+            f.txt_Database.Text = "TalroTia"
+            f.txt_Passwd.Text = "wrong"
+            f.ubt_Check_SQLConn.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("Αδύνατη δημιουργία σύνδεσης.", f.lbl_Status_SQL.Text)
         End Using
     End Sub
 
     <Fact>
     Public Sub Save_Rewrites_Config_And_Reloads_Connections()
         BesideExe(Sub()
+                      TestDb.Exec("master", "CREATE DATABASE Kliseis_Saved")
                       Using f As New frm_ManageDB
                           f.Show()
                           f.cmb_Applications.SelectedValue = "Kliseis"
@@ -117,6 +124,7 @@ Public Class ManageDBTests
     Public Sub Activation_Installs_The_Module_Procedures()
         BesideExe(Sub()
                       ' A new, empty database for the module; activation runs Scripts\Kliseis.sql on it.
+                      TestDb.Exec("master", "CREATE DATABASE Kliseis_Act")
                       Globals.App_ConStrings("Kliseis") = TestDb.ConString("Kliseis").Replace("Database=Kliseis", "Database=Kliseis_Act")
                       Using f As New frm_ManageDB
                           f.Show()
