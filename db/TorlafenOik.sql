@@ -1,5 +1,6 @@
 CREATE TABLE MIS_Xriseis (
-    Xrisi int NOT NULL PRIMARY KEY
+    Xrisi int NOT NULL,
+    CONSTRAINT PK_MIS_Xriseis PRIMARY KEY CLUSTERED (Xrisi DESC)
 )
 GO
 CREATE TABLE MIS_Mines (

@@ -452,7 +452,7 @@ Public Class frm_TorlafenOik_CompareXrisis
     Private Sub frm_TorlafenOik_CompareXrisis_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim ds As DataSet
         Try
-            ds = DAL.Globals.GetDataSet("select * from MIS_Xriseis order by Xrisi desc", "TorlafenOik")
+            ds = DAL.Globals.GetDataSet("select * from MIS_Xriseis", "TorlafenOik")
             If ds.Tables.Count > 0 Then
                 If ds.Tables(0).Rows.Count > 0 Then
                     cmb_Xrisis.DataSource = ds.Tables(0)

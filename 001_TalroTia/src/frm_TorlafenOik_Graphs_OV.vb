@@ -26,7 +26,7 @@ Public Class frm_TorlafenOik_Graphs_OV
     Private Sub frm_TorlafenOik_Graphs_OV_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Dim dsXriseis As DataSet
-            dsXriseis = Globals.GetDataSet("select * from MIS_Xriseis order by Xrisi desc", "TorlafenOik")
+            dsXriseis = Globals.GetDataSet("select * from MIS_Xriseis", "TorlafenOik")
             If dsXriseis.Tables.Count > 0 Then
                 If dsXriseis.Tables(0).Rows.Count > 0 Then
                     Me.cmb_Xrisis.DataSource = dsXriseis.Tables(0)

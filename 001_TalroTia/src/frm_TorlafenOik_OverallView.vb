@@ -33,7 +33,7 @@ Public Class frm_TorlafenOik_OverallView
 
     Private Sub frm_TorlafenOik_OverallView_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Dim ds_Xrisis As DataSet = Globals.GetDataSet("select * from MIS_Xriseis order by Xrisi desc", "TorlafenOik")
+            Dim ds_Xrisis As DataSet = Globals.GetDataSet("select * from MIS_Xriseis", "TorlafenOik")
 
             If ds_Xrisis.Tables.Count > 0 Then
                 If ds_Xrisis.Tables(0).Rows.Count > 0 Then

@@ -245,7 +245,7 @@ Public Class frm_TorlafenOik_SearchCitizensTransactions
                 End If
 
                 ds = New DataSet
-                ds = TalroTia.DAL.Globals.GetDataSet("select * from MIS_Xriseis order by Xrisi desc", "TorlafenOik")
+                ds = TalroTia.DAL.Globals.GetDataSet("select * from MIS_Xriseis", "TorlafenOik")
                 If ds.Tables.Count > 0 Then
                     If ds.Tables(0).Rows.Count > 0 Then
                         ' One procedure call per row of MIS_Xriseis, each appending to ds_Prom.
@@ -262,7 +262,7 @@ Public Class frm_TorlafenOik_SearchCitizensTransactions
                 End If
             Else
                 ds = New DataSet
-                ds = TalroTia.DAL.Globals.GetDataSet("select * from MIS_Xriseis order by Xrisi desc", "TorlafenOik")
+                ds = TalroTia.DAL.Globals.GetDataSet("select * from MIS_Xriseis", "TorlafenOik")
                 If ds.Tables.Count > 0 Then
                     If ds.Tables(0).Rows.Count > 0 Then
                         For i = 0 To ds.Tables(0).Rows.Count - 1

@@ -1051,6 +1051,7 @@ Friend Class TSqlBatch
             If IsName(r(0)) AndAlso Not IsWord(r(0), "CONSTRAINT", "PRIMARY", "UNIQUE", "FOREIGN", "CHECK", "INDEX") AndAlso FindWord(r(0), r(1), "IDENTITY") > 0 Then identityCol = toks(r(0)).Text
         Next
         Dim parts As New List(Of String)
+        Dim clustered As String = ""
         For Each r As Integer() In elems
             Dim j As Integer = r(0)
             If IsWord(j, "CONSTRAINT") Then j += 2
@@ -1062,13 +1063,15 @@ Friend Class TSqlBatch
                 Dim close As Integer = MatchParen(open)
                 Dim cols As New List(Of String)
                 For Each cr As Integer() In SplitArgs(open + 1, close)
-                    cols.Add(toks(cr(0)).Text)
+                    cols.Add(QuoteId(toks(cr(0)).Text) & If(IsWord(cr(0) + 1, "DESC"), " DESC", ""))
                 Next
                 If isPk AndAlso identityCol IsNot Nothing Then
-                    If cols.Count = 1 AndAlso String.Equals(cols(0), identityCol, StringComparison.OrdinalIgnoreCase) Then Continue For
+                    If cols.Count = 1 AndAlso String.Equals(cols(0), QuoteId(identityCol), StringComparison.OrdinalIgnoreCase) Then Continue For
                     isPk = False
                 End If
-                parts.Add(If(isPk, "PRIMARY KEY (", "UNIQUE (") & String.Join(", ", cols.ConvertAll(Function(x) QuoteId(x))) & ")")
+                ' A clustered key keeps the rows in its order, so a plain SELECT returns them so.
+                If isPk AndAlso FindWord(j, open, "CLUSTERED") > 0 Then clustered = " WITHOUT ROWID"
+                parts.Add(If(isPk, "PRIMARY KEY (", "UNIQUE (") & String.Join(", ", cols) & ")")
             ElseIf IsWord(j, "FOREIGN", "CHECK", "INDEX") Then
                 Continue For
             Else
@@ -1076,7 +1079,7 @@ Friend Class TSqlBatch
             End If
         Next
         Dim temp As Boolean = name.StartsWith("#")
-        RunDdl("CREATE " & If(temp, "TEMP ", "") & "TABLE " & QuoteId(name) & " (" & String.Join(", ", parts) & ")")
+        RunDdl("CREATE " & If(temp, "TEMP ", "") & "TABLE " & QuoteId(name) & " (" & String.Join(", ", parts) & ")" & clustered)
     End Sub
 
     Private Function ColumnDef(a As Integer, b As Integer) As String
