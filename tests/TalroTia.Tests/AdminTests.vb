@@ -5,36 +5,9 @@ Imports TalroTia
 ''' <summary>
 ''' The administration windows (users, roles, actions, signatures) and the look-up pickers, driven
 ''' through their own buttons under Xvfb. Dialogs the windows open with ShowDialog, and their
-''' MessageBox questions, are answered by a timer while the dialog runs.
+''' MessageBox questions, are answered through TestUi.OnModal.
 ''' </summary>
 Public Class AdminTests
-
-    Private Shared LastMessage As String
-
-    ''' <summary>Runs act on the first open window whose class is named typeName, once it shows.</summary>
-    Private Shared Sub WhenOpen(ByVal typeName As String, ByVal act As Action(Of Form))
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.GetType().Name = typeName AndAlso f.Visible Then
-                                       t.Stop()
-                                       t.Dispose()
-                                       act(f)
-                                       Return
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
-
-    ''' <summary>Answers the next message box with answer, keeping its caption in LastMessage.</summary>
-    Private Shared Sub Answer(ByVal answer As DialogResult)
-        LastMessage = Nothing
-        WhenOpen("MessageBoxForm", Sub(f)
-                                       LastMessage = f.Text
-                                       f.DialogResult = answer
-                                   End Sub)
-    End Sub
 
     ''' <summary>Presses the search window's toolbar button with that Tag.</summary>
     Private Shared Sub Press(ByVal tb As ToolBar, ByVal tag As String)
@@ -110,14 +83,13 @@ Public Class AdminTests
         s.txt_Name.Text = "Μαρία"
         Click(s.bt_Search)
         Assert.Equal(1, s.GridEX1.RowCount)
-        WhenOpen("frm_EditAppUser", Sub(f)
-                                        Dim d As frm_EditAppUser = DirectCast(f, frm_EditAppUser)
-                                        Click(d.Toolbar1.bt_Edit)
-                                        d.txt_UserFullName.Text = "Μαρία Αλλαγή"
-                                        Click(d.Toolbar1.bt_Save)
-                                        Click(d.Toolbar1.bt_Close)
-                                    End Sub)
-        Press(s.ToolBar1, "EDIT")
+        TestUi.OnModal(Of frm_EditAppUser)(Sub() Press(s.ToolBar1, "EDIT"),
+            Sub(d)
+                Click(d.Toolbar1.bt_Edit)
+                d.txt_UserFullName.Text = "Μαρία Αλλαγή"
+                Click(d.Toolbar1.bt_Save)
+                Click(d.Toolbar1.bt_Close)
+            End Sub)
         Assert.Equal("Μαρία Αλλαγή", s.GridEX1.GetRow(0).Cells("UserLastName").Value)
         Assert.Equal(2, Count("SELECT COUNT(*) FROM Torlafen_UserRole WHERE UserID = @p0", id))
         Assert.NotNull(Load_Data.LoadAppUserFromDbWithUserName("m1", "maria"))
@@ -127,8 +99,7 @@ Public Class AdminTests
         ed.InitData(id)
         ed.Show()
         Application.DoEvents()
-        Answer(DialogResult.Yes)
-        Click(ed.Toolbar1.bt_Delete)
+        TestUi.OnModal(Of Form)(AddressOf ed.Toolbar1.bt_Delete.PerformClick, Sub(m) m.DialogResult = DialogResult.Yes)
         Assert.Equal(0, Count("SELECT COUNT(*) FROM Torlafen_User WHERE UserID = @p0", id))
         Assert.Equal(0, Count("SELECT COUNT(*) FROM Torlafen_UserRole WHERE UserID = @p0", id))
     End Sub
@@ -179,8 +150,7 @@ Public Class AdminTests
         Assert.Equal(1, s.GridEX1.RowCount)
         s.Close()
 
-        Answer(DialogResult.Yes)
-        Click(ed.Toolbar1.bt_Delete)
+        TestUi.OnModal(Of Form)(AddressOf ed.Toolbar1.bt_Delete.PerformClick, Sub(m) m.DialogResult = DialogResult.Yes)
         Assert.Equal(0, Count("SELECT COUNT(*) FROM Torlafen_Role WHERE RoleID = @p0", copyID))
         Assert.Equal(0, Count("SELECT COUNT(*) FROM Torlafen_UserRight WHERE RoleID = @p0", copyID))
         Assert.Equal(2, Count("SELECT COUNT(*) FROM Torlafen_UserRight WHERE RoleID = @p0", id))
@@ -199,14 +169,13 @@ Public Class AdminTests
         Assert.Equal(1, s.GridEX1.RowCount)
         Assert.False(s.ToolBar1.Buttons(0).Enabled)
 
-        WhenOpen("frm_EditAction", Sub(f)
-                                       Dim d As frm_EditAction = DirectCast(f, frm_EditAction)
-                                       Click(d.Toolbar1.bt_Edit)
-                                       d.txt_ActionDescr.Text = "Εκτύπωση καρτέλας"
-                                       Click(d.Toolbar1.bt_Save)
-                                       Click(d.Toolbar1.bt_Close)
-                                   End Sub)
-        Press(s.ToolBar1, "EDIT")
+        TestUi.OnModal(Of frm_EditAction)(Sub() Press(s.ToolBar1, "EDIT"),
+            Sub(d)
+                Click(d.Toolbar1.bt_Edit)
+                d.txt_ActionDescr.Text = "Εκτύπωση καρτέλας"
+                Click(d.Toolbar1.bt_Save)
+                Click(d.Toolbar1.bt_Close)
+            End Sub)
         Assert.Equal("Εκτύπωση καρτέλας", s.GridEX1.GetRow(0).Cells("ActionDescr").Value)
         Assert.Equal("Εκτύπωση καρτέλας", TestDb.Scalar("TalroTia", "SELECT ActionDescr FROM Torlafen_Action WHERE ActionID = 9001"))
         s.Close()
@@ -245,8 +214,7 @@ Public Class AdminTests
             Assert.Equal(1, s.GridEX1.RowCount)
             s.Close()
 
-            Answer(DialogResult.Yes)
-            Click(ed.Toolbar1.bt_Delete)
+            TestUi.OnModal(Of Form)(AddressOf ed.Toolbar1.bt_Delete.PerformClick, Sub(m) m.DialogResult = DialogResult.Yes)
             Assert.Equal(0, Count("SELECT COUNT(*) FROM Torlafen_Signatures WHERE S_ID = @p0", id))
         Finally
             API.UserActions = Nothing
@@ -262,14 +230,10 @@ Public Class AdminTests
         ed.Show()
         Application.DoEvents()
         ed.txt_S_Text.Text = "Χωρίς τίτλο"
-        Answer(DialogResult.OK)
-        Click(ed.Toolbar1.bt_Save)
-        Assert.Equal("Σφάλμα Αποθήκευσης...", LastMessage)
+        TestUi.OnModal(Of Form)(AddressOf ed.Toolbar1.bt_Save.PerformClick, Sub(m) Assert.Equal("Σφάλμα Αποθήκευσης...", m.Text))
         ed.txt_Title.Text = "Χωρίς κείμενο"
         ed.txt_S_Text.Text = ""
-        Answer(DialogResult.OK)
-        Click(ed.Toolbar1.bt_Save)
-        Assert.Equal("Σφάλμα Αποθήκευσης...", LastMessage)
+        TestUi.OnModal(Of Form)(AddressOf ed.Toolbar1.bt_Save.PerformClick, Sub(m) Assert.Equal("Σφάλμα Αποθήκευσης...", m.Text))
         Assert.Equal("", ed.txt_ID.Text)
         Assert.Equal(0, Count("SELECT COUNT(*) FROM Torlafen_Signatures WHERE S_Title = 'Χωρίς κείμενο'"))
         ed.Close()
@@ -291,8 +255,7 @@ Public Class AdminTests
             Assert.Equal(2, s.GridEX1.RowCount)
             s.GridEX1.Rows(0).Selected = True
             s.GridEX1.Rows(1).Selected = True
-            Answer(DialogResult.Yes)
-            Guarded(AddressOf s.mnu_Delete.MenuItems(0).PerformClick)
+            TestUi.OnModal(Of Form)(AddressOf s.mnu_Delete.MenuItems(0).PerformClick, Sub(m) m.DialogResult = DialogResult.Yes)
             Assert.Equal(0, s.GridEX1.RowCount)
             Assert.Equal(0, Count("SELECT COUNT(*) FROM Torlafen_Signatures WHERE S_Title LIKE 'Μαζική%'"))
             s.Close()
@@ -329,12 +292,11 @@ Public Class AdminTests
         Dim f As Form = Host(p)
         p.Init("Signatures")
         p.BoundText = "Επιλογή"
-        WhenOpen("frm_LookUp", Sub(l)
-                                   Dim d As frm_LookUp = DirectCast(l, frm_LookUp)
-                                   d.GridEX1.Row = 0
-                                   Click(d.bt_OK)
-                               End Sub)
-        PressLookUp(p.EditBox1)
+        TestUi.OnModal(Of frm_LookUp)(Sub() PressLookUp(p.EditBox1),
+            Sub(d)
+                d.GridEX1.Row = 0
+                Click(d.bt_OK)
+            End Sub)
         Assert.Equal("Επιλογή υπογραφής", p.BoundText)
         Assert.Equal("Ο Γραμματέας", p.ObjectInfo.S_Text)
         f.Close()
@@ -352,22 +314,20 @@ Public Class AdminTests
         Dim c As New TorlafenSelectOtaDD
         Dim f As Form = Host(c)
         c.OtaName = "Δήμος Επιλ"
-        WhenOpen("frm_LookUpOta", Sub(l)
-                                      Dim d As frm_LookUpOta = DirectCast(l, frm_LookUpOta)
-                                      d.GridEX1.Row = 0
-                                      Click(d.bt_OK)
-                                  End Sub)
-        PressLookUp(c.cmb_Ota)
+        TestUi.OnModal(Of frm_LookUpOta)(Sub() PressLookUp(c.cmb_Ota),
+            Sub(d)
+                d.GridEX1.Row = 0
+                Click(d.bt_OK)
+            End Sub)
         Assert.Equal(otaID, CInt(c.OtaID))
         Assert.Equal("Δήμος Επιλογής", c.OtaName)
         Assert.Equal("Νομός Επιλογής", c.NomosDescr)
 
-        WhenOpen("frm_LookUpDD", Sub(l)
-                                     Dim d As frm_LookUpDD = DirectCast(l, frm_LookUpDD)
-                                     d.GridEX1.Row = 0
-                                     Click(d.bt_OK)
-                                 End Sub)
-        PressLookUp(c.cmb_DD)
+        TestUi.OnModal(Of frm_LookUpDD)(Sub() PressLookUp(c.cmb_DD),
+            Sub(d)
+                d.GridEX1.Row = 0
+                Click(d.bt_OK)
+            End Sub)
         Assert.Equal("Κοινότητα Επιλογής", c.DDName)
         Assert.NotNull(c.DDID)
         f.Close()
@@ -383,12 +343,11 @@ Public Class AdminTests
         Dim f As Form = Host(a)
         a.AddrRoad = "ΕΡΜ"
         a.AddrCity = "ΘΕΣΣ"
-        WhenOpen("frm_LookUpAddrRoad", Sub(l)
-                                           Dim d As frm_LookUpAddrRoad = DirectCast(l, frm_LookUpAddrRoad)
-                                           d.GridEX1.Row = 0
-                                           Click(d.bt_OK)
-                                       End Sub)
-        PressLookUp(a.cmb_AddrRoad)
+        TestUi.OnModal(Of frm_LookUpAddrRoad)(Sub() PressLookUp(a.cmb_AddrRoad),
+            Sub(d)
+                d.GridEX1.Row = 0
+                Click(d.bt_OK)
+            End Sub)
         Assert.Equal("ΕΡΜΟΥ", a.AddrRoad)
         Assert.Equal("54623", a.AddrZip)
         Assert.Equal("ΘΕΣΣΑΛΟΝΙΚΗ", a.AddrCity)

@@ -3,13 +3,6 @@ Imports TalroTia
 
 Public Class FleetKliseisTests
 
-    Private Function Cells(grid As Janus.Windows.GridEX.GridEX, etos As Integer) As Janus.Windows.GridEX.GridEXCellCollection
-        For i As Integer = 0 To grid.RowCount - 1
-            If CInt(grid.GetRow(i).Cells("Etos").Value) = etos Then Return grid.GetRow(i).Cells
-        Next
-        Return Nothing
-    End Function
-
     <Fact>
     Public Sub Fleet_Overview_Shows_Vehicles_Trips_And_Km_Per_Year()
         TestDb.Ready()
@@ -20,11 +13,11 @@ Public Class FleetKliseisTests
         Using w As New frm_Fleet_SynolikiEikona
             w.Show()
             Application.DoEvents()
-            Dim c = Cells(w.GridEX1, 2041)
+            Dim c = RowOf(w.GridEX1, "Etos", 2041).Cells
             Assert.Equal(2, CInt(c("Oximata").Value))
             Assert.Equal(3, CInt(c("Kiniseis").Value))
             Assert.Equal(235, CInt(c("Km").Value))
-            Assert.Equal(10, CInt(Cells(w.GridEX1, 2040)("Km").Value))
+            Assert.Equal(10, CInt(RowOf(w.GridEX1, "Etos", 2040).Cells("Km").Value))
         End Using
     End Sub
 
@@ -36,7 +29,7 @@ Public Class FleetKliseisTests
         Using w As New frm_Kliseis_OverallView
             w.Show()
             Application.DoEvents()
-            Dim c = Cells(w.GridEX1, 2041)
+            Dim c = RowOf(w.GridEX1, "Etos", 2041).Cells
             Assert.Equal(2, CInt(c("Kliseis").Value))
             Assert.Equal(1, CInt(c("Eksoflimenes").Value))
             Assert.Equal(120.5D, CDec(c("Prostima").Value))

@@ -9,26 +9,6 @@ Public Class GardetroTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Presses a button that opens a window with ShowDialog; returns that window after its Load (closed again).</summary>
-    Private Shared Function Dialog(Of T As Form)(ByVal button As Janus.Windows.EditControls.UIButton) As T
-        Dim found As T = Nothing
-        Dim tm As New Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                For Each o As Form In Application.OpenForms
-                                    If TypeOf o Is T Then
-                                        tm.Stop()
-                                        found = CType(o, T)
-                                        o.Close()
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-        Press(button)
-        tm.Stop()
-        Return found
-    End Function
-
     ''' <summary>Opens the hub, presses one of its buttons and returns the yearly window it opened.</summary>
     Private Shared Function Yearly(Of T As Form)(ByVal button As Func(Of frm_Torlafen_Gardetro, Janus.Windows.EditControls.UIButton)) As T
         TestDb.Ready()
@@ -39,16 +19,6 @@ Public Class GardetroTests
         Dim f As T = Application.OpenForms.OfType(Of T)().First()
         hub.Close()
         Return f
-    End Function
-
-    Private Shared Function RowOf(ByVal g As Janus.Windows.GridEX.GridEX, ByVal key As String, ByVal value As Object) As Janus.Windows.GridEX.GridEXRow
-        For i As Integer = 0 To g.RowCount - 1
-            If CStr(g.GetRow(i).Cells(key).Value) = CStr(value) Then
-                g.Row = i
-                Return g.GetRow(i)
-            End If
-        Next
-        Return Nothing
     End Function
 
     Private Shared Sub Gen(ByVal etos As Integer, ByVal day As Date, ByVal sex As String, ByVal n As Integer)
@@ -140,7 +110,8 @@ Public Class GardetroTests
 
         Dim f As frm_Torlafen_Gardetro_Gen = Yearly(Of frm_Torlafen_Gardetro_Gen)(Function(h) h.UiButton1)
         RowOf(f.GridEX1, "Etos", 2090)
-        Dim m As frm_Torlafen_Gardetro_Gen_PerMonth = Dialog(Of frm_Torlafen_Gardetro_Gen_PerMonth)(f.bt_Etos_Detailed)
+        Dim m As frm_Torlafen_Gardetro_Gen_PerMonth = Nothing
+        TestUi.OnModal(Of frm_Torlafen_Gardetro_Gen_PerMonth)(AddressOf f.bt_Etos_Detailed.PerformClick, Sub(d) m = d)
         f.Close()
         Dim g As Janus.Windows.GridEX.GridEX = m.GridEX1
 
@@ -163,7 +134,8 @@ Public Class GardetroTests
 
         Dim f As frm_Torlafen_Gardetro_Death = Yearly(Of frm_Torlafen_Gardetro_Death)(Function(h) h.bt_Death)
         RowOf(f.GridEX1, "Etos", 2090)
-        Dim m As frm_Torlafen_Gardetro_Death_PerMonth = Dialog(Of frm_Torlafen_Gardetro_Death_PerMonth)(f.bt_Etos_Detailed)
+        Dim m As frm_Torlafen_Gardetro_Death_PerMonth = Nothing
+        TestUi.OnModal(Of frm_Torlafen_Gardetro_Death_PerMonth)(AddressOf f.bt_Etos_Detailed.PerformClick, Sub(d) m = d)
         f.Close()
         Dim g As Janus.Windows.GridEX.GridEX = m.GridEX1
 
@@ -183,7 +155,8 @@ Public Class GardetroTests
 
         Dim f As frm_Torlafen_Gardetro_Wed = Yearly(Of frm_Torlafen_Gardetro_Wed)(Function(h) h.bt_Wed)
         RowOf(f.GridEX1, "Etos", 2090)
-        Dim m As frm_Torlafen_Gardetro_Wed_PerMonth = Dialog(Of frm_Torlafen_Gardetro_Wed_PerMonth)(f.bt_Etos_Detailed)
+        Dim m As frm_Torlafen_Gardetro_Wed_PerMonth = Nothing
+        TestUi.OnModal(Of frm_Torlafen_Gardetro_Wed_PerMonth)(AddressOf f.bt_Etos_Detailed.PerformClick, Sub(d) m = d)
         f.Close()
         Dim g As Janus.Windows.GridEX.GridEX = m.GridEX1
 
@@ -202,13 +175,29 @@ Public Class GardetroTests
         Gen(2080, #1/1/2080#, "Θ", 3)
 
         Dim f As frm_Torlafen_Gardetro_Gen = Yearly(Of frm_Torlafen_Gardetro_Gen)(Function(h) h.UiButton1)
-        Dim c As frm_Torlafen_Gardetro_Graphs_Gen = Dialog(Of frm_Torlafen_Gardetro_Graphs_Gen)(f.bt_Stacked)
+        Dim c As frm_Torlafen_Gardetro_Graphs_Gen = Nothing
+        TestUi.OnModal(Of frm_Torlafen_Gardetro_Graphs_Gen)(AddressOf f.bt_Stacked.PerformClick, Sub(d) c = d)
         f.Close()
         Dim names As List(Of String) = c.Chart1.SeriesCollection(0).Elements.Select(Function(el) el.Name).ToList()
         Dim e2080 = c.Chart1.SeriesCollection(0).Elements(names.IndexOf("2080"))
 
         Assert.Equal(3, e2080.YValue)
         Assert.True(names.IndexOf("2079") < names.IndexOf("2080"))
+    End Sub
+
+    ''' <summary>Εκτύπωση on the deaths chart prints it on the default printer: cups-pdf writes it into ~/PDF.</summary>
+    <Fact>
+    Public Sub Deaths_Chart_Is_Printed_On_The_Default_Printer()
+        TestDb.Ready()
+        TestDb.Exec("Torlafen_Gardetro", "INSERT INTO Gardetro_Death (ID_Etos, Death_Date, Sex) VALUES (2070, @p0, 'Α')", #5/5/2070#)
+        Dim folder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim started As Date = Now.AddSeconds(-1)
+        Dim f As frm_Torlafen_Gardetro_Death = Yearly(Of frm_Torlafen_Gardetro_Death)(Function(h) h.bt_Death)
+        TestUi.OnModal(Of frm_Torlafen_Gardetro_Graphs_Death)(AddressOf f.bt_Stacked.PerformClick, Sub(c) c.bt_Print.PerformClick())
+        f.Close()
+        Dim printed As Func(Of Boolean) = Function() IO.Directory.Exists(folder) AndAlso IO.Directory.GetFiles(folder, "*.pdf").Any(Function(x) IO.File.GetLastWriteTime(x) >= started)
+        TestUi.WaitFor(printed)
+        Assert.True(printed())
     End Sub
 
 End Class

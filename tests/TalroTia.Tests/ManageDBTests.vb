@@ -11,33 +11,6 @@ Public Class ManageDBTests
 
     Private Shared ReadOnly ConfigFile As String = Path.Combine(Application.StartupPath, "TalroTia_config.xml")
 
-    ''' <summary>Runs action, pressing the button with this text on each message box that opens; returns their captions.</summary>
-    Private Shared Function Answering(ByVal answer As String, ByVal action As Action) As List(Of String)
-        Dim seen As New List(Of String)
-        Using t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If f.GetType().Name <> "MessageBoxForm" Then Continue For
-                                       Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = answer)
-                                       If b Is Nothing Then Continue For
-                                       seen.Add(f.Text)
-                                       b.PerformClick()
-                                   Next
-                               End Sub
-            t.Start()
-            action()
-        End Using
-        Return seen
-    End Function
-
-    Private Shared Sub WaitFor(ByVal done As Func(Of Boolean))
-        Dim until As Date = Now.AddSeconds(30)
-        Do Until done() OrElse Now > until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-    End Sub
-
     ''' <summary>
     ''' Runs a test with what the program keeps beside the exe (StartupPath; under the test host, the
     ''' host's folder): a config file holding the stand-in's connections and the repository's Scripts.
@@ -134,8 +107,7 @@ Public Class ManageDBTests
                           Assert.False(f.lbl_Info_Control_Active.Visible)
 
                           f.txt_Passwd.Text = "sa"
-                          Dim seen As List(Of String) = Answering("OK", Sub() f.ubt_ActivateControl.PerformClick())
-                          Assert.Equal({"Εκτέλεση αρχείου Scripts..."}, seen)
+                          TestUi.OnModal(Of Form)(AddressOf f.ubt_ActivateControl.PerformClick, Sub(m) Assert.Equal("Εκτέλεση αρχείου Scripts...", m.Text))
 
                           ' Check_Control_Activated now finds the usp_MIS procedures.
                           f.ubt_Check_SQLConn.PerformClick()
@@ -157,7 +129,7 @@ Public Class ManageDBTests
         f.TabControl1.SelectedTab = f.TabPage4
         f.txt_SaveTo_Path.Text = folder
         f.ubt_Exec_BackUp.PerformClick()
-        WaitFor(Function() f.lbl_Exec_BackUp.Text.StartsWith("Η δημιουργία") OrElse f.ubt_Exec_Restore.Enabled)
+        TestUi.WaitFor(Function() f.lbl_Exec_BackUp.Text.StartsWith("Η δημιουργία") OrElse f.ubt_Exec_Restore.Enabled)
         Assert.Equal("Το αντίγραφο δημιουργήθηκε επιτυχώς.", f.lbl_Exec_BackUp.Text)
         Dim bak As String = Directory.GetFiles(folder, "TalroTia_BackUp_*.bak").Single()
 
@@ -166,10 +138,8 @@ Public Class ManageDBTests
         Threading.Thread.Sleep(1100)
         f.txt_Bak_Path.Text = bak
         ' The restore asks before it starts; the answer is Yes.
-        Answering("Yes", Sub()
-                             f.ubt_Exec_Restore.PerformClick()
-                             WaitFor(Function() f.lbl_Exec_Restore.Text.StartsWith("Η Επαναφορά"))
-                         End Sub)
+        TestUi.OnModal(Of Form)(AddressOf f.ubt_Exec_Restore.PerformClick, Sub(m) m.DialogResult = DialogResult.Yes)
+        TestUi.WaitFor(Function() f.lbl_Exec_Restore.Text.StartsWith("Η Επαναφορά"))
         Assert.Equal("Η Επαναφορά ολοκληρώθηκε επιτυχώς.", f.lbl_Exec_Restore.Text)
         Assert.Equal(2, Directory.GetFiles(folder, "*.bak").Length)
         ' The program reads the restored database again through its pooled connections.

@@ -10,56 +10,6 @@ Public Class OikTests
         TestDb.Exec(Key, "insert into MIS_Xriseis (Xrisi) values (@p0)", xrisi)
     End Sub
 
-    ''' <summary>
-    ''' Presses a button that opens a modal window of type T, runs check on it, then closes it. Any
-    ''' other window (a message box) that opens instead is closed and reported with its texts.
-    ''' </summary>
-    Private Shared Sub WhileModal(Of T As System.Windows.Forms.Form)(ByVal press As Action, ByVal check As Action(Of T))
-        Dim before As New List(Of System.Windows.Forms.Form)(System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form))
-        Dim seen As Boolean = False
-        Dim failure As Exception = Nothing
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   Dim opened As List(Of System.Windows.Forms.Form) = System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).Where(Function(x) Not before.Contains(x)).ToList()
-                                   Dim other As System.Windows.Forms.Form = opened.FirstOrDefault(Function(x) Not TypeOf x Is T)
-                                   Dim wanted As System.Windows.Forms.Form = opened.FirstOrDefault(Function(x) TypeOf x Is T AndAlso x.Visible)
-                                   If other IsNot Nothing Then
-                                       If failure Is Nothing Then failure = New Exception("unexpected window: " & Texts(other))
-                                       other.Close()
-                                   ElseIf wanted IsNot Nothing Then
-                                       timer.Stop()
-                                       seen = True
-                                       Try
-                                           If failure Is Nothing Then check(DirectCast(wanted, T))
-                                       Catch ex As Exception
-                                           failure = ex
-                                       End Try
-                                       wanted.Close()
-                                   End If
-                               End Sub
-        timer.Start()
-        press()
-        timer.Stop()
-        timer.Dispose()
-        If failure IsNot Nothing Then Throw failure
-        Assert.True(seen, GetType(T).Name & " did not open")
-    End Sub
-
-    Private Shared Function Texts(ByVal c As System.Windows.Forms.Control) As String
-        Dim s As String = c.Text
-        For Each child As System.Windows.Forms.Control In c.Controls
-            s &= " | " & Texts(child)
-        Next
-        Return s
-    End Function
-
-    Private Shared Function FindRow(ByVal grid As Janus.Windows.GridEX.GridEX, ByVal key As String, ByVal value As Object) As Janus.Windows.GridEX.GridEXRow
-        For i As Integer = 0 To grid.RowCount - 1
-            If CStr(grid.GetRow(i).Cells(key).Value) = CStr(value) Then Return grid.GetRow(i)
-        Next
-        Return Nothing
-    End Function
-
     Private Shared Function Element(ByVal s As dotnetCHARTING.WinForms.Series, ByVal name As String) As Double
         Return s.Elements.First(Function(el) el.Name = name).YValue
     End Function
@@ -73,12 +23,12 @@ Public Class OikTests
         Using f As New frm_TorlafenOik_Esoda
             f.Show()
             System.Windows.Forms.Application.DoEvents()
-            Dim row As Janus.Windows.GridEX.GridEXRow = FindRow(f.GridEX1, "Xrisi", 2101)
+            Dim row As Janus.Windows.GridEX.GridEXRow = RowOf(f.GridEX1, "Xrisi", 2101)
             Assert.Equal(1000D, CDec(row.Cells("SynVevaiotheda").Value))
             Assert.Equal(600D, CDec(row.Cells("Eispraxtheda").Value))
             Assert.Equal(100D, CDec(row.Cells("Diagrafeda").Value))
             Assert.Equal(300D, CDec(row.Cells("EisprakteoYpoloipo").Value))
-            WhileModal(Of frm_TorlafenOik_Graphs_Esoda)(AddressOf f.bt_Graph.PerformClick,
+            TestUi.OnModal(Of frm_TorlafenOik_Graphs_Esoda)(AddressOf f.bt_Graph.PerformClick,
                 Sub(g)
                     Assert.Equal("Εισπρακτ.Υπόλοιπο", g.Chart1.SeriesCollection(0).Name)
                     Assert.Equal(300.0, Element(g.Chart1.SeriesCollection(0), "2101"))
@@ -95,7 +45,7 @@ Public Class OikTests
         Using f As New frm_TorlafenOik_Exoda
             f.Show()
             System.Windows.Forms.Application.DoEvents()
-            Dim row As Janus.Windows.GridEX.GridEXRow = FindRow(f.GridEX1, "Xrisi", 2102)
+            Dim row As Janus.Windows.GridEX.GridEXRow = RowOf(f.GridEX1, "Xrisi", 2102)
             Assert.Equal(1000D, CDec(row.Cells("ParastatikaDapanon").Value))
             Assert.Equal(700D, CDec(row.Cells("Plirotheda").Value))
             Assert.Equal(300D, CDec(row.Cells("AplirotaTim").Value))
@@ -118,7 +68,7 @@ Public Class OikTests
             Assert.Equal(42D, CDec(f.GridEX1.GetRow(4).Cells("Poso").Value))
             Assert.Equal(0D, CDec(f.GridEX1.GetRow(5).Cells("Poso").Value))
             f.GridEX1.Row = 4
-            WhileModal(Of frm_TorlafenOik_Graphs_Eispraxeis_PerMonth_02)(AddressOf f.bt_Graph_Month.PerformClick,
+            TestUi.OnModal(Of frm_TorlafenOik_Graphs_Eispraxeis_PerMonth_02)(AddressOf f.bt_Graph_Month.PerformClick,
                 Sub(g)
                     Assert.Equal(42.0, Element(g.Chart1.SeriesCollection(0), "2103"))
                     Assert.Equal(7.0, Element(g.Chart1.SeriesCollection(0), "2104"))
@@ -136,7 +86,7 @@ Public Class OikTests
             f.cmb_Xrisis.Text = "2105"
             System.Windows.Forms.Application.DoEvents()
             Assert.Equal(55D, CDec(f.GridEX1.GetRow(10).Cells("Poso").Value))
-            WhileModal(Of frm_TorlafenOik_Graphs_Vevaioseis_PerMonth_01)(AddressOf f.bt_Graph.PerformClick,
+            TestUi.OnModal(Of frm_TorlafenOik_Graphs_Vevaioseis_PerMonth_01)(AddressOf f.bt_Graph.PerformClick,
                 Sub(g) Assert.Equal(55.0, Element(g.Chart1.SeriesCollection(0), CStr(f.GridEX1.GetRow(10).Cells("M_Short_Name").Value))))
         End Using
     End Sub
@@ -190,7 +140,7 @@ Public Class OikTests
             System.Windows.Forms.Application.DoEvents()
             Assert.Equal(1, f.GridEX1.RowCount)
             f.GridEX1.Row = 0
-            WhileModal(Of frm_TorlafenOik_ViewCitizensTransactions)(AddressOf f.ubt_ViewTransactions.PerformClick,
+            TestUi.OnModal(Of frm_TorlafenOik_ViewCitizensTransactions)(AddressOf f.ubt_ViewTransactions.PerformClick,
                 Sub(v)
                     Assert.Equal("111111111", v.txt_AFM.Text)
                     Assert.Equal(2, v.GridEX_Ofeil.RowCount)
@@ -218,7 +168,7 @@ Public Class OikTests
             Assert.Equal(1, f.GridEX1.RowCount)
             Assert.Equal("ΟΜΗΡΟΣ ΑΕ", f.GridEX1.GetRow(0).Cells("Eponymia").Value)
             f.GridEX1.Row = 0
-            WhileModal(Of frm_TorlafenOik_ViewCitizensTransactions)(AddressOf f.ubt_ViewTransactions.PerformClick,
+            TestUi.OnModal(Of frm_TorlafenOik_ViewCitizensTransactions)(AddressOf f.ubt_ViewTransactions.PerformClick,
                 Sub(v)
                     Assert.Equal(0, v.GridEX_Ofeil.RowCount)
                     Assert.Equal(2, v.GridEX_Prom.RowCount)
@@ -287,13 +237,11 @@ Public Class OikTests
     <Fact>
     Public Sub Hub_Button_Shows_Only_A_Notice_In_Demo_Mode()
         Year(2111)
-        Using main As New System.Windows.Forms.Form With {.IsMdiContainer = True}
-            main.Show()
-            Dim hub As New frm_TorlafenOik With {.MdiParent = main}
-            hub.Show()
+        Using main As New System.Windows.Forms.Form
+            Dim hub As frm_TorlafenOik = OpenHub(Of frm_TorlafenOik)(main)
             Try
                 Globals.Mode_Demo = True
-                WhileModal(Of System.Windows.Forms.Form)(AddressOf hub.bt_Vevaioseis.PerformClick, Sub(m) Return)
+                TestUi.OnModal(Of System.Windows.Forms.Form)(AddressOf hub.bt_Vevaioseis.PerformClick, Sub(m) Assert.Equal("Demo Version", TestUi.MessageText(m)))
                 Assert.Empty(main.MdiChildren.OfType(Of frm_TorlafenOik_Vevaioseis))
             Finally
                 Globals.Mode_Demo = False

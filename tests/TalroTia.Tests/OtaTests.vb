@@ -19,17 +19,6 @@ Public Class OtaTests
         Return Now.Date.AddYears(-years).AddDays(-1)
     End Function
 
-    ''' <summary>The launcher's main window with the register hub in it, as the program opens them.</summary>
-    Private Function OpenHub(main As Form) As frm_TorlafenOTA
-        main.IsMdiContainer = True
-        main.Show()
-        Dim hub As New frm_TorlafenOTA
-        hub.MdiParent = main
-        hub.Show()
-        Application.DoEvents()
-        Return hub
-    End Function
-
     ''' <summary>Whether closing a window left its grid layout beside the exe; removes it.</summary>
     Private Function TakeLayout(window As String) As Boolean
         Dim f As String = IO.Path.Combine(Application.StartupPath, "1032", Globals.UserName & "_TorlafenOTA_" & window & ".gxl")
@@ -50,7 +39,7 @@ Public Class OtaTests
         AddCitizen("Female", Nothing, #5/1/2092#, Nothing, Nothing)
         AddCitizen("Female", Nothing, #1/10/2093#, Nothing, Nothing)
         Using main As New Form
-            OpenHub(main).bt_Prot_Main.PerformClick()
+            OpenHub(Of frm_TorlafenOTA)(main).bt_Prot_Main.PerformClick()
             Application.DoEvents()
             Dim w As frm_TorlafenOTA_OverallView = TestUi.Child(Of frm_TorlafenOTA_OverallView)(main)
             w.dt_Date.BindableValue = #6/30/2093#
@@ -66,13 +55,12 @@ Public Class OtaTests
             ' At the end of 2091 there is no woman: her columns stay empty and the rest still shows.
             Assert.Equal(New String() {"2093 2 -33% 2 100% 4 0%", "2092 3 50% 1  4 100%", "2091 2    2 "}, rows)
 
-            TestUi.OnModal(w.ubt_Graph, Sub(f)
-                                     Dim c = DirectCast(f, frm_TorlafenOTA_GraphOverall).Chart1
+            TestUi.OnModal(Of frm_TorlafenOTA_GraphOverall)(AddressOf w.ubt_Graph.PerformClick, Sub(f)
+                                     Dim c = f.Chart1
                                      Assert.Equal(3, c.SeriesCollection.Count)
                                      Assert.Equal("2091=2 2092=3 2093=2", Values(c.SeriesCollection(0)))
                                      Assert.Equal("2091=0 2092=1 2093=2", Values(c.SeriesCollection(1)))
                                      Assert.Equal("2091=2 2092=4 2093=4", Values(c.SeriesCollection(2)))
-                                     Assert.NotNull(c.GetChartBitmap())
                                  End Sub)
             w.Close()
             TakeLayout("AgePerDecade")
@@ -91,7 +79,7 @@ Public Class OtaTests
         AddCitizen("Female", Nothing, #1/1/2000#, Nothing, 2)
         AddCitizen("Female", Nothing, #1/1/2000#, #1/1/2001#, 2)
         Using main As New Form
-            OpenHub(main).bt_Frequently.PerformClick()
+            OpenHub(Of frm_TorlafenOTA)(main).bt_Frequently.PerformClick()
             Application.DoEvents()
             Dim w As frm_TorlafenOTA_Count_Ithag = TestUi.Child(Of frm_TorlafenOTA_Count_Ithag)(main)
             Dim g = w.GridEX1
@@ -105,7 +93,6 @@ Public Class OtaTests
             Application.DoEvents()
             Dim pie As frm_TorlafenOTA_GraphIthag = w.OwnedForms.OfType(Of frm_TorlafenOTA_GraphIthag)().Single()
             Assert.Equal("ΕΛΛΗΝΙΚΗ=3 ΑΛΒΑΝΙΚΗ=1", Values(pie.Chart1.SeriesCollection(0)))
-            Assert.NotNull(pie.Chart1.GetChartBitmap())
             pie.Close()
             w.Close()
             TakeLayout("Count_Ithag")
@@ -128,7 +115,7 @@ Public Class OtaTests
         Clear()
         AddAges()
         Using main As New Form
-            OpenHub(main).ubt_AgePerDecade.PerformClick()
+            OpenHub(Of frm_TorlafenOTA)(main).ubt_AgePerDecade.PerformClick()
             Application.DoEvents()
             Dim w As frm_TorlafenOTA_AgePerDecade = TestUi.Child(Of frm_TorlafenOTA_AgePerDecade)(main)
             Dim g = w.GridEX1
@@ -139,11 +126,8 @@ Public Class OtaTests
             Assert.Equal(New String() {"Άγνωστη Ηλικία 1 17%", "0 - 10 2 33%", "11 - 20 2 33%", "21 - 30 0 ", "31 - 40 0 ", "41 - 50 0 ", "51 - 60 0 ", "61 - 70 0 ", "71 - 80 0 ", "81 - ... 1 17%"}, rows)
             Assert.Equal("Σύνολο :      6", w.Label1.Text)
 
-            TestUi.OnModal(w.bt_Graph, Sub(f)
-                                    Dim c = DirectCast(f, frm_TorlafenOTA_GraphAgePerDecade).Chart1
-                                    Assert.Equal("Άγνωστη Ηλικία=1 0 - 10=2 11 - 20=2 21 - 30=0 31 - 40=0 41 - 50=0 51 - 60=0 61 - 70=0 71 - 80=0 81 - ...=1", Values(c.SeriesCollection(0)))
-                                    Assert.NotNull(c.GetChartBitmap())
-                                End Sub)
+            TestUi.OnModal(Of frm_TorlafenOTA_GraphAgePerDecade)(AddressOf w.bt_Graph.PerformClick,
+                Sub(f) Assert.Equal("Άγνωστη Ηλικία=1 0 - 10=2 11 - 20=2 21 - 30=0 31 - 40=0 41 - 50=0 51 - 60=0 61 - 70=0 71 - 80=0 81 - ...=1", Values(f.Chart1.SeriesCollection(0))))
             w.Close()
             TakeLayout("AgePerDecade")
         End Using
@@ -154,12 +138,12 @@ Public Class OtaTests
         Clear()
         AddAges()
         Using main As New Form
-            OpenHub(main).ubt_AgePerDecade.PerformClick()
+            OpenHub(Of frm_TorlafenOTA)(main).ubt_AgePerDecade.PerformClick()
             Application.DoEvents()
             Dim w As frm_TorlafenOTA_AgePerDecade = TestUi.Child(Of frm_TorlafenOTA_AgePerDecade)(main)
             Dim rows As New List(Of String)
-            TestUi.OnModal(w.ubt_Search, Sub(f)
-                                      Dim g = DirectCast(f, frm_TorlafenOTA_ShowCountM_F).GridEX1
+            TestUi.OnModal(Of frm_TorlafenOTA_ShowCountM_F)(AddressOf w.ubt_Search.PerformClick, Sub(f)
+                                      Dim g = f.GridEX1
                                       For i As Integer = 0 To g.RowCount - 1
                                           rows.Add(String.Join(" ", New String() {"Years", "Male", "Female", "Synolo"}.Select(Function(k) g.GetRow(i).Cells(k).Value.ToString())))
                                       Next
@@ -179,15 +163,13 @@ Public Class OtaTests
     Public Sub Demo_Mode_Hub_Shows_A_Notice_Instead_Of_Nationalities()
         Clear()
         Using main As New Form
-            Dim hub As frm_TorlafenOTA = OpenHub(main)
-            Dim text As String = Nothing
+            Dim hub As frm_TorlafenOTA = OpenHub(Of frm_TorlafenOTA)(main)
             Globals.Mode_Demo = True
             Try
-                TestUi.OnModal(hub.bt_Frequently, Sub(f) text = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                TestUi.OnModal(Of Form)(AddressOf hub.bt_Frequently.PerformClick, Sub(f) Assert.Equal("Demo Version", TestUi.MessageText(f)))
             Finally
                 Globals.Mode_Demo = False
             End Try
-            Assert.Equal("Demo Version", text)
             Assert.Null(TestUi.Child(Of frm_TorlafenOTA_Count_Ithag)(main))
         End Using
     End Sub

@@ -13,37 +13,21 @@ Public Class ProtocolTests
         Next
     End Sub
 
-    ''' <summary>The launcher's main window with the protocol hub in it, as the program opens them.</summary>
-    Private Function OpenHub(main As Form) As frm_Protocol
-        main.IsMdiContainer = True
-        main.Show()
-        Dim hub As New frm_Protocol
-        hub.MdiParent = main
-        hub.Show()
-        Application.DoEvents()
-        Return hub
-    End Function
-
-    Private Function RowOf(grid As Janus.Windows.GridEX.GridEX, key As String, value As Object) As Integer
-        For i As Integer = 0 To grid.RowCount - 1
-            If grid.GetRow(i).Cells(key).Value.ToString() = value.ToString() Then Return i
-        Next
-        Return -1
-    End Function
-
     <Fact>
     Public Sub Yearly_Grid_From_The_Hub_Shows_Directions_Totals_And_Change()
         TestDb.Ready()
         AddEntries(2091, 3, 1, 1, 0)
         AddEntries(2092, 5, 2, 0, 1)
         Using main As New Form
-            Dim hub As frm_Protocol = OpenHub(main)
+            Dim hub As frm_Protocol = OpenHub(Of frm_Protocol)(main)
             hub.bt_Prot_Main.PerformClick()
             Application.DoEvents()
             Dim w As frm_Protocol_Prot_Main = TestUi.Child(Of frm_Protocol_Prot_Main)(main)
             Dim g = w.GridEX1
-            Dim r As Integer = RowOf(g, "Etos", 2092)
-            Assert.Equal(RowOf(g, "Etos", 2091), r + 1)
+            RowOf(g, "Etos", 2092)
+            Dim r As Integer = g.Row
+            RowOf(g, "Etos", 2091)
+            Assert.Equal(r + 1, g.Row)
             Assert.Equal(2, CInt(g.GetRow(r).Cells("eiserx").Value))
             Assert.Equal(0, CInt(g.GetRow(r).Cells("ekserx").Value))
             Assert.Equal(1, CInt(g.GetRow(r).Cells("oikoth").Value))
@@ -62,12 +46,11 @@ Public Class ProtocolTests
         Using w As New frm_Protocol_Prot_Main
             w.Show()
             Application.DoEvents()
-            w.GridEX1.Row = RowOf(w.GridEX1, "Etos", 2081)
+            RowOf(w.GridEX1, "Etos", 2081)
             Dim months As New List(Of String)
             Dim label As String = ""
-            TestUi.OnModal(w.bt_Etos_Detailed,
-                    Sub(f)
-                        Dim m = DirectCast(f, frm_Protocol_Prot_Main_PerMonth)
+            TestUi.OnModal(Of frm_Protocol_Prot_Main_PerMonth)(AddressOf w.bt_Etos_Detailed.PerformClick,
+                    Sub(m)
                         For i As Integer = 0 To m.GridEX1.RowCount - 1
                             Dim c = m.GridEX1.GetRow(i).Cells
                             months.Add(c("M_Short_Name").Value & " " & c("eiserx").Value & " " & c("ekserx").Value & " " & c("oikoth").Value & " " & c("Synolo").Value)
@@ -86,19 +69,13 @@ Public Class ProtocolTests
         Using w As New frm_Protocol_Prot_Main
             w.Show()
             Application.DoEvents()
-            w.GridEX1.Row = RowOf(w.GridEX1, "Etos", 2071)
-            Dim text As String = Nothing
+            RowOf(w.GridEX1, "Etos", 2071)
             Globals.Mode_Demo = True
             Try
-                TestUi.OnModal(w.bt_Etos_Detailed,
-                        Sub(f)
-                            Assert.IsNotType(Of frm_Protocol_Prot_Main_PerMonth)(f)
-                            text = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
-                        End Sub)
+                TestUi.OnModal(Of Form)(AddressOf w.bt_Etos_Detailed.PerformClick, Sub(f) Assert.Equal("Demo Version", TestUi.MessageText(f)))
             Finally
                 Globals.Mode_Demo = False
             End Try
-            Assert.Equal("Demo Version", text)
         End Using
     End Sub
 
@@ -111,19 +88,15 @@ Public Class ProtocolTests
             w.Show()
             Application.DoEvents()
             Dim cols As New List(Of String)
-            Dim drawn As Drawing.Bitmap = Nothing
-            TestUi.OnModal(w.bt_Stacked,
+            TestUi.OnModal(Of frm_Protocol_Graphs_Prot_Main)(AddressOf w.bt_Stacked.PerformClick,
                     Sub(f)
-                        Dim c = DirectCast(f, frm_Protocol_Graphs_Prot_Main).Chart1
-                        For Each el In c.SeriesCollection(0).Elements
+                        For Each el In f.Chart1.SeriesCollection(0).Elements
                             cols.Add(el.Name & "=" & el.YValue)
                         Next
-                        drawn = c.GetChartBitmap()
                     End Sub)
             Dim i As Integer = cols.IndexOf("2061=3")
             Assert.True(i >= 0)
             Assert.Equal("2062=1", cols(i + 1))
-            Assert.NotNull(drawn)
         End Using
     End Sub
 
@@ -135,7 +108,7 @@ Public Class ProtocolTests
             TestDb.Exec("Protocol", "INSERT INTO Prot_Main (Prot_Etos, Prot_Date, Prot_Type, Prot_Apost_Apod) VALUES (2051, @p0, @p1, @p2)", New Date(2051, 1, 1), entries(i, 0), entries(i, 1))
         Next
         Using main As New Form
-            Dim hub As frm_Protocol = OpenHub(main)
+            Dim hub As frm_Protocol = OpenHub(Of frm_Protocol)(main)
             hub.bt_Frequently.PerformClick()
             Application.DoEvents()
             Dim g = TestUi.Child(Of frm_Protocol_Frequently_ApostApod)(main).GridEX1

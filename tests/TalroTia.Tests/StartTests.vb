@@ -43,11 +43,7 @@ Public Class StartTests
             Assert.True(groups.bt_TorlafenOik.Enabled)
             Assert.False(groups.ubt_Kliseis.Enabled)
             Assert.False(groups.bt_Misth.Enabled)
-            Dim t As DateTime = Now.AddSeconds(10)
-            Do Until f.Banner.lbl_News_Str.Text.Contains("Καλώς") OrElse Now > t
-                Application.DoEvents()
-                Thread.Sleep(50)
-            Loop
+            TestUi.WaitFor(Function() f.Banner.lbl_News_Str.Text.Contains("Καλώς"))
             Assert.Contains("Καλώς", f.Banner.lbl_News_Str.Text)
         Finally
             f.Close()
@@ -58,23 +54,10 @@ Public Class StartTests
     <Fact>
     Public Sub ShowHelp_Launches_Only_A_Page_That_Exists_Beside_The_Exe()
         TestDb.Ready()
-        Dim launched As Boolean = False
-        ' Mono has no program to open .htm files with here, so a launch ends in the code's message box.
-        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.GetType().Name = "MessageBoxForm" Then
-                                       launched = True
-                                       f.DialogResult = DialogResult.OK
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
+        ' A missing page opens nothing. Mono has no program to open .htm files with here, so a
+        ' launch ends in the code's message box.
         API.ShowHelp("NoSuchPage")
-        Assert.False(launched)
-        API.ShowHelp("SearchUsers")
-        t.Stop()
-        Assert.True(launched)
+        TestUi.OnModal(Of Form)(Sub() API.ShowHelp("SearchUsers"), Sub(m) Assert.NotEqual("", TestUi.MessageText(m)))
     End Sub
 
     <Fact>
