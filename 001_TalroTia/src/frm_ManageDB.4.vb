@@ -140,7 +140,6 @@ Partial Public Class frm_ManageDB
 					comd1.ExecuteNonQuery()
 				End If
 			End If 'Local Computer 
-			System.Data.SqlClient.SqlConnection.ClearAllPools()
 			Application.DoEvents()
 			Str_State = "Η Επαναφορά ολοκληρώθηκε επιτυχώς."
 			' Invoke runs the UI update on the form's thread.
@@ -158,6 +157,7 @@ Partial Public Class frm_ManageDB
 		Finally
 			' This runs on success and failure alike, so the master connection is always released.
 			comd1.Dispose() : con1.Close() : con1.Dispose()
+			System.Data.SqlClient.SqlConnection.ClearAllPools()
 		End Try
 		Button_Enabled = True
 		Me.Invoke(New System.Windows.Forms.MethodInvoker(AddressOf Set_Buttons_Enable))

@@ -1274,6 +1274,14 @@ Friend Class TSqlBatch
         Dim name As String = Nothing
         Dim source As String = DiskPath(a, b, name)
         If Not File.Exists(source) Then Throw New SqlError(3201, "Cannot open backup device '" & source & "'. Operating system error 2(The system cannot find the file specified.)." & vbLf & "RESTORE DATABASE is terminating abnormally.")
+        ' A backup of this stand-in is a SQLite file, which begins with these 16 bytes.
+        Dim head(15) As Byte
+        Using f As FileStream = File.OpenRead(source)
+            f.Read(head, 0, 16)
+        End Using
+        If Encoding.ASCII.GetString(head) <> "SQLite format 3" & ChrW(0) Then
+            Throw New SqlError(3241, "The media family on device '" & source & "' is incorrectly formed. SQL Server cannot process this media family." & vbLf & "RESTORE DATABASE is terminating abnormally.")
+        End If
         If String.Equals(s.Database, name, StringComparison.OrdinalIgnoreCase) Then
             Throw New SqlError(3101, "Exclusive access could not be obtained because the database is in use." & vbLf & "RESTORE DATABASE is terminating abnormally.")
         End If

@@ -145,6 +145,28 @@ Public Class ManageDBTests
         ' The program reads the restored database again through its pooled connections.
         Assert.Equal("before", Load_Data.LoadAllTorlafen_SignaturesFromDb(id, "", -1)(0).S_Text)
 
+        ' A restore from a missing file, or from a file that is no backup, fails. The database
+        ' stays as it was and the program's next read still works.
+        Dim notBackup As String = Path.Combine(folder, "notes.txt")
+        File.WriteAllText(notBackup, "not a backup")
+        For Each wrong As String() In {New String() {Path.Combine(folder, "missing.bak"), "Cannot open backup device"}, New String() {notBackup, "is incorrectly formed"}}
+            TestUi.WaitFor(Function() f.ubt_Exec_Restore.Enabled)
+            Threading.Thread.Sleep(1100)
+            f.txt_Bak_Path.Text = wrong(0)
+            TestUi.OnModal(Of Form)(AddressOf f.ubt_Exec_Restore.PerformClick, Sub(m) m.DialogResult = DialogResult.Yes)
+            ' The restore thread shows its error in a message box of its own thread.
+            Dim box As Form = Nothing
+            TestUi.WaitFor(Function()
+                               box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) TestUi.MessageText(x).Contains(wrong(1)))
+                               Return box IsNot Nothing
+                           End Function)
+            Assert.NotNull(box)
+            box.Invoke(New MethodInvoker(AddressOf box.Close))
+            TestUi.WaitFor(Function() f.ubt_Exec_Restore.Enabled)
+            Assert.Equal("Η Επαναφορά απέτυχε.", f.lbl_Exec_Restore.Text)
+            Assert.Equal("before", Load_Data.LoadAllTorlafen_SignaturesFromDb(id, "", -1)(0).S_Text)
+        Next
+
         ' Closing keeps the folder as the default for next time.
         f.Close()
         Assert.Equal(folder, TestDb.Scalar("TalroTia", "SELECT DefValue FROM Torlafen_DefaultValues WHERE DefValueName = 'Def_BackRestore_Folder'"))
