@@ -14,7 +14,7 @@ Public Class frm_Protocol_Frequently_ApostApod
             GridEX1.DataSource = ds.Tables(0)
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & Chr(13) & Chr(10) & "[" & ex.Message & "]")
-            Me.Close()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         Finally
             myCommand.Dispose()
             iConn.Close()

@@ -54,7 +54,7 @@ Public Class frm_Protocol_Prot_Main
         Catch Ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & Chr(13) & Chr(10) & "[" & Ex.Message & "]")
             ' Closing still runs Save_Gridex_Layout.
-            Me.Close()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End Try
     End Sub
     Private Sub Populate_Data()

@@ -120,7 +120,7 @@ Public Class frm_TorlafenOTA_AgePerDecade
             Populate_Data()
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & ControlChars.NewLine & "[" & ex.Message & "]")
-            Me.Close()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End Try
     End Sub
 

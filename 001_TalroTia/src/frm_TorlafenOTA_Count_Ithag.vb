@@ -46,7 +46,7 @@ Public Class frm_TorlafenOTA_Count_Ithag
             GridEX1.DataSource = ds.Tables(0)
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & ControlChars.CrLf & "[" & ex.Message & "]")
-            Me.Close()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End Try
 
 

@@ -154,7 +154,7 @@ Public Class frm_TorlafenOTA_OverallView
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & Chr(13) & Chr(10) & "[" & ex.Message & "]")
             ' If the first load fails, the form is closed rather than shown empty.
-            Me.Close()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End Try
     End Sub
 

@@ -14,7 +14,7 @@ Public Class frm_TorlafenOik_Exoda
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & vbCrLf & "[" & ex.Message & "]")
-            Me.Close()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End Try
     End Sub
 

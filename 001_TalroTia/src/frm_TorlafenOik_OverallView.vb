@@ -55,7 +55,7 @@ Public Class frm_TorlafenOik_OverallView
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & ControlChars.CrLf & "[" & ex.Message & "]")
             ' Any load failure closes the form after showing the message.
-            Me.Close()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End Try
     End Sub
 #End Region

@@ -63,7 +63,7 @@ Public Class frm_Torlafen_Gardetro_Death
 
         Catch Err As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & vbNewLine & "[" & Err.Message & "]")
-            Me.Close()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
             Exit Sub
         End Try
 

@@ -77,7 +77,7 @@ Public Class frm_Torlafen_Gardetro_Gen
             GridEX1.DataSource = ds_Main.Tables(0)
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & vbNewLine & "[" & ex.Message & "]")
-            Me.Close()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End Try
 
     End Sub

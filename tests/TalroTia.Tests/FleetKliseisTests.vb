@@ -38,4 +38,25 @@ Public Class FleetKliseisTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Launcher_Closes_A_Module_Window_Whose_Data_Cannot_Be_Read_And_Keeps_Running()
+        TestDb.Ready()
+        ' A connection saved for Κλήσεις Αυτοκινήτων, to a database the module was not activated in.
+        TestDb.Exec("master", "IF DB_ID('Kliseis_NotActivated') IS NULL CREATE DATABASE Kliseis_NotActivated")
+        Globals.App_ConStrings("Kliseis") = TestDb.ConString("Kliseis_NotActivated")
+        Dim f As New frm_Main
+        Try
+            f.Show()
+            Application.DoEvents()
+            Dim groups As frm_App_Groups = f.MdiChildren.OfType(Of frm_App_Groups)().Single()
+            TestUi.OnModal(Of Form)(AddressOf groups.ubt_Kliseis.PerformClick, Sub(m) Assert.Contains("usp_MIS_Kliseis_Synola", TestUi.MessageText(m)))
+            TestUi.WaitFor(Function() TestUi.Child(Of frm_Kliseis_OverallView)(f) Is Nothing)
+            Assert.Null(TestUi.Child(Of frm_Kliseis_OverallView)(f))
+            Assert.True(f.Visible)
+        Finally
+            f.Close()
+            TestDb.Ready()
+        End Try
+    End Sub
+
 End Class

@@ -22,10 +22,10 @@ Public Module TestUi
     End Function
 
     ''' <summary>
-    ''' Runs act (a button press that opens a modal window); the first window it opens must be a T
-    ''' (Form: any window, a message box too). That window is handed to look once it shows, then
-    ''' closed unless look gave it a DialogResult. Another window fails the test and is closed, so
-    ''' that nothing waits for an answer.
+    ''' Runs act (a button press that opens a modal window); the first window it opens, MDI children
+    ''' aside, must be a T (Form: any window, a message box too). That window is handed to look once
+    ''' it shows, then closed unless look gave it a DialogResult. Another window fails the test and
+    ''' is closed, so that nothing waits for an answer.
     ''' </summary>
     Public Sub OnModal(Of T As Form)(act As Action, look As Action(Of T))
         Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form))
@@ -33,7 +33,7 @@ Public Module TestUi
         Dim failure As Exception = Nothing
         Using tm As New Timer With {.Interval = 100}
             AddHandler tm.Tick, Sub()
-                                    Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso Not before.Contains(x))
+                                    Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso Not x.IsMdiChild AndAlso Not before.Contains(x))
                                     If f Is Nothing Then Return
                                     tm.Stop()
                                     Try
