@@ -90,16 +90,7 @@ Public Class Alfaware_Banner
             End If
 
             'Να προστεθεί επιλογή επίσκεψης στον δικτυακό τόπο ΜΟΝΟ ΑΝ εμπεριέχει διεύθυνση Internet
-            If Visit_URL <> "" Then
-                'Πρέπει πρώτα να καθαριστεί το Menι....για να δεσμευτεί με τα καινούρια στοιχεία επιλογής
-                If ContxtMenu_Banner.MenuItems.Count > 0 Then ContxtMenu_Banner.MenuItems.Clear()
-                ContxtMenu_Banner.MenuItems.Add("Διακοπή Κύλισης", New System.EventHandler(AddressOf Control_BannerScroll))
-                ContxtMenu_Banner.MenuItems.Add("Επίσκεψη Δικτυακού Τόπου", New System.EventHandler(AddressOf Control_BannerScroll))
-
-            Else
-                If ContxtMenu_Banner.MenuItems.Count > 0 Then ContxtMenu_Banner.MenuItems.Clear()
-                ContxtMenu_Banner.MenuItems.Add("Διακοπή Κύλισης", New System.EventHandler(AddressOf Control_BannerScroll))
-            End If
+            Me.Invoke(New MethodInvoker(AddressOf Me.Build_Scroll_Menu))
 
             'Καθαρισμός Label από περεχόμενα
             pLbl_Text = ""
@@ -135,6 +126,19 @@ Public Class Alfaware_Banner
 
         End With
 
+    End Sub
+
+    Private Sub Build_Scroll_Menu()
+        If Visit_URL <> "" Then
+            'Πρέπει πρώτα να καθαριστεί το Menι....για να δεσμευτεί με τα καινούρια στοιχεία επιλογής
+            If ContxtMenu_Banner.MenuItems.Count > 0 Then ContxtMenu_Banner.MenuItems.Clear()
+            ContxtMenu_Banner.MenuItems.Add("Διακοπή Κύλισης", New System.EventHandler(AddressOf Control_BannerScroll))
+            ContxtMenu_Banner.MenuItems.Add("Επίσκεψη Δικτυακού Τόπου", New System.EventHandler(AddressOf Control_BannerScroll))
+
+        Else
+            If ContxtMenu_Banner.MenuItems.Count > 0 Then ContxtMenu_Banner.MenuItems.Clear()
+            ContxtMenu_Banner.MenuItems.Add("Διακοπή Κύλισης", New System.EventHandler(AddressOf Control_BannerScroll))
+        End If
     End Sub
 
 #End Region
@@ -271,6 +275,8 @@ Public Class Alfaware_Banner
             Else
                 Temp_News_Str = News_Str
             End If
+        Finally
+            objWClient.Dispose()
         End Try
     End Sub
 
