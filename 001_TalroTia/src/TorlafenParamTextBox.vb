@@ -72,6 +72,7 @@ Public Class TorlafenParamTextBox
             Me.SecondaryInfo = frm.RetSecondaryObject
             RaiseEvent SelectionChanged()
         End If
+        frm.Dispose()
     End Sub
 
 
