@@ -127,6 +127,7 @@ Partial Public Class TorlafenSelectAddress_Zip
             cmb_AddrRoad.SelectAll()
             cmb_AddrRoad.Focus()
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub cmb_AddrRoad_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmb_AddrRoad.KeyDown
