@@ -134,6 +134,7 @@ Public Class TorlafenSelectOtaDD
 
             End Try
         End If
+        f.Dispose()
     End Sub
 
     Private Sub cmb_DD_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_DD.ButtonClick
@@ -149,6 +150,7 @@ Public Class TorlafenSelectOtaDD
             ' Set after DDName for the same reason: the text change clears DDID.
             DDID = f.RetDDID
         End If
+        f.Dispose()
     End Sub
 
     Private Sub cmb_Ota_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmb_Ota.KeyDown
