@@ -66,8 +66,8 @@ Public Class frm_EditAction
                 Me.txt_ActionDateIn.Value = o.ActionDateIn
             End If
         Else
-            Toolbar1.bt_Delete.Enabled = True
-            Toolbar1.bt_Edit.Enabled = True
+            Toolbar1.bt_Delete.Enabled = False
+            Toolbar1.bt_Edit.Enabled = False
             Me.txt_ActionID.Text = ""
             Me.txt_ActionDescr.Text = ""
             Me.cmb_Application.SelectedValue = Nothing
@@ -277,7 +277,7 @@ Public Class frm_EditAction
     Private Sub frm_EditAction_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
             Me.Close()
-        ElseIf e.KeyCode = Keys.F2 Then
+        ElseIf e.KeyCode = Keys.F2 AndAlso Toolbar1.bt_Edit.Enabled Then
             ToolBar1_ButtonClick(TalroTia.API.ButtonTag.tagEdit)
         ElseIf e.KeyCode = Keys.F3 Then
             ToolBar1_ButtonClick(TalroTia.API.ButtonTag.tagNew)

@@ -174,9 +174,20 @@ Public Class AdminTests
                 Click(d.Toolbar1.bt_Edit)
                 d.txt_ActionDescr.Text = "Εκτύπωση καρτέλας"
                 Click(d.Toolbar1.bt_Save)
+                ' A new action (F3) with Edit pressed, by button and by F2, before its first save
+                ' is still inserted.
+                Dim key As Action(Of Keys) = Sub(k) GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d, New Object() {New KeyEventArgs(k)})
+                key(Keys.F3)
+                d.txt_ActionID.Text = "9002"
+                d.txt_ActionDescr.Text = "Εκτύπωση λίστας"
+                d.cmb_Application.SelectedValue = 101
+                Click(d.Toolbar1.bt_Edit)
+                key(Keys.F2)
+                Click(d.Toolbar1.bt_Save)
                 Click(d.Toolbar1.bt_Close)
             End Sub)
         Assert.Equal("Εκτύπωση καρτέλας", s.GridEX1.GetRow(0).Cells("ActionDescr").Value)
+        Assert.Equal("Εκτύπωση λίστας", TestDb.Scalar("TalroTia", "SELECT ActionDescr FROM Torlafen_Action WHERE ActionID = 9002"))
         Assert.Equal("Εκτύπωση καρτέλας", TestDb.Scalar("TalroTia", "SELECT ActionDescr FROM Torlafen_Action WHERE ActionID = 9001"))
         s.Close()
     End Sub
