@@ -102,6 +102,7 @@ Public Class frm_LookUpAddrRoad
         retStreet = CStr(GridEX1.GetRow().Cells("Street").Value)
         retZip = CStr(GridEX1.GetRow().Cells("zip").Value)
         retCity = CStr(GridEX1.GetRow().Cells("area").Value)
+        retArea = CStr(GridEX1.GetRow().Cells("area").Value)
         retNomos = CStr(GridEX1.GetRow().Cells("nomos").Value)
         retCountry = "ΕΛΛΑΔΑ"
 
