@@ -85,7 +85,8 @@ Partial Public Class frm_ManageDB
                         ' copy-from-share and delete step. The first share whose name contains
                         ' "Share", in any case, is used.
                         oSearch = New ManagementObjectSearcher("\\" & Server_Host_Name & "\root\CIMV2", "SELECT * FROM Win32_Share")
-                        For Each oReturn In oSearch.Get()
+                        Using oResults As ManagementObjectCollection = oSearch.Get()
+                        For Each oReturn In oResults
                             If InStr(UCase(oReturn("Name")), UCase("Share")) <> 0 Then
                                 ' The share's local path on the server is used because SQL Server
                                 ' writes the file to its own disk. Day 5, month 3, 14:07:09 gives
@@ -96,6 +97,7 @@ Partial Public Class frm_ManageDB
                                 Exit For
                             End If
                         Next
+                        End Using
 
                     Catch ex As Exception
 
@@ -105,6 +107,8 @@ Partial Public Class frm_ManageDB
                               & vbNewLine _
                               & "επιλέξτε έναν φάκελο που να βρίσκεται στον υπολογιστή του SQL Server, υπολογιστής " & Server_Host_Name)
 
+                    Finally
+                        oSearch.Dispose()
                     End Try
 
                     ' Without a matching share the chosen folder is ignored, and the file goes to
@@ -166,6 +170,7 @@ Partial Public Class frm_ManageDB
                     Try
                         System.IO.File.Copy("\\" & Server_Host_Name & "\" & Shared_Folder & "\" & System.IO.Path.GetFileName(BackUp_DB_Path), IIf(txt_SaveTo_Path.Text.EndsWith("\"), CStr(txt_SaveTo_Path.Text), CStr(txt_SaveTo_Path.Text & "\")) & System.IO.Path.GetFileName(BackUp_DB_Path))
                     Catch ex As Exception
+                        Err_Flag = False
                         MessageBox.Show("Το Αντίγραφο θα το βρείτε στον κοινόχρηστο φάκελο '" & Shared_Folder & "' στον SQL Server, υπολογιστής " & Server_Host_Name & "." _
                                 & vbNewLine _
                                 & "[" & ex.Message & "]", _
@@ -177,7 +182,7 @@ Partial Public Class frm_ManageDB
 
                     'Διαγραφή του αντιγράφου από τον κοινόχρηστο φάκελο...
                     Try
-                        System.IO.File.Delete("\\" & Server_Host_Name & "\" & Shared_Folder & "\" & System.IO.Path.GetFileName(BackUp_DB_Path))
+                        If Err_Flag Then System.IO.File.Delete("\\" & Server_Host_Name & "\" & Shared_Folder & "\" & System.IO.Path.GetFileName(BackUp_DB_Path))
                     Catch ex As Exception
                     End Try
 
