@@ -48,7 +48,7 @@ Partial Public Class frm_ManageDB
                 ' The application value becomes an element name, so it must be a valid XML name or
                 ' the next Load fails.
                 ConfigBuilder.Append(" <" & cmb_Applications.SelectedValue & ">" & vbCrLf)
-                ConfigBuilder.Append("  <ConString>" + ConString + "</ConString>" & vbCrLf)
+                ConfigBuilder.Append("  <ConString>" + System.Security.SecurityElement.Escape(ConString) + "</ConString>" & vbCrLf)
                 ConfigBuilder.Append(" </" & cmb_Applications.SelectedValue & ">" & vbCrLf)
                 ConfigBuilder.Append("</configuration>" & vbCrLf)
 
@@ -86,7 +86,7 @@ Partial Public Class frm_ManageDB
                                 ' the rewritten file. The append branch below keeps them.
                                 If xml_config.Item(0).ChildNodes.Item(y).InnerText <> "" Then
                                     ConfigBuilder.Append(" <" + xml_config.Item(0).ChildNodes.Item(y).Name + ">" & vbCrLf)
-                                    ConfigBuilder.Append("  <ConString>" + xml_config.Item(0).ChildNodes.Item(y).InnerText + "</ConString>" & vbCrLf)
+                                    ConfigBuilder.Append("  <ConString>" + System.Security.SecurityElement.Escape(xml_config.Item(0).ChildNodes.Item(y).InnerText) + "</ConString>" & vbCrLf)
                                     ConfigBuilder.Append(" </" + xml_config.Item(0).ChildNodes.Item(y).Name + ">" & vbCrLf)
                                 End If
                             Next
@@ -120,7 +120,7 @@ Partial Public Class frm_ManageDB
                         ConfigBuilder.Append("<configuration>" & vbCrLf)
                         For x = 0 To xml_config.Item(0).ChildNodes.Count - 1
                             ConfigBuilder.Append(" <" + xml_config.Item(0).ChildNodes.Item(x).Name + ">" & vbCrLf)
-                            ConfigBuilder.Append("  <ConString>" + xml_config.Item(0).ChildNodes.Item(x).InnerText + "</ConString>" & vbCrLf)
+                            ConfigBuilder.Append("  <ConString>" + System.Security.SecurityElement.Escape(xml_config.Item(0).ChildNodes.Item(x).InnerText) + "</ConString>" & vbCrLf)
                             ConfigBuilder.Append(" </" + xml_config.Item(0).ChildNodes.Item(x).Name + ">" & vbCrLf)
                         Next
                         ConfigBuilder.Append("</configuration>" & vbCrLf)
@@ -138,7 +138,7 @@ Partial Public Class frm_ManageDB
                     ConfigBuilder.Append("<?xml version=""1.0"" encoding=""utf-8"" ?>" & vbCrLf)
                     ConfigBuilder.Append("<configuration>" & vbCrLf)
                     ConfigBuilder.Append(" <" & cmb_Applications.SelectedValue & ">" & vbCrLf)
-                    ConfigBuilder.Append("  <ConString>" + ConString + "</ConString>" & vbCrLf)
+                    ConfigBuilder.Append("  <ConString>" + System.Security.SecurityElement.Escape(ConString) + "</ConString>" & vbCrLf)
                     ConfigBuilder.Append(" </" & cmb_Applications.SelectedValue & ">" & vbCrLf)
                     ConfigBuilder.Append("</configuration>" & vbCrLf)
 
@@ -279,17 +279,18 @@ Partial Public Class frm_ManageDB
 
         Try
             Do While path.Peek() >= 0
-                If InStr(FileLine, "--") <> 0 Then
-                    FileLine = ""
+                Dim ScriptLine As String = path.ReadLine()
+                If InStr(ScriptLine, "--") <> 0 Then
+                    ScriptLine = ScriptLine.Substring(0, ScriptLine.IndexOf("--"))
                 End If
-                ' Lines pile up until the text holds GO. That text, with every GO removed, then
-                ' runs as one batch through Globals.SetDataSet for Appli. Lines after the last GO
-                ' are read but never run, so each script must end with GO.
-                FileLine = FileLine + path.ReadLine() & vbCrLf
-                If InStr(FileLine, "GO") <> 0 Then
-                    FileLine = FileLine.Replace("GO", "")
+                ' Lines pile up until a line holding only GO. The text before it then runs as one
+                ' batch through Globals.SetDataSet for Appli. Lines after the last GO are read but
+                ' never run, so each script must end with GO.
+                If ScriptLine.Trim() = "GO" Then
                     Call Globals.SetDataSet(FileLine, Appli)
                     FileLine = ""
+                Else
+                    FileLine = FileLine + ScriptLine & vbCrLf
                 End If
             Loop
             path.Close()
