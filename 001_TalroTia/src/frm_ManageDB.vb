@@ -38,6 +38,7 @@ Partial Public Class frm_ManageDB
     Dim Curr_S_ID As Integer
     Dim BackUp_DB_Thread As Thread
     Dim Restore_DB_Thread As Thread
+    Dim App_Exiting As Boolean
 
 #End Region
 
@@ -462,12 +463,13 @@ Partial Public Class frm_ManageDB
 
         ' If the database is still below Update_MaxVer, the user must choose. Cancel keeps the
         ' window open, and OK ends the whole application rather than just this window.
-        If Database_Ver < Update_MaxVer Then
+        If Database_Ver < Update_MaxVer And Not App_Exiting Then
             If MessageBox.Show("Η ενημέρωση της Βάσης Δεδομένων δεν ολοκληρώθηκε." & vbNewLine _
                & "Η εφαρμογή θα τερματιστεί.", "Τερματισμός Εφαρμογής...", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = DialogResult.Cancel Then
                 e.Cancel = True
                 Exit Sub
             Else
+                App_Exiting = True
                 Application.Exit()
             End If
         End If
