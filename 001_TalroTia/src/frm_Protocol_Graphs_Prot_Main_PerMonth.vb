@@ -126,6 +126,7 @@ Public Class frm_Protocol_Graphs_Prot_Main_PerMonth
             ' Only one page is printed, with the chart at its own size from the page's top-left
             ' corner.
             g.DrawImage(myBitmap, 0, 0, myBitmap.Width, myBitmap.Height)
+            myBitmap.Dispose()
         End If
 
     End Sub
