@@ -29,8 +29,11 @@ Public Class frm_Protocol_Prot_Main
             If Not Dir(Application.StartupPath & "\1032\" & Globals.UserName & "_Protocol_Prot_Main.gxl") = "" Then
                 Dim myStream As System.IO.Stream
                 myStream = System.IO.File.OpenRead(Application.StartupPath & "\1032\" & Globals.UserName & "_Protocol_Prot_Main.gxl")
-                GridEX1.LoadLayoutFile(myStream)
-                myStream.Close()
+                Try
+                    GridEX1.LoadLayoutFile(myStream)
+                Finally
+                    myStream.Close()
+                End Try
                 ' When a saved layout hides the first column, every hidden column is also dropped
                 ' from the field chooser.
                 If GridEX1.RootTable.Columns(0).Visible = False AndAlso GridEX1.RootTable.Columns(0).ShowInFieldChooser = True Then
@@ -127,6 +130,7 @@ Public Class frm_Protocol_Prot_Main
             ' chart button passes this merged table as well.
             ds = ds_Main
         Catch ex As Exception
+            ds.Clear()
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & Chr(13) & Chr(10) & "[" & ex.Message & "]")
         Finally
             myCommand.Dispose()
@@ -225,6 +229,9 @@ Public Class frm_Protocol_Prot_Main
             Catch ex As Exception
                 ' The cursor is restored on both the normal path and the error path.
                 Me.Cursor = Cursors.Default
+                MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & Chr(13) & Chr(10) & "[" & ex.Message & "]")
+            Finally
+                sc.Dispose()
             End Try
         Else
             MessageBox.Show("Demo Version", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -245,5 +252,6 @@ Public Class frm_Protocol_Prot_Main
         sc.Init_Data(ds)
         sc.StartPosition = FormStartPosition.CenterParent
         sc.ShowDialog(Me)
+        sc.Dispose()
     End Sub
 End Class
