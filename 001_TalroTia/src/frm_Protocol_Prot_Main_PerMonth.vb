@@ -136,7 +136,7 @@ Public Class frm_Protocol_Prot_Main_PerMonth
             ds = ds_Main
 
         Catch ex As Exception
-            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & vbCrLf & "[" & ex.Message & "]")
+            Throw
         Finally
             cmd.Dispose()
             conn.Close()
@@ -159,6 +159,7 @@ Public Class frm_Protocol_Prot_Main_PerMonth
 
         Dim f As New frm_Protocol_Graphs_Prot_Main_PerMonth()
         If GridEX1.RowCount < 1 Then
+            f.Dispose()
             Exit Sub
         End If
         Try
@@ -173,6 +174,9 @@ Public Class frm_Protocol_Prot_Main_PerMonth
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & vbCrLf & "[" & ex.Message & "]")
+        Finally
+            f.Dispose()
         End Try
     End Sub
 
