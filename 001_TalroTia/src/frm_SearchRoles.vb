@@ -161,6 +161,7 @@ Public Class frm_SearchRoles
             ShowData()
 
         End If
+        frm.Dispose()
 
     End Sub
 
@@ -181,6 +182,7 @@ Public Class frm_SearchRoles
             ShowData()
 
         End If
+        frm.Dispose()
 
     End Sub
 
