@@ -186,6 +186,7 @@ Public Class frm_SearchTorlafen_Signatures
         If o_AddForm.ChangesMade Then
             ShowData()
         End If
+        o_AddForm.Dispose()
     End Sub
 
     Private Sub NewTorlafen_Signatures()
@@ -200,6 +201,7 @@ Public Class frm_SearchTorlafen_Signatures
         If o_AddForm.ChangesMade Then
             ShowData()
         End If
+        o_AddForm.Dispose()
     End Sub
 
     Private Sub frm_SearchTorlafen_Signatures_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
