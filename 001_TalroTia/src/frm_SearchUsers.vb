@@ -130,6 +130,7 @@ Public Class frm_SearchUsers
         If frm.ChangesMade Then
             Me.ShowData()
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub NewUser()
