@@ -93,8 +93,11 @@ Public Class frm_TorlafenOTA_AgePerDecade
             If Dir(Application.StartupPath & "\1032\" & TalroTia.DAL.Globals.UserName & "_TorlafenOTA_AgePerDecade.gxl") <> "" Then
                 Dim StrmGr1 As System.IO.Stream
                 StrmGr1 = System.IO.File.OpenRead(Application.StartupPath & "\1032\" & TalroTia.DAL.Globals.UserName & "_TorlafenOTA_AgePerDecade.gxl")
-                GridEX1.LoadLayoutFile(StrmGr1)
-                StrmGr1.Close()
+                Try
+                    GridEX1.LoadLayoutFile(StrmGr1)
+                Finally
+                    StrmGr1.Close()
+                End Try
                 ' Hidden columns are dropped from the field chooser only when the first column is
                 ' both hidden and still offered there.
                 If GridEX1.RootTable.Columns(0).Visible = False AndAlso GridEX1.RootTable.Columns(0).ShowInFieldChooser = True Then
