@@ -21,8 +21,11 @@ Public Class frm_TorlafenOTA_Count_Ithag
             ' file is missing, and the designer layout then stays.
             If Dir(Application.StartupPath & "\1032\" & Globals.UserName & "_TorlafenOTA_Count_Ithag.gxl") <> "" Then
                 reader = File.OpenRead(Application.StartupPath & "\1032\" & Globals.UserName & "_TorlafenOTA_Count_Ithag.gxl")
-                GridEX1.LoadLayoutFile(reader)
-                reader.Close()
+                Try
+                    GridEX1.LoadLayoutFile(reader)
+                Finally
+                    reader.Close()
+                End Try
                 ' Only when the first column is hidden, hidden columns are also removed from the
                 ' field chooser.
                 If GridEX1.RootTable.Columns(0).Visible = False AndAlso GridEX1.RootTable.Columns(0).ShowInFieldChooser = True Then
