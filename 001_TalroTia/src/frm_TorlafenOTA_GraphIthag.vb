@@ -65,7 +65,8 @@ Public Class frm_TorlafenOTA_GraphIthag
             Cursor = Cursors.Default
 
         Catch ex As Exception
-
+            Cursor = Cursors.Default
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -162,6 +163,7 @@ Public Class frm_TorlafenOTA_GraphIthag
         If Not img Is Nothing Then
             ' Drawn at the page origin at bitmap size, with no scaling to the page.
             gr.DrawImage(img, 0, 0, img.Width, img.Height)
+            img.Dispose()
         End If
     End Sub
 
