@@ -14,8 +14,7 @@ Public Class frm_TorlafenOik
     Private Sub bt_Ofeiletes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_Esoda.Click
         'Creates a new form named myForm
         Dim myForm As New frm_TorlafenOik_Esoda
-        ' Any exception is swallowed here: the cursor is reset and the new form closed, with no
-        ' message to the user.
+        ' On any exception the cursor is reset, the message shown and the new form closed.
         Try
 
             'Set the cursor to an hourglass to indicate
@@ -27,6 +26,7 @@ Public Class frm_TorlafenOik
             ' ShowDialog returns only when the dialog closes, so this form keeps the wait cursor
             ' for as long as the dialog is open.
             myForm.ShowDialog(Me)
+            myForm.Dispose()
 
             'Sets the cursor to default
             Me.Cursor = Cursors.Default
@@ -35,6 +35,7 @@ Public Class frm_TorlafenOik
 
             'Sets the cursor to default
             Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             'Close the form
             myForm.Close()
@@ -55,7 +56,7 @@ Public Class frm_TorlafenOik
             'Show the form as MDI child
             myForm.MdiParent = Me.Parent.Parent
             ' Me.Parent.Parent must be the MDI container form. If this form has no parent, or its
-            ' grandparent is not such a form, the exception is caught and nothing opens. Show does
+            ' grandparent is not such a form, the error is shown and nothing opens. Show does
             ' not block, so the cursor resets at once.
             myForm.Show()
 
@@ -66,6 +67,7 @@ Public Class frm_TorlafenOik
 
             'Sets the cursor to default
             Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             'Close the form
             myForm.Close()
@@ -99,6 +101,7 @@ Public Class frm_TorlafenOik
                 myForm.StartPosition = FormStartPosition.CenterParent
                 ' Opened modally like the income screen, unlike the screens shown as MDI children.
                 myForm.ShowDialog(Me)
+                myForm.Dispose()
 
                 'Sets the cursor to default
                 Me.Cursor = Cursors.Default
@@ -107,6 +110,7 @@ Public Class frm_TorlafenOik
 
                 'Sets the cursor to default
                 Me.Cursor = Cursors.Default
+                MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 'Close the form
                 myForm.Close()
@@ -131,7 +135,7 @@ Public Class frm_TorlafenOik
                 'Show the form as MDI child
                 myForm.MdiParent = Me.Parent.Parent
                 ' Same MDI parent rule as the overall view: without that grandparent form the
-                ' screen silently fails to open.
+                ' screen shows the error and does not open.
                 myForm.Show()
 
                 'Sets the cursor to default
@@ -141,6 +145,7 @@ Public Class frm_TorlafenOik
 
                 'Sets the cursor to default
                 Me.Cursor = Cursors.Default
+                MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 'Close the form
                 myForm.Close()
@@ -173,6 +178,7 @@ Public Class frm_TorlafenOik
 
                 'Sets the cursor to default
                 Me.Cursor = Cursors.Default
+                MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 'Close the form
                 myForm.Close()
@@ -211,6 +217,7 @@ Public Class frm_TorlafenOik
 
                 'Sets the cursor to default
                 Me.Cursor = Cursors.Default
+                MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 'Close the form
                 myForm.Close()
@@ -243,6 +250,7 @@ Public Class frm_TorlafenOik
 
                 'Sets the cursor to default
                 Me.Cursor = Cursors.Default
+                MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 'Close the form
                 myForm.Close()
@@ -279,6 +287,7 @@ Public Class frm_TorlafenOik
 
                 'Sets the cursor to default
                 Me.Cursor = Cursors.Default
+                MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 'Close the form
                 myForm.Close()
