@@ -46,8 +46,8 @@ Public Class frm_TorlafenOik_CompareXrisis
         Dim parameter As SqlClient.SqlParameter
 
         Try
-            ' The boxes are cleared first, so a year with no data shows blanks. The Decimal fields
-            ' are not reset here and keep whatever the previous load left in them.
+            ' The boxes are cleared and the Decimal fields reset first, so a year with no data
+            ' shows blanks and counts as 0.
             txt_Num_Anamorf.Num_Text = ""
             txt_Num_AplirotaTimolog.Num_Text = ""
             txt_Num_Arxikos.Num_Text = ""
@@ -59,6 +59,15 @@ Public Class frm_TorlafenOik_CompareXrisis
             txt_Num_Plirotheda.Num_Text = ""
             txt_Num_SynVevaiotheda.Num_Text = ""
             txt_Num_Telikos.Num_Text = ""
+            Proypol_Exoda = 0
+            Anamorf_Exoda = 0
+            SynVevaiotheda = 0
+            Diagrafes = 0
+            Eispraxtheda = 0
+            ParastatikaDap = 0
+            Endalmatop = 0
+            Plirotheda = 0
+            AplirotaTim = 0
 
             ' An empty year leaves the boxes blank and skips every query.
             If pXrisi = "" Then Exit Try
@@ -72,7 +81,7 @@ Public Class frm_TorlafenOik_CompareXrisis
             parameter.Value = pXrisi
             local_command.Parameters.Add(parameter)
             local_reader = local_command.ExecuteReader
-            ' With no row the field keeps its old value and the box stays blank. A DBNull value
+            ' With no row the field stays 0 and the box stays blank. A DBNull value
             ' sets both the field and the box to 0.
             If local_reader.HasRows AndAlso local_reader.Read Then
                 If Not local_reader("Proypol_Exoda") Is DBNull.Value Then
@@ -109,7 +118,7 @@ Public Class frm_TorlafenOik_CompareXrisis
                 txt_Num_Telikos.Num_Text = Math.Round(Proypol_Exoda + Anamorf_Exoda, 2)
             Else
                 'Τελικός προϋπολογισμός εξόδων
-                txt_Num_Telikos.Num_Text = Proypol_Exoda
+                txt_Num_Telikos.Num_Text = Math.Round(Proypol_Exoda + Anamorf_Exoda, 2)
             End If
             local_reader.Close()
 
@@ -241,14 +250,14 @@ Public Class frm_TorlafenOik_CompareXrisis
             txt_Num_AplirotaTimolog.Num_Text = AplirotaTim
         Catch ex As Exception
             Throw ex
+        Finally
+            local_command.Dispose()
+            If Not local_reader Is Nothing Then
+                local_reader.Close()
+            End If
+            local_connection.Close()
+            local_connection.Dispose()
         End Try
-
-        local_command.Dispose()
-        If Not local_reader Is Nothing Then
-            local_reader.Close()
-        End If
-        local_connection.Close()
-        local_connection.Dispose()
     End Sub
 
     ''' <summary>
@@ -273,6 +282,15 @@ Public Class frm_TorlafenOik_CompareXrisis
             txt_Num_Plirotheda_02.Num_Text = ""
             txt_Num_SynVevaiotheda_02.Num_Text = ""
             txt_Num_Telikos_02.Num_Text = ""
+            Proypol_Exoda_02 = 0
+            Anamorf_Exoda_02 = 0
+            SynVevaiotheda_02 = 0
+            Diagrafes_02 = 0
+            Eispraxtheda_02 = 0
+            ParastatikaDap_02 = 0
+            Endalmatop_02 = 0
+            Plirotheda_02 = 0
+            AplirotaTim_02 = 0
 
             If pXrisi = "" Then Exit Try
 
@@ -314,7 +332,7 @@ Public Class frm_TorlafenOik_CompareXrisis
                 txt_Num_Telikos_02.Num_Text = Math.Round(Proypol_Exoda_02 + Anamorf_Exoda_02, 2)
             Else
                 'Τελικός προϋπολογισμός εξόδων
-                txt_Num_Telikos_02.Num_Text = Proypol_Exoda_02
+                txt_Num_Telikos_02.Num_Text = Math.Round(Proypol_Exoda_02 + Anamorf_Exoda_02, 2)
             End If
             local_reader.Close()
 
@@ -435,14 +453,14 @@ Public Class frm_TorlafenOik_CompareXrisis
             txt_Num_AplirotaTimolog_02.Num_Text = AplirotaTim_02
         Catch ex As Exception
             Throw ex
+        Finally
+            local_command.Dispose()
+            If Not local_reader Is Nothing Then
+                local_reader.Close()
+            End If
+            local_connection.Close()
+            local_connection.Dispose()
         End Try
-
-        local_command.Dispose()
-        If Not local_reader Is Nothing Then
-            local_reader.Close()
-        End If
-        local_connection.Close()
-        local_connection.Dispose()
     End Sub
 
     ''' <summary>
@@ -496,7 +514,7 @@ Public Class frm_TorlafenOik_CompareXrisis
         If cmb_Xrisis.SelectedIndex <> cmb_Xrisis.Items.Count - 1 Then
             ' In this branch the selected year fills the right column and the next index fills the
             ' left one.
-            If bt_Next.Enabled Then
+            If bt_Next.Enabled AndAlso UiGroupBox5.Text <> "ΧΡΗΣΗ " + cmb_Xrisis.SelectedItem.Text Then
                 Fill_Xrisi_02(cmb_Xrisis.SelectedItem.Text)
                 UiGroupBox5.Text = "ΧΡΗΣΗ " + cmb_Xrisis.SelectedItem.Text
                 cmb_Xrisis.SelectedIndex = cmb_Xrisis.SelectedIndex + 1
@@ -504,8 +522,8 @@ Public Class frm_TorlafenOik_CompareXrisis
                 UiGroupBox1.Text = "ΧΡΗΣΗ " + cmb_Xrisis.SelectedItem.Text
                 Compute_Pososta()
             Else
-                ' Next is disabled when the selection is at index 0, on the year already in the
-                ' right column. The index therefore steps twice: once for the new right year and
+                ' Here the selection is on the year already in the right column (at index 0, or
+                ' after Next). The index therefore steps twice: once for the new right year and
                 ' once for the new left year.
                 cmb_Xrisis.SelectedIndex = cmb_Xrisis.SelectedIndex + 1
                 Fill_Xrisi_02(cmb_Xrisis.SelectedItem.Text)
@@ -539,7 +557,7 @@ Public Class frm_TorlafenOik_CompareXrisis
         If cmb_Xrisis.SelectedIndex <> 0 Then
             ' In this branch the selected year fills the left column and the previous index fills
             ' the right one.
-            If bt_Prev.Enabled Then
+            If bt_Prev.Enabled AndAlso UiGroupBox1.Text <> "ΧΡΗΣΗ " + cmb_Xrisis.SelectedItem.Text Then
                 Fill_Xrisi_01(cmb_Xrisis.SelectedItem.Text)
                 UiGroupBox1.Text = "ΧΡΗΣΗ " + cmb_Xrisis.SelectedItem.Text
                 cmb_Xrisis.SelectedIndex = cmb_Xrisis.SelectedIndex - 1
@@ -547,7 +565,7 @@ Public Class frm_TorlafenOik_CompareXrisis
                 UiGroupBox5.Text = "ΧΡΗΣΗ " + cmb_Xrisis.SelectedItem.Text
                 Compute_Pososta()
             Else
-                ' Prev is disabled only at the last index, on the year already in the left column.
+                ' Here the selection is on the year already in the left column (after Prev).
                 ' The index therefore steps twice: once for the new left year and once for the new
                 ' right year.
                 cmb_Xrisis.SelectedIndex = cmb_Xrisis.SelectedIndex - 1

@@ -234,6 +234,36 @@ Public Class OikTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Four years: each press moves the pair by one year, also when the direction changes, and a
+    ''' year with revisions but no initial budget has the revisions as its final budget.
+    ''' </summary>
+    <Fact>
+    Public Sub CompareXrisis_Steps_One_Year_Each_Press_Both_Ways()
+        TestDb.Ready()
+        TestDb.Exec(Key, "delete from MIS_Xriseis")
+        For y As Integer = 2194 To 2197
+            Year(y)
+        Next
+        TestDb.Exec(Key, "insert into OikAnamorfoseis (Xrisi, Poso) values (2195, 30)")
+        Using f As New frm_TorlafenOik_CompareXrisis
+            f.Show()
+            System.Windows.Forms.Application.DoEvents()
+            Dim pair As Func(Of String) = Function() f.UiGroupBox5.Text & " / " & f.UiGroupBox1.Text
+            f.bt_Prev.PerformClick()
+            Assert.Equal("ΧΡΗΣΗ 2196 / ΧΡΗΣΗ 2195", pair())
+            Assert.Equal(30D, CDec(f.txt_Num_Telikos.Num_Text))
+            f.bt_Next.PerformClick()
+            Assert.Equal("ΧΡΗΣΗ 2197 / ΧΡΗΣΗ 2196", pair())
+            f.bt_Prev.PerformClick()
+            f.bt_Prev.PerformClick()
+            f.bt_Next.PerformClick()
+            Assert.Equal("ΧΡΗΣΗ 2196 / ΧΡΗΣΗ 2195", pair())
+            f.bt_Prev.PerformClick()
+            Assert.Equal("ΧΡΗΣΗ 2195 / ΧΡΗΣΗ 2194", pair())
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Hub_Button_Shows_Only_A_Notice_In_Demo_Mode()
         Year(2111)
