@@ -5,8 +5,14 @@ Imports dotnetCHARTING.WinForms
 
 Public Class frm_TorlafenOik_Graphs
 
+    Private _excelIdsAtLoad As New List(Of Integer)
+
     Private Sub frm_TorlafenOik_Graphs_Load(ByVal sender As System.Object, _
     ByVal e As System.EventArgs) Handles MyBase.Load
+
+        For Each p As Process In Process.GetProcessesByName("excel")
+            _excelIdsAtLoad.Add(p.Id)
+        Next
 
         Dim _CnStr As SqlConnection
         _CnStr = Dal.Globals.GetNewConnection("TorlafenOik")
@@ -92,9 +98,11 @@ Public Class frm_TorlafenOik_Graphs
         Dim i As Integer
         If pros.Length > 0 Then
             For i = 0 To pros.Length - 1
-                ' Matches the name case-insensitively, so every process named Excel is killed on
-                ' close, whatever opened it.
-                If LCase(pros(i).ProcessName) = LCase("excel") Then
+                ' Matches the name case-insensitively; only windowless Excel processes started
+                ' after this form loaded are killed on close.
+                If LCase(pros(i).ProcessName) = LCase("excel") AndAlso _
+                   Not _excelIdsAtLoad.Contains(pros(i).Id) AndAlso _
+                   pros(i).MainWindowHandle = IntPtr.Zero Then
                     pros(i).Kill()
                 End If
             Next
