@@ -157,7 +157,11 @@ Public Class frm_TorlafenOik_Graphs_Eispraxeis_PerMonth_01
         ' With no bitmap the page prints blank.
         If resultImage Is Nothing Then Exit Sub
         ' Drawn at the page origin at the bitmap's own size, with no scaling to fit the page.
-        g.DrawImage(resultImage, 0, 0, resultImage.Width, resultImage.Height)
+        Try
+            g.DrawImage(resultImage, 0, 0, resultImage.Width, resultImage.Height)
+        Finally
+            resultImage.Dispose()
+        End Try
     End Sub
 
     Private Sub Graphs_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
