@@ -120,6 +120,10 @@ Public Class frm_TorlafenOik_Graphs_Eispraxeis_PerMonth_02
         Try
             'Φέρε τα δεδομένα για τον επιλεγμένο μήνα
             Populate_Data(pMonth)
+            If PerMonth_DS.Tables.Count = 0 Then
+                Me.Close()
+                Return
+            End If
             '---------------------------------------------------------------------------------------------------------------------
             'Ετοίμασε το γράφημα
             Load_Graph("Bar")
@@ -162,8 +166,8 @@ Public Class frm_TorlafenOik_Graphs_Eispraxeis_PerMonth_02
             da.Fill(PerMonth_DS)
 
         Catch ex As Exception
-            ' Errors here are only shown, not rethrown. The dataset then has no table, so getData
-            ' throws in Load and a second message appears before closing.
+            ' Errors here are only shown, not rethrown. The dataset then has no table, so Load
+            ' closes the form without a second message.
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." + vbNewLine + "[" + ex.Message + "]")
         Finally
             SqlCmd.Dispose()
@@ -205,6 +209,7 @@ Public Class frm_TorlafenOik_Graphs_Eispraxeis_PerMonth_02
             ' The bitmap is drawn at its pixel size from the page's top-left corner, not scaled to
             ' the printable area.
             g.DrawImage(pic, 0, 0, pic.Width, pic.Height)
+            pic.Dispose()
         End If
 
     End Sub
