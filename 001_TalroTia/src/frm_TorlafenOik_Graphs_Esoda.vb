@@ -235,6 +235,7 @@ Public Class frm_TorlafenOik_Graphs_Esoda
             ' Draws at the page origin at the bitmap's own size and sets no further pages, so one
             ' unscaled page is printed.
             g.DrawImage(bmpImage, 0, 0, bmpImage.Width, bmpImage.Height)
+            bmpImage.Dispose()
         End If
     End Sub
 
