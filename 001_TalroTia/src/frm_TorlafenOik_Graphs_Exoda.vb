@@ -240,6 +240,7 @@ Public Class frm_TorlafenOik_Graphs_Exoda
         If (Not img Is Nothing) Then
             ' Drawn at its own pixel size from the page corner, not scaled to fit the page.
             g.DrawImage(img, 0, 0, (img.Width), (img.Height))
+            img.Dispose()
         End If
 
     End Sub
