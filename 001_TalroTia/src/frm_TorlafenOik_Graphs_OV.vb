@@ -90,6 +90,8 @@ Public Class frm_TorlafenOik_Graphs_OV
             Dim prm As SqlParameter
 
             row = ds_table.NewRow()
+            row("Arxikos") = 0
+            row("Anamorfoseis") = 0
 
             row("Xrisi") = pXrisi
 
@@ -98,13 +100,13 @@ Public Class frm_TorlafenOik_Graphs_OV
 
             ' @Xrisi
             prm = New SqlParameter("@Xrisi", SqlDbType.Int)
-            ' pXrisi is text converted to Int, so a non-numeric year throws, and that year gets no
-            ' row.
+            ' pXrisi is text converted to Int, so a non-numeric year throws, and that year's
+            ' figures stay 0.
             prm.Value = pXrisi
             cmd.Parameters.Add(prm)
 
             dr = cmd.ExecuteReader()
-            ' When the procedure returns no row, the column stays DBNull rather than 0.
+            ' When the procedure returns no row, the column keeps its default of 0.
             If dr.HasRows AndAlso dr.Read() Then
                 If Not dr.Item("Proypol_Exoda") Is DBNull.Value Then
                     row("Arxikos") = System.Math.Round(dr.Item("Proypol_Exoda"), 2)
@@ -137,6 +139,7 @@ Public Class frm_TorlafenOik_Graphs_OV
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & _
                 vbCrLf & "[" & ex.Message & "]")
+            ds_table.Rows.Add(row)
         Finally
 
             conn.Close()
@@ -153,8 +156,8 @@ Public Class frm_TorlafenOik_Graphs_OV
         Do
             Dim s As dotnetCHARTING.WinForms.Series = New dotnetCHARTING.WinForms.Series()
             ' Starts at the last row and walks back, so bars appear in reverse row order. This
-            ' needs exactly one row per combo item; a year whose Populate_Data failed adds no row
-            ' and shifts the indexes.
+            ' needs exactly one row per combo item; a year whose Populate_Data failed still adds a
+            ' row, with its figures left at 0.
             idx_j = Me.cmb_Xrisis.Items.Count - 1
             idx_k = 0
             Select Case idx_i
