@@ -94,7 +94,7 @@ Public Class frm_TorlafenOik_OverallView
             lbl_Pososto_Diagrafeda.Text = ""
 
 
-            ' Exit Try still reaches the disposal and close steps after End Try, leaving every
+            ' Exit Try still reaches the disposal and close steps in Finally, leaving every
             ' field blank.
             If Xrisi = "" Then Exit Try
 
@@ -154,7 +154,7 @@ Public Class frm_TorlafenOik_OverallView
                     lbl_Pososto_Anamorf.ForeColor = Color.Black
                 End If
             Else
-                txt_Num_Telikos.Num_Text = Proypol_Exoda
+                txt_Num_Telikos.Num_Text = Math.Round(Proypol_Exoda + Anamorf_Exoda, 2)
                 lbl_Pososto_Anamorf.Text = ""
             End If
             ' The reader from the amendments query is only closed here, after the final budget is
@@ -355,13 +355,13 @@ Public Class frm_TorlafenOik_OverallView
 
         Catch ex As Exception
             Throw (ex)
+        Finally
+            Com.Dispose()
+
+            If Not dr Is Nothing Then dr.Close()
+            conn.Close()
+            conn.Dispose()
         End Try
-
-        Com.Dispose()
-
-        If Not dr Is Nothing Then dr.Close()
-        conn.Close()
-        conn.Dispose()
     End Sub
 
     Private Sub bt_Close_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bt_Close.Click
