@@ -106,6 +106,7 @@ Public Class frm_TorlafenOik_SearchCitizensTransactions
             ds = New DataSet()
             ' Fill opens the closed connection itself and returns it to closed afterwards.
             da.Fill(ds)
+            m_SearchedOfeil = rdb_Ofeil.Checked
             ' The view button is enabled only while the grid holds rows. The view handler relies
             ' on this, because it does not check for a current row.
             If ds.Tables.Count > 0 Then
@@ -125,6 +126,7 @@ Public Class frm_TorlafenOik_SearchCitizensTransactions
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             Me.GridEX1.DataSource = Nothing
+            ubt_ViewTransactions.Enabled = False
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την αναζήτηση." & ControlChars.CrLf & _
                                 "[" & ex.Message & "]", "Αναζήτηση...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -202,6 +204,8 @@ Public Class frm_TorlafenOik_SearchCitizensTransactions
     ''' </summary>
     Private ds_Ofeil As New DataSet
     Private ds_Prom As New DataSet
+    ' The kind of person the grid rows belong to, taken when the search was made.
+    Private m_SearchedOfeil As Boolean = True
     Private Sub Collect_Data()
         Dim row As Janus.Windows.GridEX.GridEXRow = GridEX1.GetRow
         Dim myConnection As SqlClient.SqlConnection = TalroTia.DAL.Globals.GetNewConnection("TorlafenOik")
@@ -227,7 +231,7 @@ Public Class frm_TorlafenOik_SearchCitizensTransactions
             ' Debtor mode loads the debts by row ID, then the supplier side for every fiscal year
             ' by tax number with ID 0. Supplier mode does the reverse. With no tax number, only
             ' the chosen side is loaded.
-            If rdb_Ofeil.Checked = True Then
+            If m_SearchedOfeil = True Then
                 myCommand = New SqlClient.SqlCommand("usp_MIS_ViewOfeilTransactions", myConnection)
                 myCommand.CommandType = CommandType.StoredProcedure
                 param = New SqlClient.SqlParameter("@ID", SqlDbType.Int)                : param.Value = CInt(ID)            : myCommand.Parameters.Add(param)
@@ -257,6 +261,7 @@ Public Class frm_TorlafenOik_SearchCitizensTransactions
                     Else
                         ' With no fiscal years there is nothing to load the supplier side by.
                         MessageBox.Show("Αδύνατη ανάκτηση δεδομένων. Δεν υπάρχει Χρήση.")
+                        Me.Cursor = Cursors.Default
                         Exit Sub
                     End If
                 End If
@@ -270,6 +275,7 @@ Public Class frm_TorlafenOik_SearchCitizensTransactions
                         Next
                     Else
                         MessageBox.Show("Αδύνατη ανάκτηση δεδομένων. Δεν υπάρχει Χρήση.")
+                        Me.Cursor = Cursors.Default
                         Exit Sub
                     End If
                 End If

@@ -152,6 +152,26 @@ Public Class OikTests
         End Using
     End Sub
 
+    ''' <summary>The card follows the kind of person searched, even when the choice changes afterwards.</summary>
+    <Fact>
+    Public Sub Debtor_Card_Stays_A_Debtors_After_The_Choice_Changes()
+        TestDb.Ready()
+        Year(2113)
+        TestDb.Exec(Key, "insert into OikOfeil (OikOfeilEponymia) values (N'ΘΑΛΗΣ ΜΙΛΗΣΙΟΣ')")
+        Dim ofeil As Integer = CInt(TestDb.Scalar(Key, "select OikOfeilID from OikOfeil where OikOfeilEponymia = N'ΘΑΛΗΣ ΜΙΛΗΣΙΟΣ'"))
+        TestDb.Exec(Key, "insert into OikVevaioseis (Xrisi, OikOfeilID, Imerominia, Perigrafi, Poso) values (2113, @p0, @p1, N'Τέλη', 70)", ofeil, New Date(2113, 1, 2))
+        Using f As New frm_TorlafenOik_SearchCitizensTransactions
+            f.Show()
+            f.txt_Eponymia.Text = "ΘΑΛΗΣ"
+            f.ubt_Search.PerformClick()
+            System.Windows.Forms.Application.DoEvents()
+            f.rdb_Prom.Checked = True
+            f.GridEX1.Row = 0
+            TestUi.OnModal(Of frm_TorlafenOik_ViewCitizensTransactions)(AddressOf f.ubt_ViewTransactions.PerformClick,
+                Sub(v) Assert.Equal(70D, CDec(v.GridEX_Ofeil.GetRow(0).Cells("Poso").Value)))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Supplier_Card_By_Tax_Number_Shows_Its_Payments()
         TestDb.Ready()
