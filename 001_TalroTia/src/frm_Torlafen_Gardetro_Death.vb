@@ -23,7 +23,7 @@ Public Class frm_Torlafen_Gardetro_Death
 
     Private Sub frm_Torlafen_Gardetro_Death_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Retrieve As New DataSet
-        Dim File_Stream As IO.Stream
+        Dim File_Stream As IO.Stream = Nothing
         Dim i As Integer
 
         Try
@@ -49,6 +49,7 @@ Public Class frm_Torlafen_Gardetro_Death
 
         Catch Err As Exception
             ' A bad layout file only warns; the data still loads.
+            If File_Stream IsNot Nothing Then File_Stream.Close()
             MessageBox.Show("Παρουσιάστηκε πρόβλημα ανάκτησης ρυθμίσεων Λίστας." & vbNewLine & "[" & Err.Message & "]")
         End Try
 
@@ -190,7 +191,7 @@ Public Class frm_Torlafen_Gardetro_Death
     Private Sub Save_Gridex_Layout()
         Dim datamember_changed As Boolean
         Dim i As Integer
-        Dim File_Stream As IO.Stream
+        Dim File_Stream As IO.Stream = Nothing
 
         Try
             ' A changed column count or DataMember deletes the user's file, so the next open falls
@@ -216,6 +217,7 @@ Public Class frm_Torlafen_Gardetro_Death
 
         Catch Err As Exception
             ' Errors are swallowed so a failed save never stops the form from closing.
+            If File_Stream IsNot Nothing Then File_Stream.Close()
             Exit Sub
 
         End Try
@@ -247,6 +249,8 @@ Public Class frm_Torlafen_Gardetro_Death
 
         Catch exc As Exception
             Me.Cursor = Cursors.Default
+        Finally
+            frm.Dispose()
         End Try
 
     End Sub
@@ -266,6 +270,7 @@ Public Class frm_Torlafen_Gardetro_Death
         frm.Init_Data(ds_Main)
         frm.StartPosition = FormStartPosition.CenterParent
         frm.ShowDialog(Me)
+        frm.Dispose()
 
     End Sub
 End Class
