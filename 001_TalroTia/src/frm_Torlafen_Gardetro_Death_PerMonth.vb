@@ -136,7 +136,7 @@ Public Class frm_Torlafen_Gardetro_Death_PerMonth
             End If
 
         Catch ex As Exception
-            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & vbCrLf & "[" & ex.Message & "]")
+            Throw
         Finally
             cmdMain.Dispose()
             connGardetroRep.Close()
@@ -161,6 +161,7 @@ Public Class frm_Torlafen_Gardetro_Death_PerMonth
         Dim f As New frm_Torlafen_Gardetro_Graphs_Death_PerMonth
 
         If Me.GridEX1.RowCount < 1 Then
+            f.Dispose()
             Exit Sub
         End If
 
@@ -174,6 +175,9 @@ Public Class frm_Torlafen_Gardetro_Death_PerMonth
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            MessageBox.Show("Παρουσιάστηκε πρόβλημα." & vbCrLf & "[" & ex.Message & "]")
+        Finally
+            f.Dispose()
         End Try
 
     End Sub
