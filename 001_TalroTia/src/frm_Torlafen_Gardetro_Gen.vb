@@ -45,9 +45,10 @@ Public Class frm_Torlafen_Gardetro_Gen
 
             ' Dir returns "" when the per-user layout file does not exist.
             If Dir(Application.StartupPath & "\1032\" & TalroTia.DAL.Globals.UserName & "_Torlafen_Gardetro_Gen.gxl") <> "" Then
-                Dim MyStream As System.IO.Stream = System.IO.File.OpenRead(Application.StartupPath & "\1032\" & TalroTia.DAL.Globals.UserName & "_Torlafen_Gardetro_Gen.gxl")
-                GridEX1.LoadLayoutFile(MyStream)
-                MyStream.Close()
+                Using MyStream As System.IO.Stream = System.IO.File.OpenRead(Application.StartupPath & "\1032\" & TalroTia.DAL.Globals.UserName & "_Torlafen_Gardetro_Gen.gxl")
+                    GridEX1.LoadLayoutFile(MyStream)
+                    MyStream.Close()
+                End Using
                 ' When the first column is hidden but still listed in the field chooser, every
                 ' hidden column is removed from the chooser.
                 If Not GridEX1.RootTable.Columns(0).Visible AndAlso GridEX1.RootTable.Columns(0).ShowInFieldChooser Then
@@ -283,6 +284,7 @@ Public Class frm_Torlafen_Gardetro_Gen
 
         ' With no rows there is no year to break down.
         If GridEX1.RowCount < 1 Then
+            frm.Dispose()
             Exit Sub
         End If
 
@@ -298,7 +300,10 @@ Public Class frm_Torlafen_Gardetro_Gen
         Catch ex As Exception
 
             Me.Cursor = Cursors.Default
+            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & vbNewLine & "[" & ex.Message & "]")
 
+        Finally
+            frm.Dispose()
         End Try
 
     End Sub
@@ -322,6 +327,7 @@ Public Class frm_Torlafen_Gardetro_Gen
 
         frm.StartPosition = FormStartPosition.CenterParent
         frm.ShowDialog(Me)
+        frm.Dispose()
 
     End Sub
 

@@ -110,19 +110,19 @@ Public Class GardetroTests
 
         Dim f As frm_Torlafen_Gardetro_Gen = Yearly(Of frm_Torlafen_Gardetro_Gen)(Function(h) h.UiButton1)
         RowOf(f.GridEX1, "Etos", 2090)
-        Dim m As frm_Torlafen_Gardetro_Gen_PerMonth = Nothing
-        TestUi.OnModal(Of frm_Torlafen_Gardetro_Gen_PerMonth)(AddressOf f.bt_Etos_Detailed.PerformClick, Sub(d) m = d)
+        TestUi.OnModal(Of frm_Torlafen_Gardetro_Gen_PerMonth)(AddressOf f.bt_Etos_Detailed.PerformClick,
+            Sub(m)
+                Dim g As Janus.Windows.GridEX.GridEX = m.GridEX1
+                Assert.Equal(2, g.RowCount)
+                Assert.Equal("Ιαν", CStr(g.GetRow(0).Cells("M_Short_Name").Value))
+                Assert.Equal(2, CInt(g.GetRow(0).Cells("Synolo").Value))
+                Assert.Equal("Μαρ", CStr(g.GetRow(1).Cells("M_Short_Name").Value))
+                Assert.Equal(1, CInt(g.GetRow(1).Cells("male").Value))
+                Assert.Equal(0, CInt(g.GetRow(1).Cells("female").Value))
+                Assert.Contains("2090", m.Text)
+                Assert.EndsWith(" 3", m.Label1.Text)
+            End Sub)
         f.Close()
-        Dim g As Janus.Windows.GridEX.GridEX = m.GridEX1
-
-        Assert.Equal(2, g.RowCount)
-        Assert.Equal("Ιαν", CStr(g.GetRow(0).Cells("M_Short_Name").Value))
-        Assert.Equal(2, CInt(g.GetRow(0).Cells("Synolo").Value))
-        Assert.Equal("Μαρ", CStr(g.GetRow(1).Cells("M_Short_Name").Value))
-        Assert.Equal(1, CInt(g.GetRow(1).Cells("male").Value))
-        Assert.Equal(0, CInt(g.GetRow(1).Cells("female").Value))
-        Assert.Contains("2090", m.Text)
-        Assert.EndsWith(" 3", m.Label1.Text)
     End Sub
 
     <Fact>
