@@ -199,6 +199,7 @@ Public Class frm_Torlafen_Gardetro_Gen_PerMonth
 
         ' An empty grid opens no chart.
         If Me.GridEX1.RowCount < 1 Then
+            fGraphs.Dispose()
             Exit Sub
         End If
 
@@ -216,6 +217,9 @@ Public Class frm_Torlafen_Gardetro_Gen_PerMonth
 
         Catch exc As Exception
             Me.Cursor = Cursors.Default
+            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & Chr(13) & Chr(10) & "[" & exc.Message & "]")
+        Finally
+            fGraphs.Dispose()
         End Try
 
     End Sub
