@@ -89,7 +89,11 @@ Partial Public Class frm_Torlafen_Gardetro_Graphs_Death
 
         If bm IsNot Nothing Then
             ' Draws at the page origin at bitmap size, unscaled, on a single page.
-            g.DrawImage(bm, 0, 0, bm.Width, bm.Height)
+            Try
+                g.DrawImage(bm, 0, 0, bm.Width, bm.Height)
+            Finally
+                bm.Dispose()
+            End Try
         End If
     End Sub
 
