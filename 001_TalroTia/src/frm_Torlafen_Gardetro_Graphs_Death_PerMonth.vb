@@ -104,6 +104,7 @@ Public Class frm_Torlafen_Gardetro_Graphs_Death_PerMonth
         img = Chart1.GetChartBitmap()
         If Not img Is Nothing Then
             g.DrawImage(img, 0, 0, img.Width, img.Height)
+            img.Dispose()
         End If
     End Sub
 
