@@ -141,6 +141,7 @@ Public Class frm_Torlafen_Gardetro_Graphs_Wed_PerMonth
         If (Not myImage Is Nothing) Then
             ' Drawn at the page origin at bitmap size, without scaling to the page.
             g.DrawImage(myImage, 0, 0, myImage.Width, myImage.Height)
+            myImage.Dispose()
         End If
     End Sub
 
