@@ -35,9 +35,9 @@ Partial Public Class frm_Torlafen_Gardetro_Wed
 
             ' The layout file is per user, under the "1032" folder next to the executable.
             If Dir$(Application.StartupPath & "\1032\" & Globals.UserName & "_Torlafen_Gardetro_Wed.gxl") <> "" Then
-                Dim fs As Stream = File.OpenRead(Application.StartupPath & "\1032\" & Globals.UserName & "_Torlafen_Gardetro_Wed.gxl")
-                GridEX1.LoadLayoutFile(fs)
-                fs.Close()
+                Using fs As Stream = File.OpenRead(Application.StartupPath & "\1032\" & Globals.UserName & "_Torlafen_Gardetro_Wed.gxl")
+                    GridEX1.LoadLayoutFile(fs)
+                End Using
 
                 ' If the saved layout has the first column hidden but still listed in the field
                 ' chooser, every hidden column is removed from the field chooser.
@@ -216,6 +216,9 @@ Partial Public Class frm_Torlafen_Gardetro_Wed
             Me.Cursor = Cursors.Default
         Catch exp As Exception
             Me.Cursor = Cursors.Default
+            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & vbCrLf & "[" & exp.Message & "]")
+        Finally
+            frm.Dispose()
         End Try
 
     End Sub
@@ -232,10 +235,11 @@ Partial Public Class frm_Torlafen_Gardetro_Wed
     End Sub
 
     Private Sub bt_GraphWed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_GraphWed.Click
-        Dim frm As New frm_Torlafen_Gardetro_Graphs_Wed
-        ' The graph form receives the whole DataSet, including the Synolo_Pososta text column.
-        frm.Init_Data(ds_Main)
-        frm.StartPosition = FormStartPosition.CenterParent
-        frm.ShowDialog(Me)
+        Using frm As New frm_Torlafen_Gardetro_Graphs_Wed
+            ' The graph form receives the whole DataSet, including the Synolo_Pososta text column.
+            frm.Init_Data(ds_Main)
+            frm.StartPosition = FormStartPosition.CenterParent
+            frm.ShowDialog(Me)
+        End Using
     End Sub
 End Class

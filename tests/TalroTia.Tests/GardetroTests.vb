@@ -155,17 +155,17 @@ Public Class GardetroTests
 
         Dim f As frm_Torlafen_Gardetro_Wed = Yearly(Of frm_Torlafen_Gardetro_Wed)(Function(h) h.bt_Wed)
         RowOf(f.GridEX1, "Etos", 2090)
-        Dim m As frm_Torlafen_Gardetro_Wed_PerMonth = Nothing
-        TestUi.OnModal(Of frm_Torlafen_Gardetro_Wed_PerMonth)(AddressOf f.bt_Etos_Detailed.PerformClick, Sub(d) m = d)
+        TestUi.OnModal(Of frm_Torlafen_Gardetro_Wed_PerMonth)(AddressOf f.bt_Etos_Detailed.PerformClick,
+            Sub(m)
+                Dim g As Janus.Windows.GridEX.GridEX = m.GridEX1
+                Assert.Equal(2, g.RowCount)
+                Assert.Equal("Ιουν", CStr(g.GetRow(0).Cells("M_Short_Name").Value))
+                Assert.Equal(1, CInt(g.GetRow(0).Cells("Thr").Value))
+                Assert.Equal(1, CInt(g.GetRow(0).Cells("Others").Value))
+                Assert.Equal(2, CInt(g.GetRow(0).Cells("Synolo").Value))
+                Assert.Equal("Ιουλ", CStr(g.GetRow(1).Cells("M_Short_Name").Value))
+            End Sub)
         f.Close()
-        Dim g As Janus.Windows.GridEX.GridEX = m.GridEX1
-
-        Assert.Equal(2, g.RowCount)
-        Assert.Equal("Ιουν", CStr(g.GetRow(0).Cells("M_Short_Name").Value))
-        Assert.Equal(1, CInt(g.GetRow(0).Cells("Thr").Value))
-        Assert.Equal(1, CInt(g.GetRow(0).Cells("Others").Value))
-        Assert.Equal(2, CInt(g.GetRow(0).Cells("Synolo").Value))
-        Assert.Equal("Ιουλ", CStr(g.GetRow(1).Cells("M_Short_Name").Value))
     End Sub
 
     <Fact>
