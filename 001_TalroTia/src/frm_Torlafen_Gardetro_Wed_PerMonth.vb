@@ -200,7 +200,10 @@ Public Class frm_Torlafen_Gardetro_Wed_PerMonth
     Private Sub bt_Graph_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_Graph.Click
 
         Dim frm As New frm_Torlafen_Gardetro_Graphs_Wed_PerMonth
-        If GridEX1.RowCount < 1 Then Exit Sub
+        If GridEX1.RowCount < 1 Then
+            frm.Dispose()
+            Exit Sub
+        End If
 
         Try
             Me.Cursor = Cursors.WaitCursor
@@ -213,6 +216,8 @@ Public Class frm_Torlafen_Gardetro_Wed_PerMonth
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+        Finally
+            frm.Dispose()
         End Try
     End Sub
 End Class
