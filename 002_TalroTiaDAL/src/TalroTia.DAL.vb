@@ -12,7 +12,8 @@ Public Class Load_Data
         Dim oOta As Ota = New Ota()
         oParam.Value = OtaID
         oComm.Parameters.Add(oParam)
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
+        Try
         oReader = oComm.ExecuteReader()
         If oReader.Read() Then
             oOta.OtaID = Convert.ToInt32(oReader("OtaID"))
@@ -27,10 +28,12 @@ Public Class Load_Data
             oOta.NomarxDescr = "" & oReader("NomarxDescr")
         End If
 
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oOta
 
@@ -540,6 +543,7 @@ Public Class Load_Data
             Try
                 WhereStatement = WhereStatement & " AND ActionDateIn ='" & Convert.ToDateTime(pActionDateIn).ToString("yyyy-MM-dd") & "'"
             Catch ex As Exception
+                WhereStatement = WhereStatement & " AND 1=0"
             End Try
         End If
 
@@ -686,6 +690,7 @@ Public Class Load_Data
             Try
                 WhereStatement = WhereStatement & " AND AppDate ='" & Convert.ToDateTime(pAppDate).ToString("yyyy-MM-dd") & "'"
             Catch ex As Exception
+                WhereStatement = WhereStatement & " AND 1=0"
             End Try
         End If
         If pIsActive <> "" Then WhereStatement = WhereStatement & " AND IsActive=@IsActive"
