@@ -8,13 +8,14 @@ Public Class frm_Protocol
         Try
             Me.Cursor = Cursors.WaitCursor
             ' Me.Parent.Parent must be an MDI container form. If it isn't, or Parent is Nothing,
-            ' the exception is swallowed and the window never opens.
+            ' the error is shown and the window never opens.
             FrmProtocol_Main.MdiParent = Me.Parent.Parent
             FrmProtocol_Main.Show()
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 
@@ -42,6 +43,7 @@ Public Class frm_Protocol
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub

@@ -6,13 +6,14 @@ Public Class frm_TorlafenOTA
         Try
             Cursor = Cursors.WaitCursor
             ' Me.Parent.Parent must be the MDI main form. If it is missing or is not an MDI
-            ' container, this line throws and the report is not shown.
+            ' container, this line throws: the error is shown and the report is not.
             FormOverallView.MdiParent = Me.Parent.Parent
             FormOverallView.Show()
             Cursor = Cursors.Default
         Catch ex As Exception
             ' Restore the cursor on failure so it does not stay as the wait cursor.
             Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -39,6 +40,7 @@ Public Class frm_TorlafenOTA
                 Cursor = Cursors.Default
             Catch ex As Exception
                 Cursor = Cursors.Default
+                MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Else
             MessageBox.Show("Demo Version", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -55,6 +57,7 @@ Public Class frm_TorlafenOTA
                 Cursor = Cursors.Default
             Catch ex As Exception
                 Cursor = Cursors.Default
+                MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Else
             MessageBox.Show("Demo Version", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
