@@ -119,6 +119,7 @@ Public Class frm_LookUp
                 ' The current filter text becomes the new record's title.
                 Actv.txt_Title.Text = txt_Filter.Text
                 Actv.ShowDialog()
+                Actv.Dispose()
         End Select
     End Sub
     Private Sub bt_Search_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_Search.Click

@@ -430,6 +430,7 @@ Partial Public Class frm_ManageDB
     Private Sub ubt_Update_Report_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubt_Update_Report.Click
         Dim frm As New frm_View_App_Updates
         frm.ShowDialog()
+        frm.Dispose()
         Me.Refresh()
     End Sub
 

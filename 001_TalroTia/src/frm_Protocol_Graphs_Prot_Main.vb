@@ -66,6 +66,7 @@ Partial Public Class frm_Protocol_Graphs_Prot_Main
         If bm IsNot Nothing Then
             ' Draws at the page origin at bitmap size, unscaled, on a single page.
             g.DrawImage(bm, 0, 0, bm.Width, bm.Height)
+            bm.Dispose()
         End If
     End Sub
 

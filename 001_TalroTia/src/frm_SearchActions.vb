@@ -175,6 +175,7 @@ Public Class frm_SearchActions
             ' Αν έγιναν αλλαγές ξαναφορτώνουμε τα στοιχεία
             ShowData()
         End If
+        ActionDialog.Dispose()
     End Sub
 
     Private Sub NewAction()
@@ -187,6 +188,7 @@ Public Class frm_SearchActions
             ' Αν έγιναν αλλαγές ξαναφορτώνουμε τα στοιχεία
             ShowData()
         End If
+        ActionDialog.Dispose()
     End Sub
 
     ''' <summary>

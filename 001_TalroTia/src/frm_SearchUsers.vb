@@ -141,6 +141,7 @@ Public Class frm_SearchUsers
         If frm.ChangesMade Then
             Me.ShowData()
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub frm_SearchUsers_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown

@@ -294,12 +294,14 @@ Public Class frm_TorlafenOTA_AgePerDecade
         newfrm.Init_Data(ds)
 
         newfrm.ShowDialog(Me)
+        newfrm.Dispose()
     End Sub
 
     Private Sub ubt_Search_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubt_Search.Click
         Dim newfrm As frm_TorlafenOTA_ShowCountM_F = New frm_TorlafenOTA_ShowCountM_F
 
         newfrm.ShowDialog(Me)
+        newfrm.Dispose()
     End Sub
 
 End Class

@@ -201,6 +201,7 @@ Public Class frm_TorlafenOTA_Count_Ithag
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & vbCrLf & "[" & ex.Message & "]")
         End Try
     End Sub
 

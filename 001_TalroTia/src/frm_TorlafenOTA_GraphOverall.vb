@@ -66,6 +66,7 @@ Public Class frm_TorlafenOTA_GraphOverall
         Dim bm As System.Drawing.Image = Chart1.GetChartBitmap()
         If bm IsNot Nothing Then
             ppeArgs.Graphics.DrawImage(bm, 0, 0, bm.Width, bm.Height)
+            bm.Dispose()
         End If
     End Sub
 

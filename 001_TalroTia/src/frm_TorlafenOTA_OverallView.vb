@@ -101,8 +101,11 @@ Public Class frm_TorlafenOTA_OverallView
             ' Dir returns "" when the file does not exist, and then the designer layout is kept.
             If Dir(Application.StartupPath & "\1032\" & Globals.UserName & "_TorlafenOTA_OverallView.gxl") <> "" Then
                 LoadS4 = IO.File.OpenRead(Application.StartupPath & "\1032\" & Globals.UserName & "_TorlafenOTA_OverallView.gxl")
-                Me.GridEX1.LoadLayoutFile(LoadS4)
-                LoadS4.Close()
+                Try
+                    Me.GridEX1.LoadLayoutFile(LoadS4)
+                Finally
+                    LoadS4.Close()
+                End Try
 
                 Dim i As Integer
                 ' i becomes 1 only when the first column is hidden and still offered in the field
@@ -384,6 +387,7 @@ Public Class frm_TorlafenOTA_OverallView
         fm.Init_Data(ds_OTA)
         fm.StartPosition = FormStartPosition.CenterParent
         fm.ShowDialog(Me)
+        fm.Dispose()
     End Sub
 
     Private Sub GridEX1_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles GridEX1.KeyDown

@@ -220,6 +220,7 @@ Public Class frm_TorlafenOik_Graphs_OV
         If Not oImage Is Nothing Then
             ' Drawn at the page origin at bitmap pixel size, with no scaling, on a single page.
             currentGraphics.DrawImage(oImage, 0, 0, oImage.Width, oImage.Height)
+            oImage.Dispose()
         End If
     End Sub
 

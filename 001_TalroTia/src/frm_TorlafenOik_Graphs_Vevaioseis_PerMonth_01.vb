@@ -153,6 +153,7 @@ Public Class frm_TorlafenOik_Graphs_Vevaioseis_PerMonth_01
 
             ' Draw the image into the Graphics object
             g.DrawImage(img, 0, 0, img.Width, img.Height)
+            img.Dispose()
 
         End If
 

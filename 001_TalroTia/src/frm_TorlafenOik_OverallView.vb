@@ -434,6 +434,7 @@ Public Class frm_TorlafenOik_OverallView
             Dim frm As New frm_TorlafenOik_CompareXrisis
             frm.StartPosition = FormStartPosition.CenterParent
             frm.ShowDialog(Me)
+            frm.Dispose()
         Else
             MessageBox.Show("Demo Version", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -444,6 +445,7 @@ Public Class frm_TorlafenOik_OverallView
         Dim frm As New frm_TorlafenOik_Graphs_OV
         frm.StartPosition = FormStartPosition.CenterParent
         frm.ShowDialog(Me)
+        frm.Dispose()
     End Sub
 #End Region
 

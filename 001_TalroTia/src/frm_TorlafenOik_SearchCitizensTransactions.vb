@@ -153,6 +153,7 @@ Public Class frm_TorlafenOik_SearchCitizensTransactions
                                                     IIf(row.Cells("Eponymia").Value Is DBNull.Value, "", row.Cells("Eponymia").Value), _
                                                     IIf(row.Cells("AFM").Value Is DBNull.Value, "", row.Cells("AFM").Value))
         frm_TorlafenOik_ViewCitizensTransactions.ShowDialog(Me)
+        frm_TorlafenOik_ViewCitizensTransactions.Dispose()
 
         ' Fresh sets are needed after the dialog closes. Otherwise the next Collect_Data would
         ' append to the rows already shown.
@@ -180,6 +181,7 @@ Public Class frm_TorlafenOik_SearchCitizensTransactions
                                                     IIf(row.Cells("Eponymia").Value Is DBNull.Value, "", row.Cells("Eponymia").Value), _
                                                     IIf(row.Cells("AFM").Value Is DBNull.Value, "", row.Cells("AFM").Value))
         frm_TorlafenOik_ViewCitizensTransactions.ShowDialog(Me)
+        frm_TorlafenOik_ViewCitizensTransactions.Dispose()
 
         ds_Ofeil = New DataSet
         ds_Prom = New DataSet

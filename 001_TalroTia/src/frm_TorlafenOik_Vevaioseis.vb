@@ -63,6 +63,7 @@ Public Class frm_TorlafenOik_Vevaioseis
         f.Init_Data(ds, cmb_Xrisis.SelectedItem.Text)
         f.StartPosition = FormStartPosition.CenterParent
         f.ShowDialog(Me)
+        f.Dispose()
     End Sub
 
     Private Sub bt_Close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_Close.Click

@@ -249,6 +249,7 @@ Public Class frm_Torlafen_Gardetro_Death
 
         Catch exc As Exception
             Me.Cursor = Cursors.Default
+            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & vbCrLf & "[" & exc.Message & "]")
         Finally
             frm.Dispose()
         End Try

@@ -216,6 +216,7 @@ Public Class frm_Torlafen_Gardetro_Wed_PerMonth
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & vbCrLf & "[" & ex.Message & "]")
         Finally
             frm.Dispose()
         End Try
