@@ -46,10 +46,11 @@ Public Class Load_Data
         If iCount <> -1 Then StrTop = " TOP " & iCount & " "
         Dim oComm As SqlCommand = New SqlCommand("SELECT " & StrTop & " " & Ota.SelectStatement & " ORDER BY OtaDescr", oConnection)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oOta As Ota
-        oReader = oComm.ExecuteReader()
         Dim oColl As OtaCollection = New OtaCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oOta = New Ota()
@@ -65,10 +66,12 @@ Public Class Load_Data
             oOta.NomarxDescr = "" & oReader("NomarxDescr")
             oColl.Add(oOta)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -103,10 +106,11 @@ Public Class Load_Data
         If pIsSpecialGardetro <> "" Then oComm.Parameters.AddWithValue("@IsSpecialGardetro", pIsSpecialGardetro)
         If pKod_Eklog <> "" Then oComm.Parameters.AddWithValue("@Kod_Eklog", pKod_Eklog.Replace("*", "%").Replace("*", "%") & "%")
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oOta As Ota
-        oReader = oComm.ExecuteReader()
         Dim oColl As OtaCollection = New OtaCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oOta = New Ota()
@@ -122,10 +126,12 @@ Public Class Load_Data
             oOta.NomarxDescr = "" & oReader("NomarxDescr")
             oColl.Add(oOta)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -140,7 +146,8 @@ Public Class Load_Data
         Dim oDD As DD = New DD()
         oParam.Value = DDID
         oComm.Parameters.Add(oParam)
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
+        Try
         oReader = oComm.ExecuteReader()
         If oReader.Read() Then
             oDD.DDID = Convert.ToInt32(oReader("DDID"))
@@ -153,10 +160,12 @@ Public Class Load_Data
             oDD.OtaDescr = "" & oReader("OtaDescr")
         End If
 
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oDD
 
@@ -169,10 +178,11 @@ Public Class Load_Data
         If iCount <> -1 Then StrTop = " TOP " & iCount & " "
         Dim oComm As SqlCommand = New SqlCommand("SELECT " & StrTop & " " & DD.SelectStatement & " ORDER BY DDDescr", oConnection)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oDD As DD
-        oReader = oComm.ExecuteReader()
         Dim oColl As DDCollection = New DDCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oDD = New DD()
@@ -186,10 +196,12 @@ Public Class Load_Data
             oDD.OtaDescr = "" & oReader("OtaDescr")
             oColl.Add(oDD)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -221,10 +233,11 @@ Public Class Load_Data
         If pDDIsEdra <> "" Then oComm.Parameters.AddWithValue("@DDIsEdra", pDDIsEdra)
         If pDDIsDimos <> "" Then oComm.Parameters.AddWithValue("@DDIsDimos", pDDIsDimos)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oDD As DD
-        oReader = oComm.ExecuteReader()
         Dim oColl As DDCollection = New DDCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oDD = New DD()
@@ -238,10 +251,12 @@ Public Class Load_Data
             oDD.OtaDescr = "" & oReader("OtaDescr")
             oColl.Add(oDD)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -256,7 +271,8 @@ Public Class Load_Data
         Dim oAppUser As AppUser = New AppUser()
         oParam.Value = UserID
         oComm.Parameters.Add(oParam)
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
+        Try
         oReader = oComm.ExecuteReader()
         If oReader.Read() Then
             oAppUser.UserID = Convert.ToInt32(oReader("UserID"))
@@ -271,10 +287,12 @@ Public Class Load_Data
             oAppUser.UserNameNT = "" & oReader("UserNameNT")
         End If
 
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oAppUser
 
@@ -288,9 +306,10 @@ Public Class Load_Data
 
         Dim oComm As SqlCommand = New SqlCommand("SELECT " & StrTop & " " & AppUser.SelectStatement & " ORDER BY UserFullName", oConnection)
         Dim oAppUser As AppUser = Nothing
-        Dim oReader As SqlDataReader
-        oReader = oComm.ExecuteReader()
+        Dim oReader As SqlDataReader = Nothing
         Dim oColl As AppUserCollection = New AppUserCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oAppUser = New AppUser()
@@ -306,10 +325,12 @@ Public Class Load_Data
             oAppUser.UserNameNT = "" & oReader("UserNameNT")
             oColl.Add(oAppUser)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -337,9 +358,10 @@ Public Class Load_Data
         If pUserPassNT <> "" Then oComm.Parameters.AddWithValue("@UserPassNT", pUserPassNT.Replace("*", "%").Replace("*", "%") & "%")
         If pUserNameNT <> "" Then oComm.Parameters.AddWithValue("@UserNameNT", pUserNameNT.Replace("*", "%").Replace("*", "%") & "%")
         Dim oAppUser As AppUser = Nothing
-        Dim oReader As SqlDataReader
-        oReader = oComm.ExecuteReader()
+        Dim oReader As SqlDataReader = Nothing
         Dim oColl As AppUserCollection = New AppUserCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oAppUser = New AppUser()
@@ -355,10 +377,12 @@ Public Class Load_Data
             oAppUser.UserNameNT = "" & oReader("UserNameNT")
             oColl.Add(oAppUser)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -478,7 +502,8 @@ Public Class Load_Data
         Dim oAction As Action = New Action()
         oParam.Value = ActionID
         oComm.Parameters.Add(oParam)
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
+        Try
         oReader = oComm.ExecuteReader()
         If oReader.Read() Then
             oAction.ActionID = Convert.ToInt32(oReader("ActionID"))
@@ -489,10 +514,12 @@ Public Class Load_Data
             oAction.AppText = "" & oReader("AppText")
         End If
 
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oAction
 
@@ -505,10 +532,11 @@ Public Class Load_Data
         If iCount <> -1 Then StrTop = " TOP " & iCount & " "
         Dim oComm As SqlCommand = New SqlCommand("SELECT " & StrTop & " " & Action.SelectStatement & " ORDER BY T1.ActionID", oConnection)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oAction As Action
-        oReader = oComm.ExecuteReader()
         Dim oColl As ActionCollection = New ActionCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oAction = New Action()
@@ -520,10 +548,12 @@ Public Class Load_Data
             oAction.AppText = "" & oReader("AppText")
             oColl.Add(oAction)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -552,10 +582,11 @@ Public Class Load_Data
         If pActionDescr <> "" Then oComm.Parameters.AddWithValue("@ActionDescr", pActionDescr.Replace("*", "%") & "%")
         If pAppID <> "" Then oComm.Parameters.AddWithValue("@AppID", pAppID)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oAction As Action
-        oReader = oComm.ExecuteReader()
         Dim oColl As ActionCollection = New ActionCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oAction = New Action()
@@ -567,10 +598,12 @@ Public Class Load_Data
             oAction.AppText = "" & oReader("AppText")
             oColl.Add(oAction)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -586,15 +619,16 @@ Public Class Load_Data
                                                         " ORDER BY T1.ActionID", oConnection)
 
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
+        Dim oAction As Action
+        Dim oColl As ActionCollection = New ActionCollection()
+        Try
         Try
             oReader = oComm.ExecuteReader()
         Catch ex As Exception
             Throw ex
         End Try
 
-        Dim oAction As Action
-        Dim oColl As ActionCollection = New ActionCollection()
 
         Do While oReader.Read()
             oAction = New Action()
@@ -606,10 +640,12 @@ Public Class Load_Data
             oAction.AppText = "" & oReader("AppText")
             oColl.Add(oAction)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -624,7 +660,8 @@ Public Class Load_Data
         Dim oApplication As Application = New Application()
         oParam.Value = AppID
         oComm.Parameters.Add(oParam)
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
+        Try
         oReader = oComm.ExecuteReader()
         If oReader.Read() Then
             oApplication.AppID = Convert.ToInt32(oReader("AppID"))
@@ -635,10 +672,12 @@ Public Class Load_Data
             If oReader("IsActive") Is System.DBNull.Value Then oApplication.IsActive = False Else oApplication.IsActive = Convert.ToBoolean(oReader("IsActive"))
         End If
 
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oApplication
 
@@ -651,10 +690,11 @@ Public Class Load_Data
         If iCount <> -1 Then StrTop = " TOP " & iCount & " "
         Dim oComm As SqlCommand = New SqlCommand("SELECT " & StrTop & " " & Application.SelectStatement & " ORDER BY AppName", oConnection)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oApplication As Application
-        oReader = oComm.ExecuteReader()
         Dim oColl As ApplicationCollection = New ApplicationCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oApplication = New Application()
@@ -666,10 +706,12 @@ Public Class Load_Data
             If oReader("IsActive") Is System.DBNull.Value Then oApplication.IsActive = False Else oApplication.IsActive = Convert.ToBoolean(oReader("IsActive"))
             oColl.Add(oApplication)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -702,10 +744,11 @@ Public Class Load_Data
         If pAppVer <> "" Then oComm.Parameters.AddWithValue("@AppVer", pAppVer.Replace("*", "%") & "%")
         If pIsActive <> "" Then oComm.Parameters.AddWithValue("@IsActive", pIsActive)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oApplication As Application
-        oReader = oComm.ExecuteReader()
         Dim oColl As ApplicationCollection = New ApplicationCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oApplication = New Application()
@@ -717,10 +760,12 @@ Public Class Load_Data
             If oReader("IsActive") Is System.DBNull.Value Then oApplication.IsActive = False Else oApplication.IsActive = Convert.ToBoolean(oReader("IsActive"))
             oColl.Add(oApplication)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -735,7 +780,8 @@ Public Class Load_Data
         Dim oRole As Role = New Role()
         oParam.Value = RoleID
         oComm.Parameters.Add(oParam)
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
+        Try
         oReader = oComm.ExecuteReader()
         If oReader.Read() Then
             oRole.RoleID = Convert.ToInt32(oReader("RoleID"))
@@ -745,10 +791,12 @@ Public Class Load_Data
             oRole.AppText = "" & oReader("AppText")
         End If
 
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oRole
 
@@ -761,10 +809,11 @@ Public Class Load_Data
         If iCount <> -1 Then StrTop = " TOP " & iCount & " "
         Dim oComm As SqlCommand = New SqlCommand("SELECT " & StrTop & " " & Role.SelectStatement & " ORDER BY RoleDescr", oConnection)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oRole As Role
-        oReader = oComm.ExecuteReader()
         Dim oColl As RoleCollection = New RoleCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oRole = New Role()
@@ -775,10 +824,12 @@ Public Class Load_Data
             oRole.AppText = "" & oReader("AppText")
             oColl.Add(oRole)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -802,10 +853,11 @@ Public Class Load_Data
         If pRoleDescr <> "" Then oComm.Parameters.AddWithValue("@RoleDescr", pRoleDescr.Replace("*", "%") & "%")
         If pAppID <> "" Then oComm.Parameters.AddWithValue("@AppID", pAppID)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oRole As Role
-        oReader = oComm.ExecuteReader()
         Dim oColl As RoleCollection = New RoleCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oRole = New Role()
@@ -816,10 +868,12 @@ Public Class Load_Data
             oRole.AppText = "" & oReader("AppText")
             oColl.Add(oRole)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -839,7 +893,8 @@ Public Class Load_Data
         oParam = New SqlParameter("@RoleID", SqlDbType.Decimal)
         oParam.Value = RoleID
         oComm.Parameters.Add(oParam)
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
+        Try
         oReader = oComm.ExecuteReader()
         If oReader.Read() Then
             oUserRole.UserID = Convert.ToInt32(oReader("UserID"))
@@ -851,10 +906,12 @@ Public Class Load_Data
             oUserRole.AppText = "" & oReader("AppText")
         End If
 
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oUserRole
 
@@ -867,10 +924,11 @@ Public Class Load_Data
         If iCount <> -1 Then StrTop = " TOP " & iCount & " "
         Dim oComm As SqlCommand = New SqlCommand("SELECT " & StrTop & " " & UserRole.SelectStatement & " ORDER BY AppName, RoleDescr", oConnection)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oUserRole As UserRole
-        oReader = oComm.ExecuteReader()
         Dim oColl As UserRoleCollection = New UserRoleCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oUserRole = New UserRole()
@@ -883,10 +941,12 @@ Public Class Load_Data
             oUserRole.AppText = "" & oReader("AppText")
             oColl.Add(oUserRole)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -908,10 +968,11 @@ Public Class Load_Data
         If pUserID <> "" Then oComm.Parameters.AddWithValue("@UserID", pUserID)
         If pRoleID <> "" Then oComm.Parameters.AddWithValue("@RoleID", pRoleID)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oUserRole As UserRole
-        oReader = oComm.ExecuteReader()
         Dim oColl As UserRoleCollection = New UserRoleCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oUserRole = New UserRole()
@@ -924,10 +985,12 @@ Public Class Load_Data
             oUserRole.AppText = "" & oReader("AppText")
             oColl.Add(oUserRole)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -947,7 +1010,8 @@ Public Class Load_Data
         oParam = New SqlParameter("@ActionID", SqlDbType.Decimal)
         oParam.Value = ActionID
         oComm.Parameters.Add(oParam)
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
+        Try
         oReader = oComm.ExecuteReader()
         If oReader.Read() Then
             oUserRight.RoleID = Convert.ToInt32(oReader("RoleID"))
@@ -958,10 +1022,12 @@ Public Class Load_Data
             oUserRight.RoleAppID = Convert.ToInt32(oReader("RoleAppID"))
         End If
 
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oUserRight
 
@@ -974,10 +1040,11 @@ Public Class Load_Data
         If iCount <> -1 Then StrTop = " TOP " & iCount & " "
         Dim oComm As SqlCommand = New SqlCommand("SELECT " & StrTop & " " & UserRight.SelectStatement & " ORDER BY ActionDescr", oConnection)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oUserRight As UserRight
-        oReader = oComm.ExecuteReader()
         Dim oColl As UserRightCollection = New UserRightCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oUserRight = New UserRight()
@@ -989,10 +1056,12 @@ Public Class Load_Data
             oUserRight.RoleAppID = Convert.ToInt32(oReader("RoleAppID"))
             oColl.Add(oUserRight)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -1016,10 +1085,11 @@ Public Class Load_Data
         If pActionID <> "" Then oComm.Parameters.AddWithValue("@ActionID", pActionID)
         If pRoleAppID <> "" Then oComm.Parameters.AddWithValue("@RoleAppID", pRoleAppID)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oUserRight As UserRight
-        oReader = oComm.ExecuteReader()
         Dim oColl As UserRightCollection = New UserRightCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oUserRight = New UserRight()
@@ -1031,10 +1101,12 @@ Public Class Load_Data
             oUserRight.RoleAppID = Convert.ToInt32(oReader("RoleAppID"))
             oColl.Add(oUserRight)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -1049,7 +1121,8 @@ Public Class Load_Data
         Dim oNomarxia As Nomarxia = New Nomarxia()
         oParam.Value = NomarxID
         oComm.Parameters.Add(oParam)
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
+        Try
         oReader = oComm.ExecuteReader()
         If oReader.Read() Then
             oNomarxia.NomarxID = Convert.ToInt32(oReader("NomarxID"))
@@ -1058,10 +1131,12 @@ Public Class Load_Data
             oNomarxia.NomosDescr = "" & oReader("NomosDescr")
         End If
 
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oNomarxia
 
@@ -1074,10 +1149,11 @@ Public Class Load_Data
         If iCount <> -1 Then StrTop = " TOP " & iCount & " "
         Dim oComm As SqlCommand = New SqlCommand("SELECT " & StrTop & " " & Nomarxia.SelectStatement & " ORDER BY NomarxID", oConnection)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oNomarxia As Nomarxia
-        oReader = oComm.ExecuteReader()
         Dim oColl As NomarxiaCollection = New NomarxiaCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oNomarxia = New Nomarxia()
@@ -1087,10 +1163,12 @@ Public Class Load_Data
             oNomarxia.NomosDescr = "" & oReader("NomosDescr")
             oColl.Add(oNomarxia)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -1114,10 +1192,11 @@ Public Class Load_Data
         If pNomarxDescr <> "" Then oComm.Parameters.AddWithValue("@NomarxDescr", pNomarxDescr.Replace("*", "%").Replace("*", "%") & "%")
         If pNomosID <> "" Then oComm.Parameters.AddWithValue("@NomosID", pNomosID)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oNomarxia As Nomarxia
-        oReader = oComm.ExecuteReader()
         Dim oColl As NomarxiaCollection = New NomarxiaCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oNomarxia = New Nomarxia()
@@ -1127,10 +1206,12 @@ Public Class Load_Data
             oNomarxia.NomosDescr = "" & oReader("NomosDescr")
             oColl.Add(oNomarxia)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -1145,17 +1226,20 @@ Public Class Load_Data
         Dim oNomos As Nomos = New Nomos()
         oParam.Value = NomosID
         oComm.Parameters.Add(oParam)
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
+        Try
         oReader = oComm.ExecuteReader()
         If oReader.Read() Then
             oNomos.NomosID = Convert.ToInt32(oReader("NomosID"))
             oNomos.NomosDescr = "" & oReader("NomosDescr")
         End If
 
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oNomos
 
@@ -1168,10 +1252,11 @@ Public Class Load_Data
         If iCount <> -1 Then StrTop = " TOP " & iCount & " "
         Dim oComm As SqlCommand = New SqlCommand("SELECT " & StrTop & " " & Nomos.SelectStatement & " ORDER BY NomosDescr", oConnection)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oNomos As Nomos
-        oReader = oComm.ExecuteReader()
         Dim oColl As NomosCollection = New NomosCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oNomos = New Nomos()
@@ -1179,10 +1264,12 @@ Public Class Load_Data
             oNomos.NomosDescr = "" & oReader("NomosDescr")
             oColl.Add(oNomos)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -1204,10 +1291,11 @@ Public Class Load_Data
         If pNomosID <> "" Then oComm.Parameters.AddWithValue("@NomosID", pNomosID)
         If pNomosDescr <> "" Then oComm.Parameters.AddWithValue("@NomosDescr", pNomosDescr.Replace("*", "%").Replace("*", "%") & "%")
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oNomos As Nomos
-        oReader = oComm.ExecuteReader()
         Dim oColl As NomosCollection = New NomosCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oNomos = New Nomos()
@@ -1215,10 +1303,12 @@ Public Class Load_Data
             oNomos.NomosDescr = "" & oReader("NomosDescr")
             oColl.Add(oNomos)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -1228,8 +1318,9 @@ Public Class Load_Data
     Public Shared Function LoadAll_OTA_Params() As Ota_Params
         Dim oConnection As SqlConnection = GetNewConnection("TalroTia")
         Dim oComm As SqlCommand = New SqlCommand("SELECT " + Ota_Params.SelectStatement, oConnection)
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oOta_Params As Ota_Params = New Ota_Params()
+        Try
         oReader = oComm.ExecuteReader()
         If oReader.Read() Then
             If oReader("Ota_IsDimos") Is System.DBNull.Value Then oOta_Params.Ota_IsDImos = False Else oOta_Params.Ota_IsDImos = Convert.ToBoolean(oReader("Ota_IsDimos"))
@@ -1248,10 +1339,12 @@ Public Class Load_Data
             oConnection.Dispose()
             Return oOta_Params
         End If
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
         Return Nothing
     End Function
 
@@ -1264,7 +1357,8 @@ Public Class Load_Data
         Dim oReports As Report = New Report()
         oParam.Value = ReportID
         oComm.Parameters.Add(oParam)
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
+        Try
         oReader = oComm.ExecuteReader()
         If oReader.Read() Then
             oReports.ReportID = Convert.ToInt32(oReader("ReportID"))
@@ -1276,10 +1370,12 @@ Public Class Load_Data
             If oReader("Sequence") Is System.DBNull.Value Then oReports.Sequence = 1 Else oReports.Sequence = Convert.ToInt32(oReader("Sequence"))
         End If
 
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oReports
 
@@ -1292,10 +1388,11 @@ Public Class Load_Data
         If iCount <> -1 Then StrTop = " TOP " & iCount & " "
         Dim oComm As SqlCommand = New SqlCommand("SELECT " & StrTop & " " & Report.SelectStatement & " ORDER BY Sequence", oConnection)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oReports As Report
-        oReader = oComm.ExecuteReader()
         Dim oColl As ReportCollection = New ReportCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oReports = New Report()
@@ -1308,10 +1405,12 @@ Public Class Load_Data
             If oReader("Sequence") Is System.DBNull.Value Then oReports.Sequence = 1 Else oReports.Sequence = Convert.ToInt32(oReader("Sequence"))
             oColl.Add(oReports)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -1339,10 +1438,11 @@ Public Class Load_Data
         If pReportTitle <> "" Then oComm.Parameters.AddWithValue("@ReportTitle", pReportTitle.Replace("*", "%") & "%")
         If pReportType <> "" Then oComm.Parameters.AddWithValue("@ReportType", pReportType.Replace("*", "%"))
         If pSequence <> "" Then oComm.Parameters.AddWithValue("@Sequence", pSequence)
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oReports As Report
-        oReader = oComm.ExecuteReader()
         Dim oColl As ReportCollection = New ReportCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oReports = New Report()
@@ -1355,10 +1455,12 @@ Public Class Load_Data
             If oReader("Sequence") Is System.DBNull.Value Then oReports.Sequence = 1 Else oReports.Sequence = Convert.ToInt32(oReader("Sequence"))
             oColl.Add(oReports)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -1373,7 +1475,8 @@ Public Class Load_Data
         Dim oReportParameters As ReportParameter = New ReportParameter()
         oParam.Value = ParameterID
         oComm.Parameters.Add(oParam)
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
+        Try
         oReader = oComm.ExecuteReader()
         If oReader.Read() Then
             oReportParameters.ParameterID = Convert.ToInt32(oReader("ParameterID"))
@@ -1385,10 +1488,12 @@ Public Class Load_Data
             If oReader("Sequence") Is System.DBNull.Value Then oReportParameters.Sequence = 1 Else oReportParameters.Sequence = Convert.ToInt32(oReader("Sequence"))
         End If
 
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oReportParameters
 
@@ -1401,10 +1506,11 @@ Public Class Load_Data
         If iCount <> -1 Then StrTop = " TOP " & iCount & " "
         Dim oComm As SqlCommand = New SqlCommand("SELECT " & StrTop & " " & ReportParameter.SelectStatement & " ORDER BY Sequence", oConnection)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oReportParameters As ReportParameter
-        oReader = oComm.ExecuteReader()
         Dim oColl As ReportParameterCollection = New ReportParameterCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oReportParameters = New ReportParameter()
@@ -1417,10 +1523,12 @@ Public Class Load_Data
             If oReader("Sequence") Is System.DBNull.Value Then oReportParameters.Sequence = 1 Else oReportParameters.Sequence = Convert.ToInt32(oReader("Sequence"))
             oColl.Add(oReportParameters)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -1451,10 +1559,11 @@ Public Class Load_Data
         If pParameterType <> "" Then oComm.Parameters.AddWithValue("@ParameterType", pParameterType.Replace("*", "%"))
         If pSequence <> "" Then oComm.Parameters.AddWithValue("@Sequence", pSequence)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oReportParameters As ReportParameter
-        oReader = oComm.ExecuteReader()
         Dim oColl As ReportParameterCollection = New ReportParameterCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oReportParameters = New ReportParameter()
@@ -1467,10 +1576,12 @@ Public Class Load_Data
             If oReader("Sequence") Is System.DBNull.Value Then oReportParameters.Sequence = 1 Else oReportParameters.Sequence = Convert.ToInt32(oReader("Sequence"))
             oColl.Add(oReportParameters)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -1485,7 +1596,8 @@ Public Class Load_Data
         Dim oDefaultValue As DefaultValue = New DefaultValue()
         oParam.Value = DefValID
         oComm.Parameters.Add(oParam)
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
+        Try
         oReader = oComm.ExecuteReader()
         If oReader.Read() Then
             oDefaultValue.DefValID = Convert.ToInt32(oReader("DefValID"))
@@ -1495,10 +1607,12 @@ Public Class Load_Data
             oDefaultValue.AppName = "" & oReader("AppName")
         End If
 
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oDefaultValue
 
@@ -1511,10 +1625,11 @@ Public Class Load_Data
         If iCount <> -1 Then StrTop = " TOP " & iCount & " "
         Dim oComm As SqlCommand = New SqlCommand("SELECT " & StrTop & " " & DefaultValue.SelectStatement & " ORDER BY DefValID", oConnection)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oDefaultValue As DefaultValue
-        oReader = oComm.ExecuteReader()
         Dim oColl As DefaultValueCollection = New DefaultValueCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oDefaultValue = New DefaultValue()
@@ -1525,10 +1640,12 @@ Public Class Load_Data
             oDefaultValue.AppName = "" & oReader("AppName")
             oColl.Add(oDefaultValue)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -1554,10 +1671,11 @@ Public Class Load_Data
         If pDefValueName <> "" Then oComm.Parameters.AddWithValue("@DefValueName", pDefValueName)
         If pDefValue <> "" Then oComm.Parameters.AddWithValue("@DefValue", pDefValue.Replace("*", "%") & "%")
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oDefaultValue As DefaultValue
-        oReader = oComm.ExecuteReader()
         Dim oColl As DefaultValueCollection = New DefaultValueCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oDefaultValue = New DefaultValue()
@@ -1568,10 +1686,12 @@ Public Class Load_Data
             oDefaultValue.AppName = "" & oReader("AppName")
             oColl.Add(oDefaultValue)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -1586,7 +1706,8 @@ Public Class Load_Data
         Dim oTorlafen_Signatures As Torlafen_Signatures = New Torlafen_Signatures()
         oParam.Value = S_ID
         oComm.Parameters.Add(oParam)
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
+        Try
         oReader = oComm.ExecuteReader()
         If oReader.Read() Then
             oTorlafen_Signatures.S_ID = Convert.ToInt32(oReader("S_ID"))
@@ -1595,10 +1716,12 @@ Public Class Load_Data
             If oReader("S_Def") Is System.DBNull.Value Then oTorlafen_Signatures.S_Def = False Else oTorlafen_Signatures.S_Def = Convert.ToBoolean(oReader("S_Def"))
         End If
 
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oTorlafen_Signatures
 
@@ -1611,10 +1734,11 @@ Public Class Load_Data
         If iCount <> -1 Then StrTop = " TOP " & iCount & " "
         Dim oComm As SqlCommand = New SqlCommand("SELECT " & StrTop & " " & Torlafen_Signatures.SQL_Script & " ORDER BY S_Title", oConnection)
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oTorlafen_Signatures As Torlafen_Signatures = New Torlafen_Signatures()
-        oReader = oComm.ExecuteReader()
         Dim oColl As Torlafen_SignaturesCollection = New Torlafen_SignaturesCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oTorlafen_Signatures = New Torlafen_Signatures()
@@ -1624,10 +1748,12 @@ Public Class Load_Data
             If oReader("S_Def") Is System.DBNull.Value Then oTorlafen_Signatures.S_Def = False Else oTorlafen_Signatures.S_Def = Convert.ToBoolean(oReader("S_Def"))
             oColl.Add(oTorlafen_Signatures)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
@@ -1649,10 +1775,11 @@ Public Class Load_Data
         If pS_ID <> "" Then oComm.Parameters.AddWithValue("@S_ID", pS_ID)
         If pS_Title <> "" Then oComm.Parameters.AddWithValue("@S_Title", pS_Title.Replace("*", "%") & "%")
 
-        Dim oReader As SqlDataReader
+        Dim oReader As SqlDataReader = Nothing
         Dim oTorlafen_Signatures As Torlafen_Signatures = New Torlafen_Signatures()
-        oReader = oComm.ExecuteReader()
         Dim oColl As Torlafen_SignaturesCollection = New Torlafen_SignaturesCollection()
+        Try
+        oReader = oComm.ExecuteReader()
 
         Do While oReader.Read()
             oTorlafen_Signatures = New Torlafen_Signatures()
@@ -1662,10 +1789,12 @@ Public Class Load_Data
             If oReader("S_Def") Is System.DBNull.Value Then oTorlafen_Signatures.S_Def = False Else oTorlafen_Signatures.S_Def = Convert.ToBoolean(oReader("S_Def"))
             oColl.Add(oTorlafen_Signatures)
         Loop
-        oReader.Close()
-        oComm.Dispose()
-        oConnection.Close()
-        oConnection.Dispose()
+        Finally
+            If Not oReader Is Nothing Then oReader.Close()
+            oComm.Dispose()
+            oConnection.Close()
+            oConnection.Dispose()
+        End Try
 
         Return oColl
 
