@@ -194,9 +194,12 @@ Public Class frm_Protocol_Prot_Main
                     System.IO.File.Delete(Application.StartupPath & "\1032\" & Globals.UserName & "_Protocol_Prot_Main.gxl")
                 Else
                     myStream = System.IO.File.Create(Application.StartupPath & "\1032\" & Globals.UserName & "_Protocol_Prot_Main.gxl")
-                    GridEX1.SaveLayoutFile(myStream)
-                    myStream.Flush()
-                    myStream.Close()
+                    Try
+                        GridEX1.SaveLayoutFile(myStream)
+                        myStream.Flush()
+                    Finally
+                        myStream.Close()
+                    End Try
                 End If
             Else
                 System.IO.File.Delete(Application.StartupPath & "\1032\" & Globals.UserName & "_Protocol_Prot_Main.gxl")

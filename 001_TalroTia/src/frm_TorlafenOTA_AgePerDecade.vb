@@ -71,9 +71,12 @@ Public Class frm_TorlafenOTA_AgePerDecade
                 Else
                     ' The folder beside the exe may not exist yet on a new installation.
                     Dim stream As System.IO.Stream = System.IO.File.Create(Application.StartupPath & "\1032\" & TalroTia.DAL.Globals.UserName & "_TorlafenOTA_AgePerDecade.gxl")
-                    GridEX1.SaveLayoutFile(stream)
-                    stream.Flush()
-                    stream.Close()
+                    Try
+                        GridEX1.SaveLayoutFile(stream)
+                        stream.Flush()
+                    Finally
+                        stream.Close()
+                    End Try
                 End If
             Else
                 System.IO.File.Delete(Application.StartupPath & "\1032\" & TalroTia.DAL.Globals.UserName & "_TorlafenOTA_AgePerDecade.gxl")

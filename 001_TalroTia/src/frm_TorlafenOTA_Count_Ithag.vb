@@ -152,9 +152,12 @@ Public Class frm_TorlafenOTA_Count_Ithag
                 End If
                 ' The folder beside the exe may not exist yet on a new installation.
                 writer = File.Create(Application.StartupPath & "\1032\" & Globals.UserName & "_TorlafenOTA_Count_Ithag.gxl")
-                GridEX1.SaveLayoutFile(writer)
-                writer.Flush()
-                writer.Close()
+                Try
+                    GridEX1.SaveLayoutFile(writer)
+                    writer.Flush()
+                Finally
+                    writer.Close()
+                End Try
             Else
                 File.Delete(Application.StartupPath & "\1032\" & Globals.UserName & "_TorlafenOTA_Count_Ithag.gxl")
 

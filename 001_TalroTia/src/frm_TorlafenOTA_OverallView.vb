@@ -77,9 +77,12 @@ Public Class frm_TorlafenOTA_OverallView
                 Else
                     ' The folder beside the exe may not exist yet on a new installation.
                     s3 = File.Create(Application.StartupPath & "\1032\" & Globals.UserName & "_TorlafenOTA_OverallView.gxl")
-                    GridEX1.SaveLayoutFile(s3)
-                    s3.Flush()
-                    s3.Close()
+                    Try
+                        GridEX1.SaveLayoutFile(s3)
+                        s3.Flush()
+                    Finally
+                        s3.Close()
+                    End Try
                 End If
             Else
                 File.Delete(Application.StartupPath & "\1032\" & Globals.UserName & "_TorlafenOTA_OverallView.gxl")

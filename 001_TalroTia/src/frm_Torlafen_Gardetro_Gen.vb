@@ -247,9 +247,12 @@ Public Class frm_Torlafen_Gardetro_Gen
                     System.IO.File.Delete(Application.StartupPath & "\1032\" & TalroTia.DAL.Globals.UserName & "_Torlafen_Gardetro_Gen.gxl")
                 Else
                     Dim MyStream As System.IO.Stream = System.IO.File.Create(Application.StartupPath & "\1032\" & TalroTia.DAL.Globals.UserName & "_Torlafen_Gardetro_Gen.gxl")
-                    GridEX1.SaveLayoutFile(MyStream)
-                    MyStream.Flush()
-                    MyStream.Close()
+                    Try
+                        GridEX1.SaveLayoutFile(MyStream)
+                        MyStream.Flush()
+                    Finally
+                        MyStream.Close()
+                    End Try
 
                 End If
             Else

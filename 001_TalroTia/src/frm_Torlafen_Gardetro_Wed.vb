@@ -183,9 +183,12 @@ Partial Public Class frm_Torlafen_Gardetro_Wed
                     File.Delete(Application.StartupPath & "\1032\" & Globals.UserName & "_Torlafen_Gardetro_Wed.gxl")
                 Else
                     Dim fs As Stream = File.Create(Application.StartupPath & "\1032\" & Globals.UserName & "_Torlafen_Gardetro_Wed.gxl")
-                    GridEX1.SaveLayoutFile(fs)
-                    fs.Flush()
-                    fs.Close()
+                    Try
+                        GridEX1.SaveLayoutFile(fs)
+                        fs.Flush()
+                    Finally
+                        fs.Close()
+                    End Try
                 End If
             Else
                 File.Delete(Application.StartupPath & "\1032\" & Globals.UserName & "_Torlafen_Gardetro_Wed.gxl")
