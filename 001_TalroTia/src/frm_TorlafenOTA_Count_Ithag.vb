@@ -41,8 +41,7 @@ Public Class frm_TorlafenOTA_Count_Ithag
         End Try
 
 
-        ' Populate_Data shows its own errors and can leave ds without a table. Reading Tables(0)
-        ' then throws, and this handler closes the form.
+        ' An error in Populate_Data reaches this handler, which shows it and closes the form.
         Try
             Populate_Data()
 
@@ -72,8 +71,7 @@ Public Class frm_TorlafenOTA_Count_Ithag
             da.Fill(ds)
 
         Catch ex As Exception
-            Me.Cursor = Cursors.Default
-            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & ControlChars.CrLf & "[" & ex.Message & "]")
+            Throw
         Finally
             Me.Cursor = Cursors.Default
             sqlComm.Dispose()

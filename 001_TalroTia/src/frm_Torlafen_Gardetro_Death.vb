@@ -55,8 +55,8 @@ Public Class frm_Torlafen_Gardetro_Death
 
         Try
             Populate_Data()
-            ' The percentage column is added after loading. If Populate_Data failed before ds_Main
-            ' was set, this line throws and the form closes.
+            ' The percentage column is added after loading. An error in Populate_Data reaches the
+            ' Catch below, and the form closes.
             Dim g5 As DataColumn = New DataColumn("Synolo_Pososta", System.Type.GetType("System.String"), "")
             ds_Main.Tables(0).Columns.Add(g5)
             ds_Main = Compute_Pososta(ds_Main)
@@ -138,7 +138,7 @@ Public Class frm_Torlafen_Gardetro_Death
 
 
         Catch Err As Exception
-            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & vbNewLine & "[" & Err.Message & "]")
+            Throw
         Finally
             cmd.Dispose()
             cn.Close()

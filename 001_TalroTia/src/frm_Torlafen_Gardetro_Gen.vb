@@ -155,9 +155,8 @@ Public Class frm_Torlafen_Gardetro_Gen
             End If
 
         Catch ex As Exception
-            ' If the fill fails, ds_Main stays Nothing, the next step in Load throws, and the form
-            ' closes.
-            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & vbNewLine & "[" & ex.Message & "]")
+            ' Load shows the error once and closes the form.
+            Throw
         Finally
             sqlInsCmd.Dispose()
             cn.Close()

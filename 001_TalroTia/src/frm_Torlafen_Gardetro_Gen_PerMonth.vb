@@ -36,8 +36,7 @@ Public Class frm_Torlafen_Gardetro_Gen_PerMonth
 
             Me.Populate_Data(Etos)
 
-            ' Populate_Data shows its own errors. If it failed before ds_Main was set, this line
-            ' throws and the Catch below closes the form.
+            ' An error in Populate_Data reaches the Catch below, which shows it and closes the form.
             Me.GridEX1.DataSource = ds_Main.Tables(0)
             Me.Text = "Γεννήσεις - Έτος " & Etos & Me.Text
 
@@ -171,7 +170,7 @@ Public Class frm_Torlafen_Gardetro_Gen_PerMonth
             '*******************************************************
             '***      Error Message
             '*******************************************************
-            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & Chr(13) & Chr(10) & "[" & ex.Message & "]")
+            Throw
 
         Finally
             myCommand.Dispose()

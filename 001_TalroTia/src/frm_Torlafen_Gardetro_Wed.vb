@@ -54,8 +54,8 @@ Partial Public Class frm_Torlafen_Gardetro_Wed
         Try
 
             Populate_Data()
-            ' The column must exist before Compute_Pososta writes to it. If Populate_Data failed
-            ' before creating ds_Main, this line throws and the form closes.
+            ' The column must exist before Compute_Pososta writes to it. An error in Populate_Data
+            ' reaches the Catch below, and the form closes.
             Dim g5 As New Data.DataColumn("Synolo_Pososta", Type.GetType("System.String"), "")
             ds_Main.Tables(0).Columns.Add(g5)
             ds_Main = Compute_Pososta(ds_Main)
@@ -117,7 +117,7 @@ Partial Public Class frm_Torlafen_Gardetro_Wed
                 End If
             End If
         Catch exp As Exception
-            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & vbCrLf & "[" & exp.Message & "]")
+            Throw
 
         Finally
             comm.Dispose()

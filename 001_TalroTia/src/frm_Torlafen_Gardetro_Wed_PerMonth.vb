@@ -169,11 +169,8 @@ Public Class frm_Torlafen_Gardetro_Wed_PerMonth
             End If
 
         Catch Ex As Exception
-            MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & ChrW(13) & ChrW(10) & _
-                            "[" & Ex.Message & "]")
-            ' If this fails, ds_Main may stay Nothing, so binding in Load then throws and the form
-            ' closes after a second message.
-            Exit Sub
+            ' Load shows the error once and closes the form.
+            Throw
         Finally
             SqlSelectCommand1.Dispose()
             SqlConnection1.Close()
