@@ -4,9 +4,9 @@
 # program with Mono, and stops the stand-in when the program ends.
 set -euo pipefail
 cd "$(dirname "$0")"
-exe=001_TalroTia/src/bin/Debug/net48/TalroTia.exe
+exe=TalroTia/bin/Debug/net48/TalroTia.exe
 server=stubs/SqlServer/bin/Debug/net48/SqlServer.exe
-if [ ! -f "$exe" ] || [ ! -f "$server" ] || [ -n "$(find 00* stubs db Scripts -newer "$exe" -type f \( -name '*.vb' -o -name '*.sql' -o -name '*.resx' -o -name '*.vbproj' \) -not -path '*/obj/*' -print -quit)" ]; then
+if [ ! -f "$exe" ] || [ ! -f "$server" ] || [ -n "$(find TalroTia TalroTia.DAL TalroTia.Objects TalroTia.Interfaces stubs db Scripts -newer "$exe" -type f \( -name '*.vb' -o -name '*.sql' -o -name '*.resx' -o -name '*.vbproj' \) -not -path '*/obj/*' -print -quit)" ]; then
   dotnet build TalroTia.sln
 fi
 scripts=()
