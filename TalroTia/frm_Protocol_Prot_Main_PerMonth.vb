@@ -135,8 +135,6 @@ Public Class frm_Protocol_Prot_Main_PerMonth
             ' Load binds Tables(0), so ds must now hold the merged table.
             ds = ds_Main
 
-        Catch ex As Exception
-            Throw
         Finally
             cmd.Dispose()
             conn.Close()

@@ -70,8 +70,6 @@ Public Class frm_TorlafenOTA_Count_Ithag
             da = New SqlClient.SqlDataAdapter(sqlComm)
             da.Fill(ds)
 
-        Catch ex As Exception
-            Throw
         Finally
             Me.Cursor = Cursors.Default
             sqlComm.Dispose()

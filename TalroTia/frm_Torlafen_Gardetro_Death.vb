@@ -137,8 +137,6 @@ Public Class frm_Torlafen_Gardetro_Death
             End If
 
 
-        Catch Err As Exception
-            Throw
         Finally
             cmd.Dispose()
             cn.Close()

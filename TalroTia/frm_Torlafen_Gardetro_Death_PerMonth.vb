@@ -135,8 +135,6 @@ Public Class frm_Torlafen_Gardetro_Death_PerMonth
                 End If
             End If
 
-        Catch ex As Exception
-            Throw
         Finally
             cmdMain.Dispose()
             connGardetroRep.Close()

@@ -154,9 +154,6 @@ Public Class frm_Torlafen_Gardetro_Gen
 
             End If
 
-        Catch ex As Exception
-            ' Load shows the error once and closes the form.
-            Throw
         Finally
             sqlInsCmd.Dispose()
             cn.Close()

@@ -166,12 +166,6 @@ Public Class frm_Torlafen_Gardetro_Gen_PerMonth
                 End If
             End If
 
-        Catch ex As Exception
-            '*******************************************************
-            '***      Error Message
-            '*******************************************************
-            Throw
-
         Finally
             myCommand.Dispose()
             myConnection.Close()

@@ -116,9 +116,6 @@ Partial Public Class frm_Torlafen_Gardetro_Wed
                     ds_Main.Tables(0).Rows.Add(row)
                 End If
             End If
-        Catch exp As Exception
-            Throw
-
         Finally
             comm.Dispose()
             Conn.Close()

@@ -168,9 +168,6 @@ Public Class frm_Torlafen_Gardetro_Wed_PerMonth
                 End If
             End If
 
-        Catch Ex As Exception
-            ' Load shows the error once and closes the form.
-            Throw
         Finally
             SqlSelectCommand1.Dispose()
             SqlConnection1.Close()
