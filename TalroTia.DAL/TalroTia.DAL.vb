@@ -623,11 +623,7 @@ Public Class Load_Data
         Dim oAction As Action
         Dim oColl As ActionCollection = New ActionCollection()
         Try
-        Try
-            oReader = oComm.ExecuteReader()
-        Catch ex As Exception
-            Throw ex
-        End Try
+        oReader = oComm.ExecuteReader()
 
 
         Do While oReader.Read()

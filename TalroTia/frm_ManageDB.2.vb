@@ -66,7 +66,6 @@ Partial Public Class frm_ManageDB
             End If
 
             'ΛΗΨΗ ΟΝΟΜΑΤΟΣ ΥΠΟΛΟΓΙΣΤΗ SERVER...
-            ds = New DataSet
             ds = GetDataSet("select ServerProperty('MachineName') as mn", "TalroTia")
 
             If ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then

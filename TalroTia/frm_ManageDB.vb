@@ -314,7 +314,6 @@ Partial Public Class frm_ManageDB
             If ds.Tables(0).Rows.Count > 0 Then
                 Result = True
             Else
-                ds = New DataSet
                 ' If no row matches the encrypted password, the same user is tried again with the
                 ' password as typed. An account passes if its stored password matches either form.
                 ds = GetDataSet("select * from Torlafen_User where UserName = '" & Replace(_User, "'", "''") & "' and UserPass = '" & Replace(Me.txt_Passwd_Update.Text, "'", "''") & "'", "TalroTia")
@@ -327,7 +326,6 @@ Partial Public Class frm_ManageDB
         Else
             ' When the first query returns no table at all, only the typed-password query decides
             ' the result.
-            ds = New DataSet
             ds = GetDataSet("select * from Torlafen_User where UserName = '" & Replace(_User, "'", "''") & "' and UserPass = '" & Replace(Me.txt_Passwd_Update.Text, "'", "''") & "'", "TalroTia")
             If ds.Tables.Count > 0 Then
                 If ds.Tables(0).Rows.Count > 0 Then Result = True Else Result = False

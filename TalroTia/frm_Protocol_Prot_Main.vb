@@ -125,7 +125,6 @@ Public Class frm_Protocol_Prot_Main
                     ds_Main.Tables(0).Rows.Add(row)
                 End If
             End If
-            ds = New DataSet
             ' From here on, ds holds the merged yearly table, not the raw procedure result. The
             ' chart button passes this merged table as well.
             ds = ds_Main

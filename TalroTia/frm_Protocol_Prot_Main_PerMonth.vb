@@ -131,7 +131,6 @@ Public Class frm_Protocol_Prot_Main_PerMonth
                 End If
             End If
 
-            ds = New DataSet()
             ' Load binds Tables(0), so ds must now hold the merged table.
             ds = ds_Main
 

@@ -258,7 +258,6 @@ Public Class frm_TorlafenOTA_AgePerDecade
 
     Private Function Compute_Pososta(ByVal ds As DataSet) As DataSet
         Dim ds_temp As DataSet
-        ds_temp = New DataSet
 
         ' ds_temp is the same DataSet that was passed in, so the rows are updated in place.
         ds_temp = ds

@@ -250,7 +250,6 @@ Public Class frm_TorlafenOik_SearchCitizensTransactions
                     Exit Sub
                 End If
 
-                ds = New DataSet
                 ds = TalroTia.DAL.Globals.GetDataSet("select * from MIS_Xriseis", "TorlafenOik")
                 If ds.Tables.Count > 0 Then
                     If ds.Tables(0).Rows.Count > 0 Then
@@ -268,7 +267,6 @@ Public Class frm_TorlafenOik_SearchCitizensTransactions
                     End If
                 End If
             Else
-                ds = New DataSet
                 ds = TalroTia.DAL.Globals.GetDataSet("select * from MIS_Xriseis", "TorlafenOik")
                 If ds.Tables.Count > 0 Then
                     If ds.Tables(0).Rows.Count > 0 Then
