@@ -97,7 +97,7 @@ Public Class frm_LookUpDD
         Me.CancelButton = bt_Cancel
     End Sub
 
-    Private Sub frm_LookUpOta_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frm_LookUpDD_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then
             bt_Cancel_Click(Nothing, Nothing)
         ElseIf e.KeyCode = Keys.F1 Then

@@ -50,8 +50,8 @@ Public Class frm_Protocol_Prot_Main
         Try
             Populate_Data()
             ' The percent column must exist before Compute_Pososta writes to it.
-            Dim ColLooad As New DataColumn("Synolo_Pososta", Type.GetType("System.String"), "")
-            ds.Tables(0).Columns.Add(ColLooad)
+            Dim ColPososta As New DataColumn("Synolo_Pososta", Type.GetType("System.String"), "")
+            ds.Tables(0).Columns.Add(ColPososta)
             ds = Compute_Pososta(ds)
             GridEX1.DataSource = ds.Tables(0)
         Catch Ex As Exception

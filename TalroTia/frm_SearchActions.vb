@@ -194,7 +194,7 @@ Public Class frm_SearchActions
     ''' <summary>
     ''' KeyPreview is on, so these keys reach the form even when a child control has focus.
     ''' </summary>
-    Private Sub frm_SearchUsers_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frm_SearchActions_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F8 Then
             TabControl1.SelectedIndex = 0
         ElseIf e.KeyCode = Keys.Escape Then

@@ -11,7 +11,7 @@ Public Class frm_SearchRoles
         InitializeComponent()
     End Sub
 
-    Private Sub frm_SearchActions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_SearchRoles_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Pleythos Apotelesmaton se combobox
         cmb_Count.Items.Add("50")
@@ -186,7 +186,7 @@ Public Class frm_SearchRoles
 
     End Sub
 
-    Private Sub frm_SearchUsers_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frm_SearchRoles_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F8 Then
             TabControl1.SelectedIndex = 0
         ElseIf e.KeyCode = Keys.Escape Then

@@ -32,11 +32,11 @@ Public Class frm_TorlafenOTA
     Private Sub bt_Frequently_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_Frequently.Click
         ' In demo mode the report form is never created.
         If Not DAL.Globals.Mode_Demo Then
-            Dim FrequenctLived As New TalroTia.frm_TorlafenOTA_Count_Ithag
+            Dim CountIthag As New TalroTia.frm_TorlafenOTA_Count_Ithag
             Try
                 Cursor = Cursors.WaitCursor
-                FrequenctLived.MdiParent = Me.Parent.Parent
-                FrequenctLived.Show()
+                CountIthag.MdiParent = Me.Parent.Parent
+                CountIthag.Show()
                 Cursor = Cursors.Default
             Catch ex As Exception
                 Cursor = Cursors.Default

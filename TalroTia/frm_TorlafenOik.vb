@@ -11,7 +11,7 @@ Public Class frm_TorlafenOik
     ''' Wired to bt_Esoda through Handles, so the method name does not decide which button triggers
     ''' it.
     ''' </summary>
-    Private Sub bt_Ofeiletes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_Esoda.Click
+    Private Sub bt_Esoda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_Esoda.Click
         'Creates a new form named myForm
         Dim myForm As New frm_TorlafenOik_Esoda
         ' On any exception the cursor is reset, the message shown and the new form closed.
