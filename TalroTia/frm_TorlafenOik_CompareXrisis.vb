@@ -114,12 +114,8 @@ Public Class frm_TorlafenOik_CompareXrisis
             End If
             ' The final budget adds the revisions, negative ones too, as the overall view does.
             ' Example: 1,000.00 with -50.00 gives 950.00.
-            If Proypol_Exoda <> 0 Then
-                txt_Num_Telikos.Num_Text = Math.Round(Proypol_Exoda + Anamorf_Exoda, 2)
-            Else
-                'Τελικός προϋπολογισμός εξόδων
-                txt_Num_Telikos.Num_Text = Math.Round(Proypol_Exoda + Anamorf_Exoda, 2)
-            End If
+            'Τελικός προϋπολογισμός εξόδων
+            txt_Num_Telikos.Num_Text = Math.Round(Proypol_Exoda + Anamorf_Exoda, 2)
             local_reader.Close()
 
             'Τριμηνιαία Βεβαιωμένα 
@@ -328,12 +324,8 @@ Public Class frm_TorlafenOik_CompareXrisis
                     txt_Num_Anamorf_02.Num_Text = 0
                 End If
             End If
-            If Proypol_Exoda_02 <> 0 Then
-                txt_Num_Telikos_02.Num_Text = Math.Round(Proypol_Exoda_02 + Anamorf_Exoda_02, 2)
-            Else
-                'Τελικός προϋπολογισμός εξόδων
-                txt_Num_Telikos_02.Num_Text = Math.Round(Proypol_Exoda_02 + Anamorf_Exoda_02, 2)
-            End If
+            'Τελικός προϋπολογισμός εξόδων
+            txt_Num_Telikos_02.Num_Text = Math.Round(Proypol_Exoda_02 + Anamorf_Exoda_02, 2)
             local_reader.Close()
 
             'Τριμηνιαία Βεβαιωμένα 

@@ -134,17 +134,17 @@ Public Class frm_TorlafenOik_Graphs_OV
                     row("Anamorfoseis") = 0
                 End If
             End If
-            ds_table.Rows.Add(row)
 
         Catch ex As Exception
             MessageBox.Show("Παρουσιάστηκε πρόβλημα κατά την ανάκτηση των δεδομένων." & _
                 vbCrLf & "[" & ex.Message & "]")
-            ds_table.Rows.Add(row)
         Finally
 
             conn.Close()
             conn.Dispose()
         End Try
+        ' The year gets its row whether or not its figures could be read.
+        ds_table.Rows.Add(row)
 
     End Sub
 

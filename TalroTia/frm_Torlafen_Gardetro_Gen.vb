@@ -47,7 +47,6 @@ Public Class frm_Torlafen_Gardetro_Gen
             If Dir(Application.StartupPath & "\1032\" & TalroTia.DAL.Globals.UserName & "_Torlafen_Gardetro_Gen.gxl") <> "" Then
                 Using MyStream As System.IO.Stream = System.IO.File.OpenRead(Application.StartupPath & "\1032\" & TalroTia.DAL.Globals.UserName & "_Torlafen_Gardetro_Gen.gxl")
                     GridEX1.LoadLayoutFile(MyStream)
-                    MyStream.Close()
                 End Using
                 ' When the first column is hidden but still listed in the field chooser, every
                 ' hidden column is removed from the chooser.
