@@ -16,7 +16,7 @@ Partial Public Class frm_ManageDB
 		Dim comd1 As System.Data.SqlClient.SqlCommand = New System.Data.SqlClient.SqlCommand()
 		Dim Str_qKill_Proccess, ServerName As String
 		ServerName = "" : Database_Name = "" : Str_qKill_Proccess = ""
-		Dim SharePath As String = ""
+		Dim SharePath As String = "", ShareName As String = ""
 		Dim ds As New DataSet
 		Dim searcher As System.Management.ManagementObjectSearcher
 		Dim shares As System.Management.ManagementObject
@@ -38,10 +38,9 @@ Partial Public Class frm_ManageDB
 		If ds.Tables.Count > 0 Then
 			If ds.Tables(0).Rows.Count > 0 Then ServerName = ds.Tables(0).Rows(0)("mn")
 		End If
-		' Every occurrence of the database name in the connection string becomes "master", so the
-		' restore runs from a connection outside the target database. An empty name makes
-		' String.Replace throw here, outside the Try.
-		Str_MS_SQL_Con = TalroTia.DAL.Globals.App_ConStrings("TalroTia").Replace(Database_Name, "master")
+		' The connection string's database becomes "master", so the restore runs from a connection
+		' outside the target database.
+		Str_MS_SQL_Con = (New System.Data.SqlClient.SqlConnectionStringBuilder(TalroTia.DAL.Globals.App_ConStrings("TalroTia")) With {.InitialCatalog = "master"}).ConnectionString
 		Try
 			con1 = New System.Data.SqlClient.SqlConnection(Str_MS_SQL_Con)
 			con1.Open()
@@ -76,7 +75,7 @@ Partial Public Class frm_ManageDB
 					If InStr(UCase(shares("Name")), UCase("Share")) <> 0 Then
 						SharePath = IIf(shares("Path").ToString.EndsWith("\"), _
 						Mid(shares("Path").ToString, 1, shares("Path").ToString.Length - 1), shares("Path").ToString)
-						Is_Shared = True
+						ShareName = shares("Name").ToString : Is_Shared = True
 						Exit For
 					End If
 				Next
@@ -86,12 +85,11 @@ Partial Public Class frm_ManageDB
 				Else
 					'Copy BackUp to our Server 
 					If Not UCase(Bak_Path).StartsWith("\\" & UCase(ServerName)) Then
-						' The UNC target uses the share path's last folder name. For example,
-						' D:\Data\Share gives \\SRV\Share\file.bak. A file of that name already
-						' there is not overwritten, and the restore reads it.
-						If Not System.IO.File.Exists("\\" & ServerName & "\" & System.IO.Path.GetFileName(SharePath) & "\" & System.IO.Path.GetFileName(Bak_Path)) Then
+						' The UNC target uses the share's name. A file of that name already there is
+						' replaced unless it was last written at the same time as the chosen one.
+						If Not System.IO.File.Exists("\\" & ServerName & "\" & ShareName & "\" & System.IO.Path.GetFileName(Bak_Path)) OrElse System.IO.File.GetLastWriteTime("\\" & ServerName & "\" & ShareName & "\" & System.IO.Path.GetFileName(Bak_Path)) <> System.IO.File.GetLastWriteTime(Bak_Path) Then
 							Try
-								System.IO.File.Copy(Bak_Path, "\\" & ServerName & "\" & System.IO.Path.GetFileName(SharePath) & "\" & System.IO.Path.GetFileName(Bak_Path))
+								System.IO.File.Copy(Bak_Path, "\\" & ServerName & "\" & ShareName & "\" & System.IO.Path.GetFileName(Bak_Path), True)
 							Catch ex As Exception
 								Throw New Exception("Για να μπορέσετε να εκτελέσετε την επαναφορά αντιγράψτε" & vbNewLine & _
 								  "το αρχείο (*.bak) στον υπολογιστή που βρίσκεται ο SQL Server.")
@@ -117,9 +115,9 @@ Partial Public Class frm_ManageDB
 				If Bak_Path.StartsWith("\\") Then
 					'In Case the Backup File is Located on another Computer 
 					'We Have to copy the File to Our Computer 
-					If Not System.IO.File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\" & System.IO.Path.GetFileName(Bak_Path)) Then
+					If Not System.IO.File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\" & System.IO.Path.GetFileName(Bak_Path)) OrElse System.IO.File.GetLastWriteTime(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\" & System.IO.Path.GetFileName(Bak_Path)) <> System.IO.File.GetLastWriteTime(Bak_Path) Then
 						Try
-							System.IO.File.Copy(Bak_Path, Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\" & System.IO.Path.GetFileName(Bak_Path))
+							System.IO.File.Copy(Bak_Path, Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\" & System.IO.Path.GetFileName(Bak_Path), True)
 						Catch ex As Exception
 							Throw New Exception("Για να μπορέσετε να εκτελέσετε την επαναφορά αντιγράψτε" & vbNewLine & _
 								"το αρχείο (*.bak) στον υπολογιστή σας.")

@@ -142,6 +142,7 @@ Public Class ManageDBTests
         TestUi.WaitFor(Function() f.lbl_Exec_Restore.Text.StartsWith("Η Επαναφορά"))
         Assert.Equal("Η Επαναφορά ολοκληρώθηκε επιτυχώς.", f.lbl_Exec_Restore.Text)
         Assert.Equal(2, Directory.GetFiles(folder, "*.bak").Length)
+        Dim safety As String = Directory.GetFiles(folder, "*.bak").Single(Function(x) x <> bak)
         ' The program reads the restored database again through its pooled connections.
         Assert.Equal("before", Load_Data.LoadAllTorlafen_SignaturesFromDb(id, "", -1)(0).S_Text)
 
@@ -166,6 +167,41 @@ Public Class ManageDBTests
             Assert.Equal("Η Επαναφορά απέτυχε.", f.lbl_Exec_Restore.Text)
             Assert.Equal("before", Load_Data.LoadAllTorlafen_SignaturesFromDb(id, "", -1)(0).S_Text)
         Next
+
+        ' A file on another computer is copied to this one first. A file of the same name left
+        ' there by an earlier restore gives way to the chosen one: the step 1 backup ("after").
+        Dim leftover As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\" & Path.GetFileName(safety)
+        File.Copy(bak, leftover, True)
+        Threading.Thread.Sleep(1100)
+        f.txt_Bak_Path.Text = "\\" & safety.TrimStart("/"c).Replace("/", "\")
+        TestUi.OnModal(Of Form)(AddressOf f.ubt_Exec_Restore.PerformClick, Sub(m) m.DialogResult = DialogResult.Yes)
+        TestUi.WaitFor(Function() f.ubt_Exec_Restore.Enabled)
+        Assert.Equal("Η Επαναφορά ολοκληρώθηκε επιτυχώς.", f.lbl_Exec_Restore.Text)
+        Assert.Equal("after", Load_Data.LoadAllTorlafen_SignaturesFromDb(id, "", -1)(0).S_Text)
+        Assert.False(File.Exists(leftover))
+
+        ' A connection string that names the database as "Initial Catalog" gives no name: the
+        ' backup and the restore each fail with a message, and the buttons come back.
+        Globals.App_ConStrings("TalroTia") = TestDb.ConString("TalroTia").Replace("Database=", "Initial Catalog=")
+        Try
+            Threading.Thread.Sleep(1100)
+            f.txt_Bak_Path.Text = bak
+            ' The question is answered Yes; the two error boxes, each of its own thread, are closed.
+            Using tm As New Timer With {.Interval = 100}
+                AddHandler tm.Tick, Sub()
+                                        For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) TestUi.MessageText(x) <> "").ToList()
+                                            If box.Text = "Επαναφορά Βάσης..." Then box.DialogResult = DialogResult.Yes Else box.Invoke(New MethodInvoker(AddressOf box.Close))
+                                        Next
+                                    End Sub
+                tm.Start()
+                f.ubt_Exec_Restore.PerformClick()
+                TestUi.WaitFor(Function() f.ubt_Exec_Restore.Enabled)
+            End Using
+            Assert.Equal("Η Επαναφορά απέτυχε.", f.lbl_Exec_Restore.Text)
+        Finally
+            Globals.App_ConStrings("TalroTia") = TestDb.ConString("TalroTia")
+        End Try
+        Assert.Equal("after", Load_Data.LoadAllTorlafen_SignaturesFromDb(id, "", -1)(0).S_Text)
 
         ' Closing keeps the folder as the default for next time.
         f.Close()
