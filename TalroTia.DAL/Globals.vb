@@ -638,7 +638,7 @@ Public Class Globals
 
     Public Shared Function AFM_IsValid(ByVal VatId As String) As Boolean
         Dim i As Byte, Mod11 As Integer, Ypoloipo As Single, tmp As Integer = 0
-        If Not VatId Like "#########" Then Return False
+        If Not VatId Like "[0-9][0-9][0-9][0-9][0-9][0-9][0-9][0-9][0-9]" Then Return False
         For i = 0 To 7
             tmp += 2 ^ (8 - i) * CType(VatId.Substring(i, 1), Integer)
         Next

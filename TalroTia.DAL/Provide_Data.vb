@@ -512,8 +512,8 @@ Public Class Provide_Data
     End Sub
 
     ''' <summary>
-    ''' Removes an application's user-role links, then its roles, then the application row, all
-    ''' in one transaction. Either all three deletes commit or none does.
+    ''' Removes an application's role rights and user-role links, then its roles, then the
+    ''' application row, all in one transaction. Either all the deletes commit or none does.
     ''' </summary>
     Public Shared Sub DeleteSqlApplicationTrans(ByVal AppID As Long)
 
@@ -526,11 +526,14 @@ Public Class Provide_Data
 
             ' User-role links are found through a subquery on Torlafen_Role by AppID, so this step
             ' must run while the application's roles still exist. After the next call the
-            ' subquery would match nothing and the links would stay.
+            ' subquery would match nothing and the links would stay. The roles' rights go first.
+            For Each r As Role In Load_Data.LoadAllRoleFromDb("", "", AppID, -1)
+                DeleteSqlUserRightForRole(r.RoleID, strConn, strTrans)
+            Next
             DeleteSqlUserRoleForApplication(AppID, strConn, strTrans)
             DeleteSqlRoleForApplication(AppID, strConn, strTrans)
             DeleteSqlApplication(AppID, strConn, strTrans)
-            ' Commit runs only after all three deletes have succeeded.
+            ' Commit runs only after all the deletes have succeeded.
             strTrans.Commit()
 
         Catch ex As Exception
@@ -2144,9 +2147,7 @@ Public Class Provide_Data
             cmdToExecute.ExecuteNonQuery()
 
         Catch ex As Exception
-            ' Unlike the other writers, this method writes an error to the console and does
-            ' not pass it on to the caller.
-            Console.WriteLine(ex.Message)
+            Throw ex
         Finally
             strConn.Close()
             strConn.Dispose()

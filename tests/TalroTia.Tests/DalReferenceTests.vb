@@ -86,6 +86,14 @@ Public Class DalReferenceTests
         Assert.Equal(1, col.Count)
         Assert.Equal("D:\Backup", col(0).DefValue)
         Assert.Equal("TalroTia", col(0).AppName)
+
+        ' An update by name that cannot reach the database says so to its caller.
+        DAL.Globals.App_ConStrings("TalroTia") = "Server=127.0.0.1,1;Database=TalroTia;User ID=sa;Password=sa;Connect Timeout=2"
+        Try
+            Assert.ThrowsAny(Of Exception)(Sub() Provide_Data.UpdateSqlDefaultValue_ByValName(col(0)))
+        Finally
+            TestDb.Ready()
+        End Try
     End Sub
 
     <Fact>

@@ -16,6 +16,8 @@ Public Class GlobalsTests
         Assert.True(Globals.AFM_IsValid("090000045"))
         Assert.False(Globals.AFM_IsValid("090000046"))
         Assert.False(Globals.AFM_IsValid("09000004"))
+        ' A digit of another script (here full-width) is no digit of a tax number.
+        Assert.False(Globals.AFM_IsValid("09000004" & ChrW(&HFF15)))
     End Sub
 
 End Class
