@@ -199,7 +199,7 @@ Public Class ManageDBTests
             End Using
             Assert.Equal("Η Επαναφορά απέτυχε.", f.lbl_Exec_Restore.Text)
         Finally
-            Globals.App_ConStrings("TalroTia") = TestDb.ConString("TalroTia")
+            TestDb.Ready()
         End Try
         Assert.Equal("after", Load_Data.LoadAllTorlafen_SignaturesFromDb(id, "", -1)(0).S_Text)
 
